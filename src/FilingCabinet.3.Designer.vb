@@ -1,0 +1,57 @@
+Partial Class FilingCabinet
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Print_Tabs_NPR As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem13 As System.Windows.Forms.MenuItem
+    Friend WithEvents Print_Labels_NPR As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem14 As System.Windows.Forms.MenuItem
+    Friend WithEvents Print_Index_Cat As System.Windows.Forms.MenuItem
+    Friend WithEvents Print_Index_Alp As System.Windows.Forms.MenuItem
+    Friend WithEvents Print_Index_Num As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem11 As System.Windows.Forms.MenuItem
+    Friend WithEvents mnu_Quit As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem5 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem25 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem27 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem28 As System.Windows.Forms.MenuItem
+    Friend WithEvents Menu_UserGuide As System.Windows.Forms.MenuItem
+    Friend WithEvents btn_delete_folder As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MenuItem7 As System.Windows.Forms.MenuItem
+    Friend WithEvents Print_Labels_Drawers As System.Windows.Forms.MenuItem
+    Friend WithEvents Category As System.Windows.Forms.Label
+    Friend WithEvents Keywords As System.Windows.Forms.Label
+    Friend WithEvents Title As System.Windows.Forms.Label
+    Friend WithEvents Index As System.Windows.Forms.Label
+    Friend WithEvents MenuItem16 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem17 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem18 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem19 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem15 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem20 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem21 As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem22 As System.Windows.Forms.MenuItem
+    Friend WithEvents btn_Help As System.Windows.Forms.ToolStripButton
+    Friend WithEvents btn_Up As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents List_Results As System.Windows.Forms.ListBox
+    Friend WithEvents btn_HideShow As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Advanced_Mode As System.Windows.Forms.MenuItem
+    Friend WithEvents Safe_Mode As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem24 As System.Windows.Forms.MenuItem
+    Private WithEvents FolderView1 As SkySoftware.FolderViewControl.FolderView
+    Private WithEvents FileView1 As SkySoftware.FileViewControl.FileView
+    Private WithEvents ShComboBox1 As SkySoftware.ShComboBoxControl.ShComboBox
+    Friend WithEvents MenuItem26 As System.Windows.Forms.MenuItem
+    Friend WithEvents btn_PrintWizard As System.Windows.Forms.ToolStripButton
+    Friend WithEvents MenuItem29 As System.Windows.Forms.MenuItem
+    Friend WithEvents Help_NewFolder As System.Windows.Forms.MenuItem
+    Friend WithEvents Help_EditFolder As System.Windows.Forms.MenuItem
+    Friend WithEvents Help_DeleteFolder As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem33 As System.Windows.Forms.MenuItem
+    Friend WithEvents Help_PrintIndex As System.Windows.Forms.MenuItem
+    Friend WithEvents Help_PrintTabs As System.Windows.Forms.MenuItem
+    Friend WithEvents Help_PrintLabels As System.Windows.Forms.MenuItem
+    Friend WithEvents MenuItem37 As System.Windows.Forms.MenuItem
+    Friend WithEvents Help_Avery As System.Windows.Forms.MenuItem
+End Class

@@ -1,0 +1,386 @@
+Partial Public Class Word_Generator
+    Inherits System.Windows.Forms.Form
+
+#Region " Code "
+
+    Sub Word_Marked_Tabs_Create()
+
+        ' Everything runs on the UI thread without yielding, so the form is shown and refreshed by
+        ' hand. Each label change later is followed by Me.Refresh so the user sees it.
+        Me.Show()
+
+        Me.Refresh()
+
+        Dim xlApp As Object
+        xlApp = CreateObject("Word.Application")
+
+        ' Each array has indices 0 to 1000, so it holds at most 1001 marked records. The grid fill
+        ' can also read slots past the last record, up to rows * 3 - 1.
+        Dim CategorisedCatArray(1000) As String, CategorisedIndexArray(1000) As String, CategorisedNameArray(1000) As String, CategorisedColourArray(1000) As String
+
+        ProgressBar1.Minimum = 0
+        ProgressBar1.Value = 0
+
+        Me.Refresh()
+
+        Dim CategorisedMarkedRS As OleDb.OleDbDataReader
+
+        ''Run the record set, add the required records to your arrays.
+        Dim ArrayCount As Object = 0
+        ' Only OleDbException is caught here. Any other error raised while reading leaves this
+        ' method uncaught.
+        Try
+            Dim CategorisedMarkedCMD As New OleDb.OleDbCommand
+            With CategorisedMarkedCMD
+                .Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
+                .Connection.Open()
+                .CommandText = "SELECT * FROM AlphaCategorised Where Marked = Yes"
+                CategorisedMarkedRS = .ExecuteReader
+            End With
+
+            Do While CategorisedMarkedRS.Read
+                CategorisedCatArray(ArrayCount) = CategorisedMarkedRS.Item("Category").ToString
+                CategorisedIndexArray(ArrayCount) = CategorisedMarkedRS.Item("Index").ToString
+                CategorisedNameArray(ArrayCount) = CategorisedMarkedRS.Item("Name").ToString
+                CategorisedColourArray(ArrayCount) = CategorisedMarkedRS.Item("FolderColor").ToString
+                ArrayCount += 1
+            Loop
+        Catch OleDbException As OleDb.OleDbException
+            MsgBox(OleDbException.Message)
+            Exit Sub
+        End Try
+
+        ' When nothing is marked, the form closes and no document is created.
+        If ArrayCount = 0 Then
+            MsgBox("There are no marked folders to create tabs for, please edit and select marked for any items you wish to print first, then run the marked tabs again.", MsgBoxStyle.Information, "No Marked Items to Print...")
+            Me.Refresh()
+            Close()
+            Exit Sub
+        End If
+
+        lblName.Text = "Preparing Word"
+        lblKeywords.Text = "Page Setup..."
+
+        ProgressBar1.Value = 0
+        Me.Refresh()
+
+        Dim NewDoc As Object
+        NewDoc = xlApp.Documents.Add
+        With NewDoc.PageSetup
+            .LineNumbering.Active = False
+            .Orientation = 0
+            .TopMargin = 56.7 '2cm
+            .BottomMargin = 56.7
+            .LeftMargin = 56.7
+            .RightMargin = 56.7
+            .Gutter = 0
+            .HeaderDistance = 35.45
+            .FooterDistance = 35.45
+            ' 595.35 x 842 points is A4, about 210 x 297 mm.
+            .PageWidth = 595.35
+            .PageHeight = 842
+            .FirstPageTray = 0
+            .OtherPagesTray = 0
+            .SectionStart = 2
+            .OddAndEvenPagesHeaderFooter = False
+            .DifferentFirstPageHeaderFooter = False
+            .VerticalAlignment = 0
+            .SuppressEndnotes = False
+            .MirrorMargins = False
+            .TwoPagesOnOne = False
+            .GutterPos = 0
+        End With
+
+        If xlApp.ActiveWindow.View.SplitSpecial <> 0 Then
+            xlApp.ActiveWindow.Panes.Item(2).Close()
+        End If
+
+        If xlApp.ActiveWindow.ActivePane.View.Type = 1 _
+            Or xlApp.ActiveWindow.ActivePane.View.Type = 2 Then
+            xlApp.ActiveWindow.ActivePane.View.Type = 3
+        End If
+        xlApp.ActiveWindow.ActivePane.View.SeekView = 9
+        xlApp.Selection.ParagraphFormat.TabStops.ClearAll()
+        xlApp.Selection.ParagraphFormat.TabStops.Add(Position:=14.17, Alignment:=0, Leader:=0)
+        xlApp.Selection.ParagraphFormat.TabStops.Add(Position:=467, Alignment:=2, Leader:=0)
+
+        With xlApp.Selection.Font
+            .Name = "Times New Roman"
+            .Size = 14
+            .Bold = True
+            .Color = 0
+        End With
+
+        xlApp.Selection.TypeText(Text:=R_Licensed_To)
+        xlApp.Selection.TypeParagraph()
+
+        With xlApp.Selection.Font
+            .Name = "Times New Roman"
+            .Size = 12
+            .Color = 8388608
+            .Bold = False
+        End With
+
+        xlApp.Selection.TypeText(Text:="CRYSTAL TABS")
+        xlApp.Selection.TypeParagraph()
+
+        xlApp.Selection.TypeText(Text:="HANDY HINT! - Use Card Stock when printing - it won't fall out of your tabs later on!")
+        xlApp.Selection.TypeParagraph()
+
+        xlApp.ActiveWindow.View.SeekView = 10
+        xlApp.Selection.ParagraphFormat.TabStops.ClearAll()
+        xlApp.Selection.ParagraphFormat.TabStops.Add(Position:=237, Alignment:=1, Leader:=0)
+
+        With xlApp.Selection.Font
+            .Name = "Times New Roman"
+            .Size = 12
+            .Color = 8388608
+            .Bold = True
+        End With
+
+        xlApp.Selection.TypeText(Text:=vbTab & "Created by the Example Software Virtual Filing Cabinet - www.vendor.example")
+
+        xlApp.ActiveWindow.ActivePane.View.SeekView = 0
+        xlApp.Selection.WholeStory()
+        xlApp.Selection.Font.Size = 1
+
+        Dim Buggy0 As String
+        Dim Buggy1 As String
+
+        Buggy0 = 0 'we need to work out ArrayCount / 3 then round up.
+        Buggy0 = ArrayCount
+
+        Buggy0 = Buggy0 / 3
+
+        ' Worked example for the row count: 7 records give 7 / 3 = 2.33, CInt rounds that to 2,
+        ' and adding 1 gives 3 rows (9 cells). 6 records give 2 + 1 = 3 rows, and 5 records give
+        ' 1.67, which rounds to 2, plus 1 = 3 rows. The grid therefore always has at least as many
+        ' cells as records.
+        Buggy0 = CInt(Buggy0) + 1
+
+        ' The bar advances one step per table row, not per record.
+        ProgressBar1.Maximum = Buggy0
+
+        lblName.Text = "Preparing Word"
+        lblKeywords.Text = "Creating Tabs..."
+        Me.Refresh()
+
+        Buggy1 = 3
+
+        Dim WDStorage As Object
+        Dim BuggyRuleNo As Object
+
+        WDStorage = xlApp.Selection.Range
+        BuggyRuleNo = WDStorage.Tables.Add(WDStorage, Buggy0, Buggy1, 1, 0)
+
+        ' The row, column and cell settings that follow go through the Selection, so the table is
+        ' selected first. It is selected again before the column width is set.
+        xlApp.Selection.Tables.Item(1).Select()
+
+        xlApp.Selection.Tables.Item(1).TopPadding = 2.83
+        xlApp.Selection.Tables.Item(1).BottomPadding = 2.83
+        xlApp.Selection.Tables.Item(1).LeftPadding = 5.39
+        xlApp.Selection.Tables.Item(1).RightPadding = 5.39
+
+        xlApp.Selection.Tables.Item(1).Spacing = 0
+        xlApp.Selection.Tables.Item(1).AllowPageBreaks = True
+        xlApp.Selection.Tables.Item(1).AllowAutoFit = False
+        xlApp.Selection.Rows.HeightRule = 2
+        xlApp.Selection.Rows.Height = 38.83
+        xlApp.Selection.Cells.VerticalAlignment = 0
+        xlApp.Selection.Tables.Item(1).Rows.Alignment = 0
+
+        xlApp.Selection.Tables.Item(1).Select()
+        ' Three columns of 158.76 pt come to 476.28 pt. The text width is 595.35 - 2 * 56.7 =
+        ' 481.95 pt, so the grid fits inside the margins with 5.67 pt to spare.
+        xlApp.Selection.Columns.PreferredWidth = 158.76
+
+        xlApp.Selection.Tables.Item(1).Rows.Alignment = 1
+
+        With BuggyRuleNo
+
+            With .Borders.Item(-2)
+                .LineStyle = 7 'wdLineStyleDouble
+                .LineWidth = 24 '3Pt
+                .Color = 0 '&H0
+            End With
+
+            With .Borders.Item(-4)
+                .LineStyle = 7 'wdLineStyleDouble
+                .LineWidth = 24 '3Pt
+                .Color = 0 '&H0
+            End With
+
+            With .Borders.Item(-1)
+                .LineStyle = 7 'wdLineStyleDouble
+                .LineWidth = 24 '3Pt
+                .Color = 0 '&H0
+            End With
+
+
+            With .Borders.Item(-3)
+                .LineStyle = 7 'wdLineStyleDouble
+                .LineWidth = 24 '3Pt
+                .Color = 0 '&H0
+            End With
+
+
+            With .Borders.Item(-5)
+                .LineStyle = 7 'wdLineStyleDouble
+                .LineWidth = 24 '3Pt
+                .Color = 0 '&H0
+            End With
+
+
+            With .Borders.Item(-6)
+                .LineStyle = 7 'wdLineStyleDouble
+                .LineWidth = 24 '3Pt
+                .Color = 0 '&H0
+            End With
+
+
+            With .Borders.Item(-7)
+                .LineStyle = 0
+            End With
+
+
+            With .Borders.Item(-8)
+                .LineStyle = 0
+            End With
+
+
+            .Borders.Shadow = False
+
+        End With
+
+        ' ArrayCount is reused here as the read position. Cells are filled row by row, left to
+        ' right, so record k goes to row k \ 3 + 1 and column k Mod 3 + 1.
+        ArrayCount = 0
+        lblKeywords.Text = "Creating Document..."
+        Me.Refresh()
+        For I As Integer = 1 To Buggy0
+            ProgressBar1.Value = I
+
+            ' Toggling the icon once per row makes it blink while rows are written.
+            If WordIcon.Visible = False Then
+                WordIcon.Visible = True
+            Else
+                WordIcon.Visible = False
+            End If
+
+            For J As Integer = 1 To 3
+                ' Shading, fonts and typed text below act on the Selection, so each cell must be
+                ' selected before it is written.
+                With BuggyRuleNo.Cell(I, J)
+                    .Select()
+                    With xlApp.Selection.Cells.Shading
+                        ' Cells beyond the last record read array slots that were never set. Those
+                        ' slots, like "White", "Black" and any unlisted colour name, leave the
+                        ' cell's shading unchanged.
+                        Select Case CategorisedColourArray(ArrayCount)
+                            Case "White"
+                            Case "Black"
+                            Case "Light Blue"
+                                .BackgroundPatternColor = 16777164
+                            Case "Blue"
+                                .BackgroundPatternColor = 16764006
+                            Case "Green"
+                                .BackgroundPatternColor = 6750054
+                            Case "Grey"
+                                .BackgroundPatternColor = 11776947
+                            Case "Manilla"
+                                .BackgroundPatternColor = 10092543
+                            Case "Orange"
+                                .BackgroundPatternColor = 39423
+                            Case "Pink"
+                                .BackgroundPatternColor = 13408767
+                            Case "Purple"
+                                .BackgroundPatternColor = 16751052
+                            Case "Red"
+                                .BackgroundPatternColor = 6250495
+                            Case "Yellow"
+                                .BackgroundPatternColor = 65535
+                            Case Else
+                        End Select
+                    End With
+                    xlApp.Selection.Font.Name = "Times New Roman"
+                    xlApp.Selection.Font.Size = 12
+                    xlApp.Selection.Font.Color = 0
+                    xlApp.Selection.Font.Bold = True
+
+                    xlApp.Selection.TypeText(Text:=CategorisedIndexArray(ArrayCount) + " - ")
+                    lblIndex.Text = CategorisedIndexArray(ArrayCount)
+                    lblCategory.Text = CategorisedCatArray(ArrayCount)
+
+                    ' Names over 40 characters use 10 point instead of 11, so longer names take
+                    ' less room in the cell.
+                    If Len(CategorisedNameArray(ArrayCount)) > 40 Then
+                        xlApp.Selection.Font.Name = "Times New Roman"
+                        xlApp.Selection.Font.Size = 10
+                        xlApp.Selection.Font.Color = 0
+                        xlApp.Selection.Font.Bold = False
+                        xlApp.Selection.TypeText(Text:=CategorisedNameArray(ArrayCount))
+                        lblName.Text = CategorisedNameArray(ArrayCount)
+                        Me.Refresh()
+                        ArrayCount += 1
+                    Else
+                        xlApp.Selection.Font.Name = "Times New Roman"
+                        xlApp.Selection.Font.Size = 11
+                        xlApp.Selection.Font.Color = 0
+                        xlApp.Selection.Font.Bold = False
+                        xlApp.Selection.TypeText(Text:=CategorisedNameArray(ArrayCount) + " ")
+                        lblName.Text = CategorisedNameArray(ArrayCount)
+                        Me.Refresh()
+                        ArrayCount += 1
+                    End If
+                End With
+            Next
+        Next
+
+        xlApp.Selection.HomeKey(Unit:=6, Extend:=0)
+
+        Dim VFC_Docs_Folder As String
+        VFC_Docs_Folder = ""
+
+        lblKeywords.Text = "Saving..."
+        Me.Refresh()
+
+        Dim Dir As Object
+        ' An empty result from Dir means the folder does not exist, so it is created.
+        Dir = FileSystem.Dir(R_VFC_Location & "\Required Files", vbDirectory)
+        If Dir = Nothing Then
+            MkDir(R_VFC_Location & "\Required Files")
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+        Else
+        End If
+        Dir = Nothing
+
+        Dir = FileSystem.Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
+        If Dir = Nothing Then
+            MkDir(R_VFC_Location & "\Required Files\Documents")
+            SetAttr(R_VFC_Location & "\Required Files\Documents", FileAttribute.System)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+        Else
+        End If
+
+        ' Every run saves to this same path.
+        VFC_Docs_Folder = R_VFC_Location & "\Required Files\Documents\Tabs - Marked.doc"
+
+        ' Protection is applied before SaveAs so that it is stored in the saved file.
+        xlApp.ActiveDocument.Protect(2, True, "Copyright")
+        xlApp.ActiveDocument.SaveAs(FileName:=VFC_Docs_Folder, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
+        xlApp.ActiveDocument.Close()
+        ' The progress form closes before the saved document is opened with its associated
+        ' application.
+        Close()
+
+        NewDoc = Nothing
+        xlApp = Nothing
+        Process.Start(VFC_Docs_Folder)
+
+    End Sub
+
+#End Region
+
+End Class
