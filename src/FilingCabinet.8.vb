@@ -53,7 +53,7 @@ Partial Public Class FilingCabinet
                                     Exit Sub
                                 End Try
                             Else
-                                .CommandText = "UPDATE Filing_Cabinet SET Index = ? WHERE File_ID = ?"
+                                .CommandText = "UPDATE Filing_Cabinet SET File_Index = ? WHERE File_ID = ?"
                                 .Parameters.Clear()
                                 .Parameters.AddWithValue("?", tbx_Index.Text)
                                 .Parameters.AddWithValue("?", File_ID.Text)

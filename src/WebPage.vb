@@ -1,0 +1,3 @@
+Public Class WebPage
+
+End Class
