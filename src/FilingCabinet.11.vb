@@ -124,10 +124,11 @@ Partial Public Class FilingCabinet
 
         MsgResult = MsgBox("This will DELETE the selected folder from your filing cabinet & DELETE ALL DOCUMENTS on your network in this folder!!!" & Chr(13) & Chr(13) & "  DELETE:- " & List_Results.SelectedItem & " ?" & Chr(13), MsgBoxStyle.YesNo, "Are you SURE YOU WANT TO DELETE these files?")
 
-        ' FileFullCategory, FileIndex, FileName and FileFile_ID are parallel arrays that must stay
-        ' in the same order as List_Results. For example, index 12, name "Invoices" and category
-        ' "Tax" give R_VFC_Location\Tax\12 - Invoices.
-        FolderPath = R_VFC_Location & "\" & FileFullCategory(List_Results.SelectedIndex) & "\" & FileIndex(List_Results.SelectedIndex) & " - " & FileName(List_Results.SelectedIndex)
+        ' FileFullCategory, FileIndex, FileName and FileFile_ID are parallel arrays; Selected_Index
+        ' (set by RetrieveDB) is the chosen row, which differs from its place in List_Results once a
+        ' search filters the list. For example, index 12, name "Invoices" and category "Tax" give
+        ' R_VFC_Location\Tax\12 - Invoices.
+        FolderPath = R_VFC_Location & "\" & FileFullCategory(Selected_Index) & "\" & FileIndex(Selected_Index) & " - " & FileName(Selected_Index)
 
         If MsgResult = MsgBoxResult.Yes Then
             item = Nothing
@@ -158,7 +159,7 @@ Partial Public Class FilingCabinet
                     ' OLE DB binds ? placeholders by position, so the parameter name is ignored
                     ' and the order of AddWithValue calls is what counts.
                     .CommandText = "DELETE * FROM Filing_Cabinet WHERE File_ID = ?"
-                    .Parameters.AddWithValue("@File_ID", FileFile_ID(List_Results.SelectedIndex))
+                    .Parameters.AddWithValue("@File_ID", FileFile_ID(Selected_Index))
                     .ExecuteNonQuery()
                 End With
                 thisCommand.Connection.Close()
@@ -330,10 +331,10 @@ Partial Public Class FilingCabinet
     End Sub
 
     Private Sub mnu_Quit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Quit.Click
-        ' The tray icon is disposed first because End stops the process at once, without raising
-        ' the form's closing events.
+        ' The tray icon is disposed first. Closing runs FormClosing, which saves the window state
+        ' and view style and ends the program.
         ShellNotifyIcon1.Dispose()
-        End
+        Close()
     End Sub
 
     Private Sub Print_Tabs_NPR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Print_Tabs_NPR.Click

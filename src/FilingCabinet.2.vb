@@ -303,6 +303,8 @@ Partial Public Class FilingCabinet
                     End If
                 End If
             End If
+            R_Database_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\VFC", "Database Location:", R_Database_Location)
+            R_VFC_Location = Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\VFC", "VFC Location:", R_VFC_Location)
             ' After the Catch, the trial connection string is always used, whichever option was
             ' chosen above.
             NetworkDBConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " + R_Database_Location + ";" + "Persist Security Info=True;OLE DB Services=-13;Encrypt Password=False;Password=DB_PASSWORD_PLACEHOLDER;User ID=OfficeStaff;Jet OLEDB:System database=" + My.Application.Info.DirectoryPath + "\" + "VFCc.dll"

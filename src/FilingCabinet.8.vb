@@ -94,11 +94,11 @@ Partial Public Class FilingCabinet
                         If cbx_Category.SelectedIndex <> -1 Then
                             ' The old category is read from the cached arrays by list position,
                             ' not by ItemCount.
-                            If FileFullCategory(List_Results.SelectedIndex) <> cbx_Category.Text Then
+                            If FileFullCategory(Selected_Index) <> cbx_Category.Text Then
                                 ' Both paths use the new index and name, because any rename above
                                 ' has already been applied to the folder. For example, category
                                 ' "Tax" becomes R_VFC_Location & "\Tax\12 - Accounts".
-                                Dim DirectoryLocation As Object = R_VFC_Location & "\" & FileFullCategory(List_Results.SelectedIndex) & "\" & tbx_Index.Text & " - " & tbx_Name.Text
+                                Dim DirectoryLocation As Object = R_VFC_Location & "\" & FileFullCategory(Selected_Index) & "\" & tbx_Index.Text & " - " & tbx_Name.Text
                                 Dim NewFolder As Object = R_VFC_Location & "\" & cbx_Category.Text & "\" & tbx_Index.Text & " - " & tbx_Name.Text
                                 If Microsoft.VisualBasic.Dir(CStr(DirectoryLocation), FileAttribute.Directory) <> "" Then
                                     Try
@@ -145,7 +145,7 @@ Partial Public Class FilingCabinet
                         End If
 
                         'Update the mark status if there is a change
-                        If Chbx_Marked.Checked <> FileMarked(List_Results.SelectedIndex) Then
+                        If Chbx_Marked.Checked <> FileMarked(Selected_Index) Then
                             .CommandText = "UPDATE Filing_Cabinet SET Marked = ? WHERE File_ID = ?"
                             .Parameters.Clear()
                             .Parameters.AddWithValue("?", CStr(Chbx_Marked.CheckState))
@@ -169,7 +169,7 @@ Partial Public Class FilingCabinet
                         End If
 
                         'update EFolder if there is a change
-                        If Chbx_NetworkFolder.Checked <> FileEFolder(List_Results.SelectedIndex) Then
+                        If Chbx_NetworkFolder.Checked <> FileEFolder(Selected_Index) Then
                             ' The category folder is created first if it is missing, then the
                             ' record's folder inside it. Both get the System attribute.
                             If Chbx_NetworkFolder.CheckState = CheckState.Checked Then
@@ -300,9 +300,9 @@ Partial Public Class FilingCabinet
         Dim File_Selection As String = lbl_Index.Text
         SearchDB() 'refresh the list view
         'reselect the correct item
-        For CurrentListItem = 0 To List_Results.Items.Count
+        For CurrentListItem = 0 To List_Results.Items.Count - 1
             ' If several entries share the same index, the last match stays selected.
-            If FileIndex(CurrentListItem) = File_Selection Then
+            If Split(List_Results.Items(CurrentListItem), " - ")(0) = File_Selection Then
                 List_Results.SelectedIndex = CurrentListItem
             End If
         Next

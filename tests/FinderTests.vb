@@ -31,4 +31,87 @@ Public Class FinderTests
         Assert.True(Directory.Exists(folder & "/100-199 Accounts/102 - Tax Returns"))
         Assert.EndsWith("102 - Tax Returns", Field(window, "FileView1").CurrentFolder.TrimEnd("\"c))
     End Sub
+
+    <Fact>
+    Public Sub NewFolderIsSavedAndCreatedInTheDrawerItsIndexPicks()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Dim typed As Action(Of Form) = Sub(d)
+                                           d.Controls.Find("tbxIndex", True)(0).Text = "104"
+                                           d.Controls.Find("tbxName", True)(0).Text = "Petty Cash"
+                                           Assert.Equal("Accounts", d.Controls.Find("cbxCategory", True)(0).Text)
+                                           CType(d.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+                                       End Sub
+        Run(Sub() window.btn_New.PerformClick(), typed)
+        Assert.True(Directory.Exists(folder & "/100-199 Accounts/104 - Petty Cash"))
+        Run(Sub() window.btn_Refresh.PerformClick())
+        Dim results As ListBox = Field(window, "List_Results")
+        Assert.Contains("104 - Petty Cash: ", results.Items.Cast(Of String)())
+    End Sub
+
+    <Fact>
+    Public Sub NewFolderWithoutANameIsRefusedAndTheEvaluationStopsAtTwentyFolders()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Dim unnamed As Action(Of Form) = Sub(d)
+                                             d.Controls.Find("tbxIndex", True)(0).Text = "105"
+                                             CType(d.Controls.Find("cmdSave", True)(0), Button).PerformClick()
+                                             d.Close()
+                                         End Sub
+        Run(Sub() window.btn_New.PerformClick(), unnamed)
+        Assert.Contains(Seen, Function(s) s.Contains("No name entered"))
+        Assert.False(Directory.Exists(folder & "/100-199 Accounts/105 - "))
+        Process.Start("sqlite3", """" & Path.GetDirectoryName(folder) & "/VFC.dll"" ""UPDATE Filing_Cabinet SET File_ID = 20 WHERE File_ID = 12""").WaitForExit()
+        Run(Sub() window.btn_Refresh.PerformClick())
+        Run(Sub() window.btn_New.PerformClick())
+        Assert.Contains(Seen, Function(s) s.EndsWith("TRIAL Version is limited to 20 Folders - You have already created 20 Folders, Upgrade Now to continue..."))
+        Assert.DoesNotContain("Create New File", Seen)
+    End Sub
+
+    <Fact>
+    Public Sub EditingAFolderWritesTheDatabaseAndRenamesTheFolder()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Run(Sub()
+                window.tbx_Search.Text = "tax"
+                window.btn_Edit.PerformClick()
+                window.tbx_Name.Text = "Tax Files"
+                window.tbx_Keywords.Text = "tax, 2026"
+                window.btn_Save.PerformClick()
+            End Sub, "Yes")
+        Assert.True(Directory.Exists(folder & "/100-199 Accounts/102 - Tax Files"))
+        Assert.False(Directory.Exists(folder & "/100-199 Accounts/102 - Tax Returns"))
+        Run(Sub() window.btn_Refresh.PerformClick())
+        Dim results As ListBox = Field(window, "List_Results")
+        Assert.Contains("102 - Tax Files: tax, 2026", results.Items.Cast(Of String)())
+        Assert.True(Field(window, "FileMarked")(results.Items.IndexOf("102 - Tax Files: tax, 2026")))
+    End Sub
+
+    <Fact>
+    Public Sub DeletingAFoundFolderRemovesThatFolderAndRow()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Run(Sub()
+                window.tbx_Search.Text = "tax"
+                Seen.Add("SI=" & Field(window, "Selected_Index") & " id=" & Field(window, "FileFile_ID")(Field(window, "Selected_Index")))
+                window.btn_delete_folder.PerformClick()
+            End Sub, "Yes")
+        Assert.False(Directory.Exists(folder & "/100-199 Accounts/102 - Tax Returns"), folder & String.Join("|", Seen))
+        Assert.True(Directory.Exists(folder & "/100-199 Accounts/101 - Bank Statements"))
+        Dim results As ListBox = Field(window, "List_Results")
+        Assert.Equal(11, results.Items.Count)
+        Assert.DoesNotContain("102 - Tax Returns: tax, returns", results.Items.Cast(Of String)())
+    End Sub
+
+    <Fact>
+    Public Sub RefreshClearsTheSearchAndReloadsTheList()
+        Cabinet()
+        Dim window = MainWindow()
+        Run(Sub()
+                window.tbx_Search.Text = "tax"
+                window.btn_Refresh.PerformClick()
+            End Sub)
+        Assert.Equal("", window.tbx_Search.Text)
+        Assert.Equal(12, Field(window, "List_Results").Items.Count)
+    End Sub
 End Class

@@ -1,5 +1,6 @@
 Imports System.IO
 Imports Microsoft.Win32
+Imports Virtual_Filing_Cabinet
 
 ' Jobs 1 and 2: the first start and a later start of the evaluation.
 <Collection("UI")>
@@ -23,5 +24,55 @@ Public Class StartTests
         Finally
             Directory.Delete(EvaluationCabinet, True)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub LaterEvaluationStartShowsUpgradeBeforeTheMainWindow()
+        Cabinet()
+        Dim shownBeforeUpgradeClosed As Boolean = True
+        Dim window = MainWindow(CType(Sub(d As Form)
+                                          shownBeforeUpgradeClosed = Virtual_Filing_Cabinet.My.MyProject.Forms.FilingCabinet.Visible
+                                          DirectCast(d, Upgrade).btn_Continue.PerformClick()
+                                      End Sub, Action(Of Form)))
+        Assert.Equal("Upgrade The Virtual Filing Cabinet", Seen(0))
+        Assert.False(shownBeforeUpgradeClosed)
+        Assert.True(window.Visible)
+        Assert.EndsWith("TRIAL VERSION", window.Text)
+        Assert.Equal(4, window.cbx_Category.Items.Count)
+        Assert.Equal(12, Field(window, "List_Results").Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub FirstStartCanTakeTheSampleSchoolDatabase()
+        FreshMachine()
+        If Directory.Exists(EvaluationCabinet) Then Directory.Delete(EvaluationCabinet, True)
+        Dim window = MainWindow("No", "No", "Yes", CType(Sub(d As Form) DirectCast(d, Schools).btn_Sample.PerformClick(), Action(Of Form)))
+        Try
+            Assert.Contains("Victorian Schools Import Options", Seen)
+            Dim key = Registry.LocalMachine.OpenSubKey("SOFTWARE\VFC")
+            Assert.Equal(AppDir & "\VFC.dll", key.GetValue("Database Location:"))
+            Assert.Equal(EvaluationCabinet, key.GetValue("VFC Location:"))
+            Assert.True(Directory.Exists(EvaluationCabinet & "/100-199 Accounts"))
+            Assert.True(window.Visible)
+            Assert.Equal(4, window.cbx_Category.Items.Count)
+            Assert.Equal(12, Field(window, "List_Results").Items.Count)
+        Finally
+            Directory.Delete(EvaluationCabinet, True)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub AboutShowsTheTitleAndVersion()
+        Cabinet()
+        Dim window = MainWindow()
+        Dim title = "", version = ""
+        Run(Sub() window.MenuItem25.PerformClick(),
+            CType(Sub(d As Form)
+                      title = DirectCast(d, About).lbl_Title.Text
+                      version = DirectCast(d, About).lbl_Version.Text
+                      DirectCast(d, About).btn_OK.PerformClick()
+                  End Sub, Action(Of Form)))
+        Assert.Equal("The Virtual Filing Cabinet", title)
+        Assert.Contains("1.0.0", version)
     End Sub
 End Class

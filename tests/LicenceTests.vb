@@ -1,0 +1,26 @@
+Imports Microsoft.Win32
+Imports Virtual_Filing_Cabinet
+
+' Job 16: the licence entry in the evaluation's Upgrade dialog refuses an incomplete or wrong key.
+<Collection("UI")>
+Public Class LicenceTests
+    <Fact>
+    Public Sub AnIncompleteOrWrongKeyIsRefusedAndNothingIsStored()
+        Cabinet()
+        MainWindow(CType(Sub(d As Form)
+                             Dim licence = DirectCast(d, Upgrade).SD_License1
+                             licence.License_Text.Text = "A Tester"
+                             licence.License3.Text = "123"
+                             licence.Button1.PerformClick()
+                             ' Letters never match the key's digits, so this key is wrong whatever the rest.
+                             licence.License3.Text = "ZZZZZ"
+                             licence.License1.Text = "ZZZZZ"
+                             licence.Button1.PerformClick()
+                             DirectCast(d, Upgrade).btn_Continue.PerformClick()
+                         End Sub, Action(Of Form)))
+        Assert.Contains(Seen, Function(s) s.EndsWith("Please complete all details..."))
+        Assert.Contains("Invalid License: Please Check the Details...", Seen)
+        Dim key = Registry.LocalMachine.OpenSubKey("SOFTWARE\VFC")
+        Assert.DoesNotContain(key.GetValueNames(), Function(n) n.StartsWith("Licens"))
+    End Sub
+End Class

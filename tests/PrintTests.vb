@@ -1,0 +1,67 @@
+Imports System.ComponentModel
+Imports System.IO
+
+' Jobs 11 and 12: the print documents from the Print menu, made through the Word stand-in, and the
+' Print Wizard's evaluation gate. Each print job ends by handing its document to the desktop.
+<Collection("UI")>
+Public Class PrintTests
+    ' Clicks the menu item on a fresh evaluation cabinet and returns the saved document's text.
+    Private Function Print(menuItem As String, document As String) As String
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Run(Sub() Assert.Throws(Of Win32Exception)(Sub() Field(window, menuItem).PerformClick()))
+        Return File.ReadAllText(folder & "/Required Files/Documents/" & document).Replace(vbTab, " ")
+    End Function
+
+    <Theory>
+    <InlineData("Print_Tabs_NPR", "Tabs - Marked.doc")>
+    <InlineData("Print_Labels_NPR", "Labels - Marked.doc")>
+    Public Sub NextPrintRunListsOnlyTheMarkedFiles(menuItem As String, document As String)
+        Dim text = Print(menuItem, document)
+        For Each marked In {"101 - Bank Statements", "201 - Acme Ltd", "302 - Training", "402 - Printing"}
+            Assert.Contains(marked, text)
+        Next
+        Assert.DoesNotContain("Tax Returns", text)
+    End Sub
+
+    <Fact>
+    Public Sub DrawerLabelsListEveryDrawer()
+        Dim text = Print("Print_Labels_Drawers", "Labels - Cabinet.doc")
+        For Each drawer In {"100-199  Accounts", "200-299  Customers", "300-399  Staff", "400-499  Suppliers"}
+            Assert.Contains(drawer, text)
+        Next
+    End Sub
+
+    ' Entries are listed in the order the index must show them; drawer headings group the categorised ones.
+    <Theory>
+    <InlineData("Print_Index_Alp", "Index - Alphabetical.doc", "201 Acme Ltd|101 Bank Statements|202 Bright Homes|203 City Council|403 Cleaning|303 Health and Safety|301 Holidays|103 Invoices Paid|401 Office Supplies|402 Printing|102 Tax Returns|302 Training")>
+    <InlineData("Print_Index_Num", "Index - Numerical.doc", "101 Bank Statements|102 Tax Returns|103 Invoices Paid|201 Acme Ltd|202 Bright Homes|203 City Council|301 Holidays|302 Training|303 Health and Safety|401 Office Supplies|402 Printing|403 Cleaning")>
+    <InlineData("Print_Index_CatAlpha", "Index - Categorised & Alphabetical.doc", "100 - 199 Accounts|101 Bank Statements|103 Invoices Paid|102 Tax Returns|200 - 299 Customers|201 Acme Ltd|202 Bright Homes|203 City Council|300 - 399 Staff|303 Health and Safety|301 Holidays|302 Training|400 - 499 Suppliers|403 Cleaning|401 Office Supplies|402 Printing")>
+    <InlineData("Print_Index_CatNumer", "Index - Categorised & Numerical.doc", "100 - 199 Accounts|101 Bank Statements|102 Tax Returns|103 Invoices Paid|200 - 299 Customers|201 Acme Ltd|202 Bright Homes|203 City Council|300 - 399 Staff|301 Holidays|302 Training|303 Health and Safety|400 - 499 Suppliers|401 Office Supplies|402 Printing|403 Cleaning")>
+    Public Sub IndexesListEveryFileInTheirOrder(menuItem As String, document As String, entries As String)
+        Dim text = Print(menuItem, document)
+        Dim at = 0
+        For Each entry In entries.Split("|"c)
+            at = text.IndexOf(entry, at)
+            Assert.True(at >= 0, entry & " is missing or out of order in:" & vbLf & text)
+        Next
+    End Sub
+
+    <Theory>
+    <InlineData("btn_PrintWizard")>
+    <InlineData("MenuItem26")>
+    Public Sub PrintWizardIsGatedInTheEvaluation(opener As String)
+        Cabinet()
+        Dim window = MainWindow()
+        Dim nextEnabled, licenceShown As Boolean
+        Run(Sub() Field(window, opener).PerformClick(),
+            New Action(Of Form)(Sub(d)
+                                    nextEnabled = Field(d, "Wizard1").NextButton.Enabled
+                                    licenceShown = Field(d, "SD_License1").Visible
+                                    d.Close()
+                                End Sub))
+        Assert.Equal("Print Wizard", Seen(0))
+        Assert.False(nextEnabled)
+        Assert.True(licenceShown)
+    End Sub
+End Class

@@ -1,0 +1,104 @@
+Imports System.IO
+Imports Microsoft.Win32
+Imports SkySoftware.FileViewControl
+Imports Virtual_Filing_Cabinet.My
+
+' Jobs 17, 19, 20 and 21: the modes, the tray icon, scanning into a folder and quitting.
+<Collection("UI")>
+Public Class WindowTests
+    Private Const Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+
+    <Fact>
+    Public Sub SafeAndAdvancedModesHideAndShowTheFinderAndTheWizardsAndAreKept()
+        Cabinet()
+        Dim window = MainWindow()
+        Run(Sub() window.Safe_Mode.PerformClick())
+        Assert.False(window.tool_filefinder.Visible)
+        Assert.False(window.mnu_LicenseCategory.Visible OrElse window.mnu_Setup_Wizard.Visible OrElse window.mnu_Import.Visible)
+        ' Saved: settings read afresh from their file have it, and a restart opens in that mode.
+        Assert.True(New MySettings().SafeMode)
+        window = MainWindow()
+        Assert.True(window.Safe_Mode.Checked)
+        Assert.False(window.tool_filefinder.Visible OrElse window.mnu_Import.Visible)
+        Run(Sub() window.Advanced_Mode.PerformClick())
+        Assert.True(window.tool_filefinder.Visible AndAlso window.mnu_LicenseCategory.Visible AndAlso window.mnu_Setup_Wizard.Visible AndAlso window.mnu_Import.Visible)
+        Assert.False(New MySettings().SafeMode)
+    End Sub
+
+    <Fact>
+    Public Sub TrayIconNamesTheEditionAndAnswersItsClick()
+        Cabinet()
+        Dim window = MainWindow()
+        Dim icon = window.ShellNotifyIcon1
+        Assert.EndsWith("TRIAL VERSION", icon.BalloonText)
+        ' Xvfb has no window manager, so the window cannot be minimised here: the click is seen stopping the
+        ' balloon's animation on its way to the restore.
+        Run(Sub()
+                icon.Animate = True
+                icon.GetType().GetMethod("tray_Click", Flags).Invoke(icon, {Nothing, EventArgs.Empty})
+            End Sub)
+        Assert.False(icon.Animate)
+    End Sub
+
+    <Fact>
+    Public Sub ScanPointsTheScannerWizardAtTheFolderOnShowAndStartsIt()
+        Cabinet()
+        ' As the Scanner and Camera Wizard leaves its key after a first scan.
+        Dim scanner = Registry.CurrentUser.CreateSubKey("Software\Microsoft\Windows\CurrentVersion\Photo Acquisition\Scanner")
+        scanner.SetValue("FilenameTemplate", "Scan$(n)")
+        Dim window = MainWindow()
+        Dim folder As String = ""
+        Run(Sub()
+                window.tbx_Search.Text = "tax"
+                Pump()
+                folder = Field(window, "FileView1").CurrentFolder
+                window.btn_Scan_Camera.PerformClick()
+            End Sub)
+        Assert.EndsWith("102 - Tax Returns", folder.TrimEnd("\"c))
+        Assert.Equal(folder, scanner.GetValue("RootDirectory"))
+        Assert.Equal(folder & "\$(n)", scanner.GetValue("FilenameTemplate"))
+        Dim wizard = Process.GetProcesses().Where(Function(p) File.Exists("/proc/" & p.Id & "/cmdline") AndAlso
+                                                  File.ReadAllText("/proc/" & p.Id & "/cmdline").Contains("wiaacmgr.exe")).ToList()
+        wizard.ForEach(Sub(p) p.Kill())
+        Assert.Single(wizard)
+    End Sub
+
+    ''' <summary>Runs this test program as a child with the same environment and returns what it wrote.</summary>
+    Private Function Child(ParamArray args As String()) As String
+        Dim start As New ProcessStartInfo("mono", """" & GetType(WindowTests).Assembly.Location & """ " & String.Join(" ", args)) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True}
+        Using p = Process.Start(start)
+            Dim output = p.StandardOutput.ReadToEnd()
+            Assert.True(p.WaitForExit(120000))
+            Return output
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ClosingAndQuitKeepTheWindowStateAndViewStyleAndEndTheProgram()
+        Cabinet()
+        ' Mono writes the registry to its files a moment later: the child must find the cabinet there now.
+        Registry.LocalMachine.OpenSubKey("SOFTWARE\VFC").Flush()
+        Child("close", ViewStyles.List)
+        Assert.Equal("0 3", Child("settings"))
+        Child("quit", ViewStyles.Details)
+        Assert.Equal("0 1", Child("settings"))
+    End Sub
+End Class
+
+' The child of ClosingAndQuitKeepTheWindowStateAndViewStyleAndEndTheProgram: it opens the main window, sets the view
+' style, puts the window back to Normal and closes it or quits (the program ends itself); "settings" writes what My.Settings kept.
+Module Child
+    Sub Main(args As String())
+        If args(0) = "settings" Then
+            Console.Write(MySettings.Default.Window_State & " " & MySettings.Default.FileView_ViewType)
+            Return
+        End If
+        Dim window = MainWindow()
+        Run(Sub()
+                Field(window, "FileView1").ViewStyle = CInt(args(1))
+                window.WindowState = FormWindowState.Normal
+                If args(0) = "quit" Then window.mnu_Quit.PerformClick() Else window.Close()
+            End Sub)
+    End Sub
+End Module

@@ -1,0 +1,69 @@
+Imports System.IO
+
+' Jobs 13, 14 and 15: the wizards of the Edit menu in the evaluation.
+<Collection("UI")>
+Public Class WizardTests
+    ''' <summary>Clicks the wizard's own button with this text (Next, Finish, ...).</summary>
+    Private Sub Press(wizard As Control, text As String)
+        For Each b In wizard.Controls.OfType(Of FlowLayoutPanel)().Single().Controls.OfType(Of Button)()
+            If b.Text.Replace("&", "").StartsWith(text) Then b.PerformClick()
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub CategoryWizardIsDisabledInTheEvaluation()
+        Cabinet()
+        Dim window = MainWindow()
+        Dim label = "", licence = False, nextEnabled = True
+        Run(Sub() window.mnu_LicenseCategory.PerformClick(),
+            New Action(Of Form)(Sub(d)
+                label = Field(d, "Label3").Text
+                licence = Field(d, "SD_License1").Visible
+                nextEnabled = Field(d, "Wizard1").NextButton.Enabled
+                d.Close()
+            End Sub))
+        Assert.Equal("The Category Wizard is Disabled in the Evaluation Version.", label)
+        Assert.True(licence)
+        Assert.False(nextEnabled)
+    End Sub
+
+    <Fact>
+    Public Sub InstallationWizardShowsTheStatusCreatesMissingDrawersAndFinishes()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Directory.Delete(folder & "/400-499 Suppliers", True)
+        Dim paths = "", missing = "", status = "", connect = True, closed = False
+        Run(Sub() window.mnu_Setup_Wizard.PerformClick(),
+            New Action(Of Form)(Sub(d)
+                Press(Field(d, "Wizard1"), "Next")
+                paths = Field(d, "grpbox_Installed").Text
+                missing = Field(d, "lbl_Status_FilingCabinetExists").Text
+                Field(d, "cmdInstall_VFC").PerformClick()
+                status = Field(d, "lbl_Status_FilingCabinetExists").Text
+                connect = Field(d, "cmdConnect").Enabled OrElse Field(d, "cmdVFC_Location").Enabled
+                Press(Field(d, "Wizard1"), "Finish")
+                closed = Not d.Visible
+            End Sub))
+        Assert.Equal("The Database && Network Path settings are Disabled in the Evaluation Version.", paths)
+        Assert.Equal("NOT CREATED", missing)
+        Assert.Equal("CONNECTED", status)
+        Assert.True(Directory.Exists(folder & "/400-499 Suppliers"))
+        Assert.False(connect)
+        Assert.True(closed)
+    End Sub
+
+    <Fact>
+    Public Sub ImportWizardIsDisabledInTheEvaluation()
+        Cabinet()
+        Dim window = MainWindow()
+        Dim label = "", nextEnabled = True
+        Run(Sub() window.mnu_Import.PerformClick(),
+            New Action(Of Form)(Sub(d)
+                label = Field(d, "Label3").Text
+                nextEnabled = Field(d, "Wizard1").NextButton.Enabled
+                d.Close()
+            End Sub))
+        Assert.Equal("The Import Wizard is disabled in the evaluation version", label)
+        Assert.False(nextEnabled)
+    End Sub
+End Class
