@@ -91,16 +91,17 @@ Public Class FinderTests
     Public Sub DeletingAFoundFolderRemovesThatFolderAndRow()
         Dim folder = Cabinet()
         Dim window = MainWindow()
+        Dim results As ListBox = Field(window, "List_Results")
         Run(Sub()
-                window.tbx_Search.Text = "tax"
-                Seen.Add("SI=" & Field(window, "Selected_Index") & " id=" & Field(window, "FileFile_ID")(Field(window, "Selected_Index")))
+                window.tbx_Search.Text = "contract"
+                results.SelectedItem = "403 - Cleaning: contract"
                 window.btn_delete_folder.PerformClick()
             End Sub, "Yes")
-        Assert.False(Directory.Exists(folder & "/100-199 Accounts/102 - Tax Returns"), folder & String.Join("|", Seen))
-        Assert.True(Directory.Exists(folder & "/100-199 Accounts/101 - Bank Statements"))
-        Dim results As ListBox = Field(window, "List_Results")
+        Assert.False(Directory.Exists(folder & "/400-499 Suppliers/403 - Cleaning"))
+        Assert.True(Directory.Exists(folder & "/100-199 Accounts/102 - Tax Returns"))
+        Run(Sub() window.tbx_Search.Text = "")
         Assert.Equal(11, results.Items.Count)
-        Assert.DoesNotContain("102 - Tax Returns: tax, returns", results.Items.Cast(Of String)())
+        Assert.DoesNotContain("403 - Cleaning: contract", results.Items.Cast(Of String)())
     End Sub
 
     <Fact>
