@@ -111,7 +111,7 @@ Public Class SD_License
         Registry.LocalMachine.OpenSubKey("SOFTWARE", True)
         'Sub Key 0
         SubKey = VFCKey.CreateSubKey("VFC")
-        SubKey.SetValue("Licensed to:", License_Text.Text)
+        SubKey.SetValue("Licensed To:", License_Text.Text)
         'SubKey 1
         SubKey1 = VFCKey.CreateSubKey("VFC")
         SubKey1.SetValue("License Number:", a & b & c & d & e)
@@ -746,7 +746,7 @@ Public Class SD_License
             Dim LT = SubKey.GetValue("Licensed Type:")
             Label4.Text = LT
             'Display Licensed to:
-            License_Text.Text = SubKey.GetValue("Licensed to:")
+            License_Text.Text = SubKey.GetValue("Licensed To:")
             License1.Text = Strings.Left(LN, 5)
             License2.Text = Mid(LN, 6, 5)
             License3.Text = Mid(LN, 11, 5)
