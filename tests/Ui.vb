@@ -51,6 +51,19 @@ Public Module Ui
         UiThread.SetApartmentState(ApartmentState.STA)
         UiThread.Start()
         ready.WaitOne()
+        ' Before the test domain unloads, the UI thread ends by itself: disposing (not closing, which
+        ' would end the process) the windows and leaving its loop, so no abort hits it mid-paint.
+        AddHandler AppDomain.CurrentDomain.DomainUnload,
+            Sub()
+                Invoker.BeginInvoke(New MethodInvoker(Sub()
+                                                          Clock.Stop()
+                                                          For Each f In Application.OpenForms.Cast(Of Form).ToList()
+                                                              f.Dispose()
+                                                          Next
+                                                          Application.ExitThread()
+                                                      End Sub))
+                UiThread.Join(10000)
+            End Sub
     End Sub
 
     Private Sub Clock_Tick(sender As Object, e As EventArgs) Handles Clock.Tick
