@@ -5,6 +5,8 @@ Imports System.Windows.Forms
 
 Module Wizard
     Sub Main()
+        ' Mono writes a program's registry changes to its files a few seconds later.
+        Threading.Thread.Sleep(5000)
         Dim scanner As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Photo Acquisition\Scanner")
         MessageBox.Show("Scans will be saved in " & scanner.GetValue("RootDirectory") & " as " & scanner.GetValue("FilenameTemplate"), "Scanner and Camera Wizard")
     End Sub
