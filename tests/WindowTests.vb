@@ -26,18 +26,19 @@ Public Class WindowTests
     End Sub
 
     <Fact>
-    Public Sub TrayIconNamesTheEditionAndAnswersItsClick()
+    Public Sub TrayIconNamesTheEditionAndRestoresTheMinimisedWindow()
         Cabinet()
         Dim window = MainWindow()
         Dim icon = window.ShellNotifyIcon1
         Assert.EndsWith("TRIAL VERSION", icon.BalloonText)
-        ' Xvfb has no window manager, so the window cannot be minimised here: the click is seen stopping the
-        ' balloon's animation on its way to the restore.
         Run(Sub()
-                icon.Animate = True
+                window.WindowState = FormWindowState.Minimized
+                Pump(1000)
+                Assert.Equal(FormWindowState.Minimized, window.WindowState)
                 icon.GetType().GetMethod("tray_Click", Flags).Invoke(icon, {Nothing, EventArgs.Empty})
+                Pump(1000)
             End Sub)
-        Assert.False(icon.Animate)
+        Assert.Equal(FormWindowState.Normal, window.WindowState)
     End Sub
 
     <Fact>
