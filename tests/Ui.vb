@@ -104,7 +104,7 @@ Public Module Ui
         End While
     End Sub
 
-    ''' <summary>A fresh machine: no HKLM\SOFTWARE\VFC key, default settings, an empty home.</summary>
+    ''' <summary>A fresh machine: no HKLM\SOFTWARE\VFC key and default settings.</summary>
     Public Sub FreshMachine()
         Registry.LocalMachine.CreateSubKey("SOFTWARE").DeleteSubKeyTree("VFC", False)
         Run(Sub() Virtual_Filing_Cabinet.My.MySettings.Default.Reset())
@@ -150,7 +150,7 @@ Public Module Ui
         Return window
     End Function
 
-    ''' <summary>Reads a private field or property of the main window.</summary>
+    ''' <summary>Reads a private field or property of a form.</summary>
     Public Function Field(target As Object, name As String) As Object
         Dim flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public
         Dim f = target.GetType().GetField(name, flags)
