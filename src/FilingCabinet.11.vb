@@ -124,10 +124,10 @@ Partial Public Class FilingCabinet
 
         MsgResult = MsgBox("This will DELETE the selected folder from your filing cabinet & DELETE ALL DOCUMENTS on your network in this folder!!!" & Chr(13) & Chr(13) & "  DELETE:- " & List_Results.SelectedItem & " ?" & Chr(13), MsgBoxStyle.YesNo, "Are you SURE YOU WANT TO DELETE these files?")
 
-        ' FileFullCategory, FileIndex, FileName and FileFile_ID are parallel arrays; Selected_Index
-        ' (set by RetrieveDB) is the chosen row, which differs from its place in List_Results once a
-        ' search filters the list. For example, index 12, name "Invoices" and category "Tax" give
-        ' R_VFC_Location\Tax\12 - Invoices.
+        ' FileFullCategory, FileIndex, FileName and FileFile_ID are parallel arrays; the chosen row is
+        ' the one of the index shown, whether it was clicked in the list or chosen in the tree. For
+        ' example, index 12, name "Invoices" and category "Tax" give R_VFC_Location\Tax\12 - Invoices.
+        Selected_Index = Array.IndexOf(FileIndex, lbl_Index.Text)
         FolderPath = R_VFC_Location & "\" & FileFullCategory(Selected_Index) & "\" & FileIndex(Selected_Index) & " - " & FileName(Selected_Index)
 
         If MsgResult = MsgBoxResult.Yes Then
@@ -331,10 +331,11 @@ Partial Public Class FilingCabinet
     End Sub
 
     Private Sub mnu_Quit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Quit.Click
-        ' The tray icon is disposed first. Closing runs FormClosing, which saves the window state
-        ' and view style and ends the program.
+        ' The tray icon and the search box are disposed first because End stops the process at once,
+        ' without raising the form's closing events (the search box left to the finalizer holds up the end).
         ShellNotifyIcon1.Dispose()
-        Close()
+        tbx_Search.Dispose()
+        End
     End Sub
 
     Private Sub Print_Tabs_NPR_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Print_Tabs_NPR.Click
@@ -400,7 +401,7 @@ Partial Public Class FilingCabinet
                 ' before the user types anything.
                 tbx_Index.Text = lbl_Index.Text
                 tbx_Name.Text = lbl_Name.Text
-                cbx_Category.Text = lbl_Category.Text
+                cbx_Category.Text = lbl_IndexRange.Text & " " & lbl_Category.Text
                 tbx_Keywords.Text = lbl_Keywords.Text
 
                 tool_fileview.Enabled = False

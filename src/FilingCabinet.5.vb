@@ -154,10 +154,12 @@ Partial Public Class FilingCabinet
 
     ''' <summary>
     ''' The window state is not saved while minimized, so the next start never opens minimized. End
-    ''' stops the whole program at the end of this handler.
+    ''' stops the whole program at the end of this handler; the tray icon and the search box are
+    ''' disposed before it, as the finalizer would hold up the end over the search box.
     ''' </summary>
     Private Sub FilingCabinet_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ShellNotifyIcon1.Dispose()
+        tbx_Search.Dispose()
         ShellNotifyIcon1.Visible = False
 
         'SAVE SETTINGS
@@ -185,7 +187,7 @@ Partial Public Class FilingCabinet
         Splash_Form.Refresh()
 
         VersionCheck()
-        FileView1.ViewStyle = My.Settings.FileView_ViewType
+        FileView1.ViewStyle = Val(My.Settings.FileView_ViewType)
 
         ' VersionCheck runs a second time only if the connection string is still empty.
         If NetworkDBConnectionString = Nothing Then VersionCheck()

@@ -42,7 +42,7 @@ Partial Public Class FilingCabinet
         My.Application.SplashScreen.Visible = True
         SplashImage.Refresh()
 
-        FileView1.ViewStyle = My.Settings.FileView_ViewType
+        FileView1.ViewStyle = Val(My.Settings.FileView_ViewType)
 
         'Make the search components visible
         lbl_IndexRange.Visible = True

@@ -92,21 +92,20 @@ Partial Public Class FilingCabinet
 
                         'move the folder if there is one
                         If cbx_Category.SelectedIndex <> -1 Then
-                            ' The old category is read from the cached arrays by list position,
-                            ' not by ItemCount.
-                            If FileFullCategory(Selected_Index) <> cbx_Category.Text Then
+                            ' The old category is read from the cached arrays at ItemCount.
+                            If FileFullCategory(ItemCount) <> cbx_Category.Text Then
                                 ' Both paths use the new index and name, because any rename above
                                 ' has already been applied to the folder. For example, category
                                 ' "Tax" becomes R_VFC_Location & "\Tax\12 - Accounts".
-                                Dim DirectoryLocation As Object = R_VFC_Location & "\" & FileFullCategory(Selected_Index) & "\" & tbx_Index.Text & " - " & tbx_Name.Text
+                                Dim DirectoryLocation As Object = R_VFC_Location & "\" & FileFullCategory(ItemCount) & "\" & tbx_Index.Text & " - " & tbx_Name.Text
                                 Dim NewFolder As Object = R_VFC_Location & "\" & cbx_Category.Text & "\" & tbx_Index.Text & " - " & tbx_Name.Text
                                 If Microsoft.VisualBasic.Dir(CStr(DirectoryLocation), FileAttribute.Directory) <> "" Then
                                     Try
                                         My.Computer.FileSystem.MoveDirectory(CStr(DirectoryLocation), CStr(NewFolder))
                                         .CommandText = "UPDATE Filing_Cabinet SET Category = ? WHERE File_ID = ?"
                                         .Parameters.Clear()
-                                        ' The database stores the Categories entry at the combo's
-                                        ' position, while the folder path and FileGroup use the
+                                        ' The database and FileGroup store the Categories entry at
+                                        ' the combo's position, while the folder path uses the
                                         ' combo's display text. The two lists must stay in the
                                         ' same order.
                                         .Parameters.AddWithValue("?", Categories(cbx_Category.SelectedIndex))
@@ -114,7 +113,7 @@ Partial Public Class FilingCabinet
                                         .ExecuteNonQuery()
 
                                         lbl_Category.Text = Categories(cbx_Category.SelectedIndex)
-                                        FileGroup(ItemCount) = cbx_Category.Text
+                                        FileGroup(ItemCount) = Categories(cbx_Category.SelectedIndex)
                                     Catch ex As Exception
                                         MsgBox(ex.Message, MsgBoxStyle.Critical, "Unable to rename the directory at this time...")
                                         Exit Sub
@@ -127,8 +126,11 @@ Partial Public Class FilingCabinet
                                     .Parameters.AddWithValue("?", File_ID.Text)
                                     .ExecuteNonQuery()
                                     lbl_Category.Text = Categories(cbx_Category.SelectedIndex)
-                                    FileGroup(ItemCount) = cbx_Category.Text
+                                    FileGroup(ItemCount) = Categories(cbx_Category.SelectedIndex)
                                 End If
+                                FileMinIndex(ItemCount) = CategoriesMin(cbx_Category.SelectedIndex)
+                                FileMaxIndex(ItemCount) = CategoriesMax(cbx_Category.SelectedIndex)
+                                FileFullCategory(ItemCount) = cbx_Category.Text
                             End If
                         End If
 
@@ -145,7 +147,7 @@ Partial Public Class FilingCabinet
                         End If
 
                         'Update the mark status if there is a change
-                        If Chbx_Marked.Checked <> FileMarked(Selected_Index) Then
+                        If Chbx_Marked.Checked <> FileMarked(ItemCount) Then
                             .CommandText = "UPDATE Filing_Cabinet SET Marked = ? WHERE File_ID = ?"
                             .Parameters.Clear()
                             .Parameters.AddWithValue("?", CStr(Chbx_Marked.CheckState))
@@ -169,7 +171,7 @@ Partial Public Class FilingCabinet
                         End If
 
                         'update EFolder if there is a change
-                        If Chbx_NetworkFolder.Checked <> FileEFolder(Selected_Index) Then
+                        If Chbx_NetworkFolder.Checked <> FileEFolder(ItemCount) Then
                             ' The category folder is created first if it is missing, then the
                             ' record's folder inside it. Both get the System attribute.
                             If Chbx_NetworkFolder.CheckState = CheckState.Checked Then

@@ -105,6 +105,72 @@ Public Class FinderTests
     End Sub
 
     <Fact>
+    Public Sub DeleteActsOnTheFolderChosenInTheTreeAfterAResultWasClicked()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Dim results As ListBox = Field(window, "List_Results"), tree = Field(window, "FolderView1")
+        Run(Sub()
+                results.SelectedItem = "103 - Invoices Paid: invoices"
+                tree.SelectNode(tree.RootFolder & "\200-299 Customers\202 - Bright Homes", Nothing, False)
+                window.btn_delete_folder.PerformClick()
+            End Sub, "Yes")
+        Assert.False(Directory.Exists(folder & "/200-299 Customers/202 - Bright Homes"))
+        Assert.True(Directory.Exists(folder & "/100-199 Accounts/103 - Invoices Paid"))
+        Assert.Contains("103 - Invoices Paid: invoices", results.Items.Cast(Of String)())
+    End Sub
+
+    <Fact>
+    Public Sub EditingOnlyTheKeywordsKeepsTheFolderInItsDrawer()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Dim results As ListBox = Field(window, "List_Results")
+        Run(Sub()
+                results.SelectedItem = "403 - Cleaning: contract"
+                window.btn_Edit.PerformClick()
+                window.btn_Save.PerformClick()
+                results.SelectedItem = "201 - Acme Ltd: orders, contract"
+                GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(window.lbl_Keywords, {EventArgs.Empty})
+                window.tbx_Keywords.Text = "orders"
+                window.btn_Save.PerformClick()
+            End Sub)
+        Assert.True(Directory.Exists(folder & "/200-299 Customers/201 - Acme Ltd"))
+        Assert.Contains("201 - Acme Ltd: orders", results.Items.Cast(Of String)())
+    End Sub
+
+    <Fact>
+    Public Sub AFolderMovedToAnotherDrawerOpensFromThere()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Run(Sub()
+                window.tbx_Search.Text = "tax"
+                window.btn_Edit.PerformClick()
+                window.cbx_Category.SelectedItem = "200-299 Customers"
+                window.btn_Save.PerformClick()
+            End Sub)
+        Assert.True(Directory.Exists(folder & "/200-299 Customers/102 - Tax Returns"))
+        Assert.DoesNotContain(Seen, Function(s) s.Contains("network problem"))
+        Assert.Equal("200-299", window.lbl_IndexRange.Text)
+        Assert.Equal("Customers", window.lbl_Category.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AFolderRenamedTwiceWhileASearchIsShownIsRenamedOnDisk()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Run(Sub()
+                window.tbx_Search.Text = "contract"
+                Field(window, "List_Results").SelectedItem = "403 - Cleaning: contract"
+                For Each name In {"Cleaning Co", "Cleaning Co Ltd"}
+                    window.btn_Edit.PerformClick()
+                    window.tbx_Name.Text = name
+                    window.btn_Save.PerformClick()
+                Next
+            End Sub)
+        Assert.True(Directory.Exists(folder & "/400-499 Suppliers/403 - Cleaning Co Ltd"))
+        Assert.False(Directory.Exists(folder & "/400-499 Suppliers/403 - Cleaning Co"))
+    End Sub
+
+    <Fact>
     Public Sub RefreshClearsTheSearchAndReloadsTheList()
         Cabinet()
         Dim window = MainWindow()

@@ -134,12 +134,7 @@ Public Module Ui
     Public Function MainWindow(ParamArray answers As Object()) As FilingCabinet
         Dim window As FilingCabinet = Nothing
         Run(Sub()
-                ' The program's own main window is the default instance; the last test's one goes. Mono would
-                ' later finalize its search box after the window is disposed, and fail the run there.
-                For Each old In Application.OpenForms.OfType(Of FilingCabinet)().ToList()
-                    GC.SuppressFinalize(old.tbx_Search)
-                    GC.SuppressFinalize(old.tbx_Search.TextBox)
-                Next
+                ' The program's own main window is the default instance; the last test's one goes.
                 Virtual_Filing_Cabinet.My.MyProject.Forms.FilingCabinet = Nothing
                 window = Virtual_Filing_Cabinet.My.MyProject.Forms.FilingCabinet
                 ' Under Mono, a form that hides and shows itself in Load hangs unless its handle exists first.

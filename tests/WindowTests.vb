@@ -76,19 +76,19 @@ Public Class WindowTests
     End Function
 
     <Fact>
-    Public Sub ClosingAndQuitKeepTheWindowStateAndViewStyleAndEndTheProgram()
+    Public Sub ClosingKeepsTheWindowStateAndViewStyleAndTheStartAfterAQuitOpens()
         Cabinet()
         ' Mono writes the registry to its files a moment later: the child must find the cabinet there now.
         Registry.LocalMachine.OpenSubKey("SOFTWARE\VFC").Flush()
+        ' Quit ends without FormClosing, after the start saved the settings; the next start opens and closes.
+        Child("quit")
         Child("close", ViewStyles.List)
         Assert.Equal("0 3", Child("settings"))
-        Child("quit", ViewStyles.Details)
-        Assert.Equal("0 1", Child("settings"))
     End Sub
 End Class
 
-' The child of ClosingAndQuitKeepTheWindowStateAndViewStyleAndEndTheProgram: it opens the main window, sets the view
-' style, puts the window back to Normal and closes it or quits (the program ends itself); "settings" writes what My.Settings kept.
+' The child of ClosingKeepsTheWindowStateAndViewStyleAndTheStartAfterAQuitOpens: it opens the main window and quits, or sets
+' the view style, puts the window back to Normal and closes it (the program ends itself); "settings" writes what My.Settings kept.
 Module Child
     Sub Main(args As String())
         If args(0) = "settings" Then
@@ -97,9 +97,10 @@ Module Child
         End If
         Dim window = MainWindow()
         Run(Sub()
+                If args(0) = "quit" Then window.mnu_Quit.PerformClick()
                 Field(window, "FileView1").ViewStyle = CInt(args(1))
                 window.WindowState = FormWindowState.Normal
-                If args(0) = "quit" Then window.mnu_Quit.PerformClick() Else window.Close()
+                window.Close()
             End Sub)
     End Sub
 End Module

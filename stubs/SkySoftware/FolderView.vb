@@ -143,7 +143,9 @@ Namespace SkySoftware.FolderViewControl
             End Get
         End Property
 
+        ' The tree follows the disk: a folder made or renamed since it was filled is found after a refill.
         Public Sub SelectNode(ByVal path As String, ByVal pidl As Object, ByVal expand As Boolean)
+            If Not All(Nodes).Any(Function(n) n.Path = Norm(path)) AndAlso Directory.Exists(path) Then RefreshView()
             For Each n As FolderNode In All(Nodes)
                 If n.Path = Norm(path) Then
                     If MyBase.SelectedNode IsNot n Then MyBase.SelectedNode = n
