@@ -1011,6 +1011,7 @@ Partial Class FilingCabinet
         Me.MenuItem10.Index = 7
         Me.MenuItem10.MenuItems.AddRange(New System.Windows.Forms.MenuItem() {Me.MenuItem12, Me.MenuItem13, Me.MenuItem16, Me.MenuItem14})
         Me.MenuItem10.Text = "Print"
+        Me.MenuItem10.Visible = False
         '
         'MenuItem12
         '

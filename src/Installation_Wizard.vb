@@ -129,9 +129,7 @@ Public Class Installation_Wizard
                     objCmdDrawerRead.CommandText = "SELECT * FROM Filing_Cabinet_Drawers"
                     Dim VFC_People_Folders = objCmdDrawerRead.ExecuteReader
 
-                    ' Each row overwrites the same status controls, so the display shows the
-                    ' result for the last drawer read. FullCategory is taken as a path relative to
-                    ' R_VFC_Location.
+                    ' FullCategory is taken as a path relative to R_VFC_Location.
                     Do While VFC_People_Folders.Read
                         VFC_People_Folder_Count = VFC_People_Folder_Count + 1
                         Dim FilingCabinetPeopleFolders As String
@@ -148,6 +146,7 @@ Public Class Installation_Wizard
                             lbl_Status_FilingCabinetExists.Text = "NOT CREATED"
                             Step3_Picture.Image = My.Resources.Cross
                             cmdInstall_VFC.BackColor = Color.LightSeaGreen
+                            Exit Do
                         Else
                             cmdInstall_VFC.Enabled = True
                             cmdInstall_VFC.BackColor = Color.Transparent

@@ -21,8 +21,8 @@ Public Class Schools
     ''' the first start does for the evaluation cabinet.
     ''' </summary>
     Private Sub Create_Cabinet(ByVal Database_File As String)
-        Dim R_VFC_Location As String = Strings.Left(My.Application.Info.DirectoryPath, 3) + "The Virtual Filing Cabinet"
         Dim Local_1x As RegistryKey = Registry.LocalMachine.OpenSubKey("SOFTWARE", True).CreateSubKey("VFC")
+        Dim R_VFC_Location As String = Local_1x.GetValue("VFC Location:", Strings.Left(My.Application.Info.DirectoryPath, 3) + "The Virtual Filing Cabinet")
         Local_1x.SetValue("Database Location:", Database_File)
         Local_1x.SetValue("VFC Location:", R_VFC_Location)
         If Dir(R_VFC_Location, FileAttribute.Directory) = "" Then

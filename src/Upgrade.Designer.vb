@@ -40,7 +40,6 @@ Partial Class Upgrade
         '
         Me.SD_License1.Location = New System.Drawing.Point(12, 42)
         Me.SD_License1.Name = "SD_License1"
-        Me.SD_License1.Size = New System.Drawing.Size(350, 202)
         Me.SD_License1.TabIndex = 1
         '
         'btn_Continue

@@ -23,4 +23,19 @@ Public Class LicenceTests
         Dim key = Registry.LocalMachine.OpenSubKey("SOFTWARE\VFC")
         Assert.DoesNotContain(key.GetValueNames(), Function(n) n.StartsWith("Licens"))
     End Sub
+
+    <Fact>
+    Public Sub UpgradeShowsTheWholeLicenceEntry()
+        Cabinet()
+        Dim cut As New List(Of String)
+        MainWindow(CType(Sub(d As Form)
+                             Dim upgrade = DirectCast(d, Upgrade)
+                             For Each c As Control In {upgrade.SD_License1.Button1, upgrade.SD_License1.LinkLabel1, upgrade.SD_License1, upgrade.btn_Continue}
+                                 If Not c.Parent.ClientRectangle.Contains(c.Bounds) Then cut.Add(c.Name & c.Bounds.ToString())
+                             Next
+                             If upgrade.btn_Continue.Bounds.IntersectsWith(upgrade.SD_License1.Bounds) Then cut.Add("btn_Continue")
+                             d.Close()
+                         End Sub, Action(Of Form)))
+        Assert.Empty(cut)
+    End Sub
 End Class

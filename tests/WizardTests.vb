@@ -1,4 +1,6 @@
 Imports System.IO
+Imports Microsoft.Win32
+Imports Virtual_Filing_Cabinet
 
 ' Jobs 13, 14 and 15: the wizards of the Edit menu in the evaluation.
 <Collection("UI")>
@@ -27,11 +29,13 @@ Public Class WizardTests
         Assert.False(nextEnabled)
     End Sub
 
-    <Fact>
-    Public Sub InstallationWizardShowsTheStatusCreatesMissingDrawersAndFinishes()
+    <Theory>
+    <InlineData("300-399 Staff")>
+    <InlineData("400-499 Suppliers")>
+    Public Sub InstallationWizardShowsTheStatusCreatesMissingDrawersAndFinishes(drawer As String)
         Dim folder = Cabinet()
         Dim window = MainWindow()
-        Directory.Delete(folder & "/400-499 Suppliers", True)
+        Directory.Delete(folder & "/" & drawer, True)
         Dim paths = "", missing = "", status = "", connect = True, closed = False
         Run(Sub() window.mnu_Setup_Wizard.PerformClick(),
             New Action(Of Form)(Sub(d)
@@ -47,7 +51,7 @@ Public Class WizardTests
         Assert.Equal("The Database && Network Path settings are Disabled in the Evaluation Version.", paths)
         Assert.Equal("NOT CREATED", missing)
         Assert.Equal("CONNECTED", status)
-        Assert.True(Directory.Exists(folder & "/400-499 Suppliers"))
+        Assert.True(Directory.Exists(folder & "/" & drawer))
         Assert.False(connect)
         Assert.True(closed)
     End Sub
@@ -65,5 +69,19 @@ Public Class WizardTests
             End Sub))
         Assert.Equal("The Import Wizard is disabled in the evaluation version", label)
         Assert.False(nextEnabled)
+    End Sub
+
+    ' Import FileFinder (a licensed page, reached here by its button's own handler) keeps the stored cabinet folder.
+    <Fact>
+    Public Sub ImportFileFinderKeepsTheCabinetFolder()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Run(Sub() window.mnu_Import.PerformClick(),
+            New Action(Of Form)(Sub(d)
+                d.GetType().GetMethod("btn_FileFinder_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, {Nothing, Nothing})
+                d.Close()
+            End Sub), New Action(Of Form)(Sub(d) DirectCast(d, Schools).btn_Sample.PerformClick()))
+        Assert.Equal("Victorian Schools Import Options", Seen(1))
+        Assert.Equal(Path.GetDirectoryName(folder) & "\Cabinet", Registry.LocalMachine.OpenSubKey("SOFTWARE\VFC").GetValue("VFC Location:"))
     End Sub
 End Class
