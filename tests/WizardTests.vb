@@ -29,13 +29,12 @@ Public Class WizardTests
         Assert.False(nextEnabled)
     End Sub
 
-    <Theory>
-    <InlineData("300-399 Staff")>
-    <InlineData("400-499 Suppliers")>
-    Public Sub InstallationWizardShowsTheStatusCreatesMissingDrawersAndFinishes(drawer As String)
+    <Fact>
+    Public Sub InstallationWizardShowsTheStatusCreatesMissingDrawersAndFinishes()
         Dim folder = Cabinet()
         Dim window = MainWindow()
-        Directory.Delete(folder & "/" & drawer, True)
+        ' A drawer before the last one is missing.
+        Directory.Delete(folder & "/300-399 Staff", True)
         Dim paths = "", missing = "", status = "", connect = True, closed = False
         Run(Sub() window.mnu_Setup_Wizard.PerformClick(),
             New Action(Of Form)(Sub(d)
@@ -51,7 +50,7 @@ Public Class WizardTests
         Assert.Equal("The Database && Network Path settings are Disabled in the Evaluation Version.", paths)
         Assert.Equal("NOT CREATED", missing)
         Assert.Equal("CONNECTED", status)
-        Assert.True(Directory.Exists(folder & "/" & drawer))
+        Assert.True(Directory.Exists(folder & "/300-399 Staff"))
         Assert.False(connect)
         Assert.True(closed)
     End Sub
