@@ -2,7 +2,7 @@ Imports System.IO
 Imports SkySoftware.FileViewControl
 
 ' Jobs 5 and 10: browsing the cabinet in the folder tree, file pane and folder combo, and working
-' with documents in the file pane.
+' with documents in the file pane; and the tray icon's balloon (job 19).
 <Collection("UI")>
 Public Class ShellTests
     <Fact>
@@ -46,7 +46,7 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub DocumentsAreCopiedPastedDeletedAndFoldersMadeInAFileFolder()
+    Public Sub DocumentsAreCopiedPastedDeletedRenamedAndFoldersMadeInAFileFolder()
         Dim folder = Cabinet() & "/100-199 Accounts/101 - Bank Statements"
         File.WriteAllText(folder & "/Letter.doc", "x")
         Dim window = MainWindow()
@@ -74,6 +74,13 @@ Public Class ShellTests
             End Sub)
         Assert.True(Directory.Exists(folder & "/New Folder"))
         Assert.True(Directory.Exists(folder & "/" & DateTime.Now.Year))
+        ' Renamed in place in the large-icon view of a first start; a name already used there is refused.
+        Run(Sub()
+                Rename(pane, "Letter.doc", "Agenda.doc")
+                Rename(pane, "Agenda.doc", "Text Documents.txt")
+            End Sub)
+        Assert.True(File.Exists(folder & "/Agenda.doc") AndAlso File.Exists(folder & "/Text Documents.txt"))
+        Assert.StartsWith("Shell command: rename: ", Seen.Single())
     End Sub
 
     <Fact>
@@ -101,6 +108,58 @@ Public Class ShellTests
         Assert.False(menu.FindItem("delete").Enabled)
         Assert.False(menu.FindItem("cut").Enabled)
         Assert.False(menu.FindItem("rename").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub ClickingASelectedDrawerOrFileFolderKeepsItsNameAndTheProgramRunning()
+        Dim folder = Cabinet() & "/100-199 Accounts"
+        Dim window = MainWindow()
+        Dim tree = Field(window, "FolderView1"), pane As FileView = Field(window, "FileView1"), menu As ShellMenu = Nothing
+        AddHandler pane.PopupContextMenu, Sub(s, e) menu = e.ShellMenu
+        Run(Sub()
+                Click(pane, "100-199 Accounts", MouseButtons.Right)
+                menu.Close()
+                Click(pane, "100-199 Accounts")
+                tree.SelectNode(tree.RootFolder & "\100-199 Accounts", Nothing, False)
+                Choose(pane, "101 - Bank Statements")
+                Click(pane, "101 - Bank Statements")
+            End Sub)
+        Assert.True(Directory.Exists(folder & "/101 - Bank Statements"))
+    End Sub
+
+    <Fact>
+    Public Sub TheTrayBalloonNamesTheEditionAtStartAndItsClickReachesTheProgram()
+        Cabinet()
+        Dim window = MainWindow(), clicked As Boolean, balloon As Form = Nothing
+        AddHandler window.ShellNotifyIcon1.BalloonUserClick, Sub() clicked = True
+        Run(Sub()
+                balloon = Application.OpenForms.Cast(Of Form).Last(Function(f) f.GetType().Name = "BalloonWindow")
+                GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(balloon, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
+            End Sub)
+        Assert.EndsWith("TRIAL VERSION", balloon.Text)
+        Assert.True(clicked)
+    End Sub
+
+    Private Const Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
+
+    ' Clicks the item as a mouse does on Mono's item area: the pointer is on it, and the release is
+    ' queued while the press is handled.
+    Private Sub Click(pane As FileView, name As String, Optional button As MouseButtons = MouseButtons.Left)
+        Dim area As Control = GetType(ListView).GetField("item_control", Flags).GetValue(pane)
+        Dim spot = pane.Items.Cast(Of ListViewItem).First(Function(i) i.Text = name).Bounds.Location + New Drawing.Size(5, 5)
+        Cursor.Position = area.PointToScreen(spot)
+        Dim e As New MouseEventArgs(button, 1, spot.X, spot.Y, 0)
+        area.BeginInvoke(New MethodInvoker(Sub() GetType(Control).GetMethod("OnMouseUp", Flags).Invoke(area, {e})))
+        GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(area, {e})
+        Pump()
+    End Sub
+
+    ' Renames as a user does: a click on the selected item, the name typed, then Enter.
+    Private Sub Rename(pane As FileView, name As String, typed As String)
+        Choose(pane, name)
+        Click(pane, name)
+        SendKeys.SendWait(typed & "{ENTER}")
+        Pump()
     End Sub
 
     ' Clicks the item of that name in the file pane, as the only one selected.

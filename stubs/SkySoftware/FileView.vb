@@ -274,25 +274,38 @@ Namespace SkySoftware.FileViewControl
             RaiseEvent AfterSelectionChange(Me, New FileViewEventArgs With {.Item = CType(e.Item, FileViewItem)})
         End Sub
 
-        Protected Overrides Sub OnBeforeLabelEdit(ByVal e As LabelEditEventArgs)
+        Private Function EditAllowed() As Boolean
             Dim a As New ItemLabelEditEventArgs
             RaiseEvent BeforeLabelEdit(Me, a)
-            e.CancelEdit = a.CancelEdit
+            Return Not a.CancelEdit
+        End Function
+
+        Protected Overrides Sub OnBeforeLabelEdit(ByVal e As LabelEditEventArgs)
+            e.CancelEdit = Not EditAllowed()
         End Sub
 
-        ' Renames on disk, then refills.
+        ' Mono starts a rename on a press over a selected item, and fails when it is refused there:
+        ' so the program is asked first, and a refused rename is not started (until the release).
+        Protected Overrides Sub OnMouseDown(ByVal e As MouseEventArgs)
+            Dim hit As ListViewItem = GetItemAt(e.X, e.Y)
+            LabelEdit = hit Is Nothing OrElse Not hit.Selected OrElse EditAllowed()
+            MyBase.OnMouseDown(e)
+        End Sub
+
+        ' Renames on disk, then refills. The large-icon view's edit box is multi-line: its line
+        ' breaks are no part of the name.
         Protected Overrides Sub OnAfterLabelEdit(ByVal e As LabelEditEventArgs)
             If e.Label Is Nothing Then Return
-            Dim it As FileViewItem = CType(Items(e.Item), FileViewItem)
-            If e.Label = it.Text Then Return
-            Dim p As String = Join(folder, e.Label)
-            If it.IsFolder() Then Directory.Move(it.Path, p) Else File.Move(it.Path, p)
+            Dim it As FileViewItem = CType(Items(e.Item), FileViewItem), name As String = e.Label.Replace(vbCr, "").Replace(vbLf, "")
             e.CancelEdit = True
+            If name = it.Text Then Return
+            Run("rename", {it.Path, Join(folder, name)}, folder)
             BeginInvoke(New MethodInvoker(AddressOf Changed))
         End Sub
 
         ' The shell menu: PopupContextMenu may disable its items before it shows.
         Protected Overrides Sub OnMouseUp(ByVal e As MouseEventArgs)
+            LabelEdit = True
             MyBase.OnMouseUp(e)
             If e.Button <> MouseButtons.Right Then Return
             Dim m As New ShellMenu, hit As ListViewItem = GetItemAt(e.X, e.Y)

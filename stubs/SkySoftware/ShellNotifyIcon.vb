@@ -7,10 +7,9 @@ Namespace SkySoftware.ShellObjects
         Inherits Component
         Implements ISupportInitialize
         Private WithEvents tray As New NotifyIcon With {.Icon = SystemIcons.Application}
-        Private balloon As Boolean
+        Private balloon, early, up As Boolean, text As String = ""
 
         Public Property Host As Form
-        Public Property BalloonText As String = ""
         Public Property BalloonTitle As String = ""
         Public Property BalloonTimeout As Integer
         Public Property Animate As Boolean
@@ -42,22 +41,41 @@ Namespace SkySoftware.ShellObjects
             End Set
         End Property
 
-        ' The balloon shows when this is turned on.
+        ' A balloon on show takes the new text.
+        Public Property BalloonText As String
+            Get
+                Return text
+            End Get
+            Set(ByVal value As String)
+                text = value
+                If up Then ShowBalloon()
+            End Set
+        End Property
+
+        ' The balloon shows when this is turned on while the icon is visible.
         Public Property BalloonStyle As Boolean
             Get
                 Return balloon
             End Get
             Set(ByVal value As Boolean)
                 balloon = value
-                If value AndAlso tray.Visible Then tray.ShowBalloonTip(BalloonTimeout, BalloonTitle, BalloonText, ToolTipIcon.Info)
+                early = early OrElse value AndAlso Not tray.Visible
+                If value AndAlso tray.Visible Then ShowBalloon()
             End Set
         End Property
+
+        Private Sub ShowBalloon()
+            tray.ShowBalloonTip(BalloonTimeout, BalloonTitle, text, ToolTipIcon.Info)
+            up = True
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             tray.Visible = True
+            ' A balloon switched on before (as the designer does) shows with the icon.
+            If early Then ShowBalloon()
         End Sub
 
         Private Sub tray_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tray.Click
@@ -66,6 +84,10 @@ Namespace SkySoftware.ShellObjects
 
         Private Sub tray_BalloonTipClicked(ByVal sender As Object, ByVal e As EventArgs) Handles tray.BalloonTipClicked
             RaiseEvent BalloonUserClick(Me, e)
+        End Sub
+
+        Private Sub tray_BalloonTipClosed(ByVal sender As Object, ByVal e As EventArgs) Handles tray.BalloonTipClosed
+            up = False
         End Sub
 
         Protected Overrides Sub Dispose(ByVal disposing As Boolean)

@@ -1,5 +1,5 @@
 ' Stands in for the SkySoftware shell controls: the shell commands that FileView and FolderView
-' run: cut, copy, paste and delete on disk; open goes to the desktop; print, properties and search name the item.
+' run: cut, copy, paste, delete and rename on disk; open goes to the desktop; print, properties and search name the item.
 
 Friend Module ShellWork
     ' Indexed by the number of either ShellCommands enumeration.
@@ -20,7 +20,7 @@ Friend Module ShellWork
         Return folder & "\" & LeafName(item)
     End Function
 
-    ' Runs a verb on the items; paste puts the clipboard's items into folder.
+    ' Runs a verb on the items; paste puts the clipboard's items into folder; rename moves the first to the second.
     ' Errors are reported to the user, as the shell does.
     Friend Sub Run(ByVal verb As String, ByVal paths() As String, ByVal folder As String)
         Try
@@ -52,6 +52,8 @@ Friend Module ShellWork
                 Next
                 If cutting Then Clipboard.Clear()
                 cutting = False
+            Case "rename"
+                If Directory.Exists(paths(0)) Then Directory.Move(paths(0), paths(1)) Else File.Move(paths(0), paths(1))
             Case "open"
                 Process.Start(paths(0))
             Case "delete"
