@@ -331,10 +331,9 @@ Partial Public Class FilingCabinet
     End Sub
 
     Private Sub mnu_Quit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_Quit.Click
-        ' The tray icon and the search box are disposed first because End stops the process at once,
-        ' without raising the form's closing events (the search box left to the finalizer holds up the end).
+        ' The tray icon is disposed first because End stops the process at once, without raising
+        ' the form's closing events.
         ShellNotifyIcon1.Dispose()
-        tbx_Search.Dispose()
         End
     End Sub
 

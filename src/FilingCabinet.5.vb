@@ -154,12 +154,10 @@ Partial Public Class FilingCabinet
 
     ''' <summary>
     ''' The window state is not saved while minimized, so the next start never opens minimized. End
-    ''' stops the whole program at the end of this handler; the tray icon and the search box are
-    ''' disposed before it, as the finalizer would hold up the end over the search box.
+    ''' stops the whole program at the end of this handler.
     ''' </summary>
     Private Sub FilingCabinet_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ShellNotifyIcon1.Dispose()
-        tbx_Search.Dispose()
         ShellNotifyIcon1.Visible = False
 
         'SAVE SETTINGS

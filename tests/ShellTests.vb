@@ -128,17 +128,28 @@ Public Class ShellTests
     End Sub
 
     <Fact>
-    Public Sub TheTrayBalloonNamesTheEditionAtStartAndItsClickReachesTheProgram()
+    Public Sub TheTrayBalloonShowsOnceTheWindowIsUpNamesTheEditionAndItsClickReachesTheProgram()
         Cabinet()
-        Dim window = MainWindow(), clicked As Boolean, balloon As Form = Nothing
+        Dim before As List(Of Form) = Nothing, duringStart As List(Of Form) = Nothing, clicked As Boolean, balloon As Form = Nothing
+        Run(Sub() before = Balloons())
+        ' None shows while the start's Upgrade dialog is open.
+        Dim window = MainWindow(CType(Sub(d As Form)
+                                          duringStart = Balloons().Except(before).ToList()
+                                          d.Close()
+                                      End Sub, Action(Of Form)))
         AddHandler window.ShellNotifyIcon1.BalloonUserClick, Sub() clicked = True
         Run(Sub()
-                balloon = Application.OpenForms.Cast(Of Form).Last(Function(f) f.GetType().Name = "BalloonWindow")
+                balloon = Balloons().Except(before).Single()
                 GetType(Control).GetMethod("OnMouseDown", Flags).Invoke(balloon, {New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)})
             End Sub)
+        Assert.Empty(duringStart)
         Assert.EndsWith("TRIAL VERSION", balloon.Text)
         Assert.True(clicked)
     End Sub
+
+    Private Function Balloons() As List(Of Form)
+        Return Application.OpenForms.Cast(Of Form).Where(Function(f) f.GetType().Name = "BalloonWindow").ToList()
+    End Function
 
     Private Const Flags = Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic
 

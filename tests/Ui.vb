@@ -130,15 +130,16 @@ Public Module Ui
         End Get
     End Property
 
-    ''' <summary>Opens the main window as the program's start does; the Upgrade dialog of the evaluation is closed.</summary>
+    ''' <summary>Opens the main window through the program's start (MyApplication makes the main form, the
+    ''' framework then shows it); the Upgrade dialog of the evaluation is closed.</summary>
     Public Function MainWindow(ParamArray answers As Object()) As FilingCabinet
         Dim window As FilingCabinet = Nothing
         Run(Sub()
                 ' The program's own main window is the default instance; the last test's one goes.
                 Virtual_Filing_Cabinet.My.MyProject.Forms.FilingCabinet = Nothing
-                window = Virtual_Filing_Cabinet.My.MyProject.Forms.FilingCabinet
-                ' Under Mono, a form that hides and shows itself in Load hangs unless its handle exists first.
-                Dim handle = window.Handle
+                Dim start = Virtual_Filing_Cabinet.My.MyProject.Application
+                start.GetType().GetMethod("OnCreateMainForm", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(start, Nothing)
+                window = Field(start, "MainForm")
                 window.Show()
                 Pump()
             End Sub, answers)

@@ -42,6 +42,14 @@ Public Class WindowTests
     End Sub
 
     <Fact>
+    Public Sub TheStartLeavesTheWindowsLoadAndOpensItMaximised()
+        Cabinet()
+        Dim window = MainWindow()
+        ' Under Mono a maximised window's WindowState reads Normal; its size shows the state.
+        Assert.True(window.Width >= Screen.PrimaryScreen.WorkingArea.Width AndAlso window.Height >= Screen.PrimaryScreen.WorkingArea.Height, window.Size.ToString())
+    End Sub
+
+    <Fact>
     Public Sub ScanPointsTheScannerWizardAtTheFolderOnShowAndStartsIt()
         Cabinet()
         ' As the Scanner and Camera Wizard leaves its key after a first scan.

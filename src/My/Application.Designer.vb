@@ -16,6 +16,9 @@ Namespace My
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
             Me.MainForm = Global.Virtual_Filing_Cabinet.FilingCabinet
+            ' Under Mono, a form that hides and shows itself in its Load (as the main form does) never
+            ' leaves Load when the framework shows it before its handle exists: the handle is made first.
+            Dim handle = Me.MainForm.Handle
         End Sub
     End Class
 End Namespace

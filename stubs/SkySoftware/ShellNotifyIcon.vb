@@ -74,8 +74,9 @@ Namespace SkySoftware.ShellObjects
 
         Public Sub EndInit() Implements ISupportInitialize.EndInit
             tray.Visible = True
-            ' A balloon switched on before (as the designer does) shows with the icon.
-            If early Then ShowBalloon()
+            ' A balloon switched on before (as the designer does) shows once the host window is up: one
+            ' that Mono's timer closes while a start-up message box is open stays drawn and dead.
+            If early Then AddHandler Host.Shown, Sub() ShowBalloon()
         End Sub
 
         Private Sub tray_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tray.Click
