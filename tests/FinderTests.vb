@@ -61,7 +61,7 @@ Public Class FinderTests
         Run(Sub() window.btn_New.PerformClick(), unnamed)
         Assert.Contains(Seen, Function(s) s.Contains("No name entered"))
         Assert.False(Directory.Exists(folder & "/100-199 Accounts/105 - "))
-        Process.Start("sqlite3", """" & Path.GetDirectoryName(folder) & "/VFC.dll"" ""UPDATE Filing_Cabinet SET File_ID = 20 WHERE File_ID = 12""").WaitForExit()
+        Sql(folder, "UPDATE Filing_Cabinet SET File_ID = 20 WHERE File_ID = 12")
         Run(Sub() window.btn_Refresh.PerformClick())
         Run(Sub() window.btn_New.PerformClick())
         Assert.Contains(Seen, Function(s) s.EndsWith("TRIAL Version is limited to 20 Folders - You have already created 20 Folders, Upgrade Now to continue..."))

@@ -124,6 +124,11 @@ Public Module Ui
         Return folder & "/Cabinet"
     End Function
 
+    ''' <summary>Runs SQL with the sqlite3 program on the database of a cabinet made by Cabinet().</summary>
+    Public Sub Sql(cabinet As String, statement As String)
+        Process.Start("sqlite3", """" & Path.GetDirectoryName(cabinet) & "/VFC.dll"" """ & statement & """").WaitForExit()
+    End Sub
+
     Public ReadOnly Property AppDir As String
         Get
             Return Path.GetDirectoryName(GetType(FilingCabinet).Assembly.Location)
