@@ -104,13 +104,13 @@ Partial Public Class FilingCabinet
                 Exit Sub
             End If
 
-            For i = 0 To List_Results.Items.Count Step 1
-                If FileIndex(i) = lbl_Index.Text Then
+            For i = 0 To List_Results.Items.Count - 1 Step 1
+                If Split(List_Results.Items(i), " - ")(0) = lbl_Index.Text Then
                     List_Results.SelectedIndex = i
                 End If
             Next
 
-            If i > List_Results.Items.Count Then
+            If List_Results.SelectedIndex = -1 Then
                 CurrentIndex = Me.lbl_Index.Text
                 Me.tbx_Search.Text = ""
 
@@ -165,6 +165,7 @@ Partial Public Class FilingCabinet
                 thisCommand.Connection.Close()
             Catch ex As System.Data.OleDb.OleDbException
                 MsgBox(ex.Message)
+                thisCommand.Connection.Close()
                 Exit Sub
             End Try
         Else
@@ -466,6 +467,7 @@ Partial Public Class FilingCabinet
                     End With
                 Catch ex As System.Data.OleDb.OleDbException
                     MsgBox(ex.Message)
+                    thisCommand.Connection.Close()
                     Exit Sub
                 End Try
 

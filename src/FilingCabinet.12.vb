@@ -45,7 +45,7 @@ Partial Public Class FilingCabinet
             System.Diagnostics.Process.Start(System.Environment.GetEnvironmentVariable("WINDIR") & "\system32\wiaacmgr.exe")
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Information)
         End Try
     End Sub
 End Class

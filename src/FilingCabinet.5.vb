@@ -164,8 +164,8 @@ Partial Public Class FilingCabinet
         My.Settings.FileView_ViewType = FileView1.ViewStyle
         If WindowState <> FormWindowState.Minimized Then
             My.Settings.Window_State = Me.WindowState
-            My.Settings.Save()
         End If
+        My.Settings.Save()
         End
 
     End Sub
@@ -274,8 +274,8 @@ Partial Public Class FilingCabinet
                 DBReader = .ExecuteReader()
             End With
 
-            ' ReDim(1000) gives indices 0 to 1000, so at most 1001 rows fit. Another row would
-            ' throw an index error.
+            ' ReDim(1000) gives indices 0 to 1000; the loop grows them all together when a row
+            ' needs more, keeping one slot past the last row for the loops that run to FileCount.
             ReDim FileIndex(1000)
             ReDim FileName(1000)
             ReDim FileKeyWords(1000)
@@ -297,6 +297,9 @@ Partial Public Class FilingCabinet
                 .Items.Clear()
                 .BeginUpdate()
                 While DBReader.Read()
+                    If Counter + 1 > UBound(FileIndex) Then ReDim Preserve FileIndex(Counter + 1), FileName(Counter + 1), FileKeyWords(Counter + 1), FileGroup(Counter + 1), FileFullText(Counter + 1), _
+                        FileColour(Counter + 1), FileFullCategory(Counter + 1), FileMinIndex(Counter + 1), FileMaxIndex(Counter + 1), FileEFolder(Counter + 1), _
+                        FileFile_ID(Counter + 1), FileDisabled(Counter + 1), FileMarked(Counter + 1), FileIconIndex(Counter + 1)
                     ' RetrieveDB finds a file by comparing against this exact text format.
                     List_Results.Items.Add(DBReader("Index").ToString & " - " & DBReader("FullText").ToString)
                     FileName(Counter) = DBReader("Name").ToString
@@ -320,8 +323,8 @@ Partial Public Class FilingCabinet
             End With
         Catch ex As OleDbException
             MsgBox(ex.Message)
-            ' Leaving here skips the code that closes the splash and shows the form.
-            Exit Sub
+            ' As with the drawers, the program closes: the form cannot be shown without the files.
+            End
         End Try
 
         If Counter = 1 Then List_Results.SetSelected(0, True)

@@ -83,8 +83,9 @@ Partial Public Class FilingCabinet
                     DBReader = .ExecuteReader
                 End With
 
-                ' ReDim without Preserve discards the previous results. Rows are written at k, so
-                ' slots 0 to 1000 allow at most 1001 rows.
+                ' ReDim without Preserve discards the previous results. Rows are written at k; the
+                ' loop grows all the arrays together when a row needs more than slots 0 to 1000,
+                ' keeping one slot past the last row for the loops that run to FileCount.
                 ReDim FileIndex(1000)
                 ReDim FileName(1000)
                 ReDim FileKeyWords(1000)
@@ -106,6 +107,9 @@ Partial Public Class FilingCabinet
                     .BeginUpdate()
                     'Loading of Data
                     Do While DBReader.Read
+                        If k + 1 > UBound(FileIndex) Then ReDim Preserve FileIndex(k + 1), FileName(k + 1), FileKeyWords(k + 1), FileGroup(k + 1), FileFullText(k + 1), _
+                            FileColour(k + 1), FileFullCategory(k + 1), FileMinIndex(k + 1), FileMaxIndex(k + 1), FileEFolder(k + 1), _
+                            FileFile_ID(k + 1), FileDisabled(k + 1), FileMarked(k + 1), FileIconIndex(k + 1)
                         .Items.Add(DBReader.Item("Index").ToString & " - " & DBReader.Item("FullText").ToString)
                         FileName(k) = DBReader.Item("Name").ToString
                         FileIndex(k) = DBReader.Item("Index").ToString
@@ -130,7 +134,8 @@ Partial Public Class FilingCabinet
                 End With
             Catch ex As OleDb.OleDbException
                 MsgBox(ex.Message)
-                Exit Sub
+                ' Handed on to the outer handler, which marks the database failure.
+                Throw
             End Try
             ' A single match is selected at once. SetSelected raises SelectedIndexChanged, which
             ' loads that folder's details.
@@ -171,6 +176,8 @@ Partial Public Class FilingCabinet
                 Loop
             Catch ex As OleDb.OleDbException
                 MsgBox(ex.Message)
+                DBReader.Close()
+                DBCommand.Connection.Close()
                 Exit Sub
             End Try
             DBReader.Close()
@@ -252,10 +259,10 @@ Partial Public Class FilingCabinet
                 MsgBox("You must select a file before you can edit it.", MsgBoxStyle.Information)
                 Exit Sub
             End If
-            For FileNo = 0 To List_Results.Items.Count
-                If FileIndex(FileNo) = lbl_Index.Text Then List_Results.SelectedIndex = FileNo
+            For FileNo = 0 To List_Results.Items.Count - 1
+                If Split(List_Results.Items(FileNo), " - ")(0) = lbl_Index.Text Then List_Results.SelectedIndex = FileNo
             Next
-            If FileNo > List_Results.Items.Count Then
+            If List_Results.SelectedIndex = -1 Then
                 ' The index is kept before the search box is cleared, so the second scan still has
                 ' the value to match.
                 SelectedIndexText = lbl_Index.Text
@@ -353,6 +360,9 @@ Partial Public Class FilingCabinet
                 .BeginUpdate()
                 'Loading of Data
                 Do While RefreshReader.Read
+                    If k + 1 > UBound(FileIndex) Then ReDim Preserve FileIndex(k + 1), FileName(k + 1), FileKeyWords(k + 1), FileGroup(k + 1), FileFullText(k + 1), _
+                        FileColour(k + 1), FileFullCategory(k + 1), FileMinIndex(k + 1), FileMaxIndex(k + 1), FileEFolder(k + 1), _
+                        FileFile_ID(k + 1), FileDisabled(k + 1), FileMarked(k + 1), FileIconIndex(k + 1)
                     .Items.Add(RefreshReader.Item("Index").ToString & " - " & RefreshReader.Item("FullText").ToString)
                     FileName(k) = RefreshReader.Item("Name").ToString
                     FileIndex(k) = RefreshReader.Item("Index").ToString
@@ -373,6 +383,7 @@ Partial Public Class FilingCabinet
             End With
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            RefreshCommand.Connection.Close()
             Exit Sub
         End Try
         ' As on load, a single result is selected straight away.

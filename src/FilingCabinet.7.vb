@@ -106,10 +106,9 @@ Partial Public Class FilingCabinet
 
                         If i > 0 Then
                             For x = 0 To (List_Results.Items.Count - 1) Step 1
-                                ' Like treats characters such as *, ?, # and [ in the display name
-                                ' as pattern characters, and the first list entry that starts with
-                                ' the name is selected.
-                                If List_Results.Items.Item(x) Like FolderView1.SelectedNode.DisplayName & "*" Then
+                                ' The first list entry that starts with the display name, taken
+                                ' as plain text, is selected.
+                                If InStr(List_Results.Items.Item(x), FolderView1.SelectedNode.DisplayName) = 1 Then
                                     ' BypassListSelect is true only while SelectedIndex is changed
                                     ' here, marking the change as made by code rather than by the
                                     ' user.
@@ -316,9 +315,9 @@ Partial Public Class FilingCabinet
         End Try
     End Sub
     Private Sub btn_Search_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Search.Click
-        ' The version is compared as text: systems whose version string sorts after 6.0.6000 get
-        ' the search command, and others get the properties dialog.
-        If My.Computer.Info.OSVersion > "6.0.6000" Then 'Check if using Vista
+        ' The version is compared part by part: systems after 6.0.6000 get the search command,
+        ' and others get the properties dialog.
+        If New Version(My.Computer.Info.OSVersion) > New Version("6.0.6000") Then 'Check if using Vista
             FolderView1.SelectedNode.ExecuteShellCommand(SkySoftware.FolderViewControl.ShellCommands.ShellCmd_SearchJacket)
         Else
             FolderView1.SelectedNode.ExecuteShellCommand(SkySoftware.FolderViewControl.ShellCommands.ShellCmd_Properties)

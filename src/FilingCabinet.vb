@@ -110,8 +110,8 @@ Partial Public Class FilingCabinet
     Dim BolChanged As Boolean = False
     Dim BypassFolderSelect As Boolean = False
     ''' <summary>
-    ''' FileCount starts at 0. The File arrays hold at most 1001 entries, so any index reaching 1001
-    ''' throws IndexOutOfRangeException rather than growing the arrays.
+    ''' FileCount starts at 0. The loading loops grow the File arrays together as rows come, so they
+    ''' always hold at least FileCount + 1 entries.
     ''' </summary>
     Dim FileCount As Integer
     Dim CategoryCount As Integer

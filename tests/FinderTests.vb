@@ -181,4 +181,43 @@ Public Class FinderTests
         Assert.Equal("", window.tbx_Search.Text)
         Assert.Equal(12, Field(window, "List_Results").Items.Count)
     End Sub
+
+    <Fact>
+    Public Sub MoreThanAThousandFoldersLoadAtTheStartOnRefreshAndAfterNew()
+        Dim folder = Cabinet()
+        Sql(folder, "INSERT INTO Filing_Cabinet (File_Index, Name, Category, Keywords) WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i < 1100) SELECT 1000 + i, 'Folder ' || i, 'Accounts', '' FROM n")
+        Dim window = MainWindow()
+        Dim results As ListBox = Field(window, "List_Results")
+        Assert.Equal(1112, results.Items.Count)
+        Run(Sub() window.btn_Refresh.PerformClick())
+        Assert.Equal(1112, results.Items.Count)
+        ' New stops at the evaluation's folder cap, then reloads the cabinet.
+        Run(Sub() window.btn_New.PerformClick())
+        Assert.Equal(1112, results.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub EditAndDeleteActOnTheFolderChosenInTheTreeWhileASearchListsOthers()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Dim tree = Field(window, "FolderView1")
+        Directory.CreateDirectory(folder & "/100-199 Accounts/102 - Taken")
+        Run(Sub()
+                window.tbx_Search.Text = "contract"
+                tree.SelectNode(tree.RootFolder & "\100-199 Accounts\102 - Tax Returns", Nothing, False)
+                window.btn_Edit.PerformClick()
+                Assert.Equal("Tax Returns", window.tbx_Name.Text)
+                ' A name taken on disk is refused, and the cursor comes back.
+                window.tbx_Name.Text = "Taken"
+                window.btn_Save.PerformClick()
+                Assert.Contains(Seen, Function(m) m.StartsWith("Unable to rename the directory at this time..."))
+                Assert.Equal(Cursors.Default, window.Cursor)
+                window.btn_Cancel.PerformClick()
+                window.tbx_Search.Text = "contract"
+                tree.SelectNode(tree.RootFolder & "\100-199 Accounts\102 - Tax Returns", Nothing, False)
+                window.btn_delete_folder.PerformClick()
+            End Sub, "OK", "Yes")
+        Assert.False(Directory.Exists(folder & "/100-199 Accounts/102 - Tax Returns"))
+        Assert.True(Directory.Exists(folder & "/400-499 Suppliers/403 - Cleaning"))
+    End Sub
 End Class

@@ -75,4 +75,18 @@ Public Class StartTests
         Assert.Equal("The Virtual Filing Cabinet", title)
         Assert.Contains("1.0.0", version)
     End Sub
+
+    <Fact>
+    Public Sub AFileListThatCannotBeReadIsReportedAndTheProgramCloses()
+        Dim folder = Cabinet()
+        Registry.LocalMachine.OpenSubKey("SOFTWARE\VFC").Flush()
+        ' New reloads the cabinet: the error, then the Installation Wizard, then the end.
+        Dim output = WindowTests.Child("broken", folder)
+        Assert.StartsWith("Create New File | ", output)
+        Assert.EndsWith("no such table: SearchText | Installation Wizard", output)
+        ' The next start: the error, then the end.
+        output = WindowTests.Child("broken")
+        Assert.StartsWith("Upgrade The Virtual Filing Cabinet | ", output)
+        Assert.EndsWith("no such table: SearchText", output)
+    End Sub
 End Class

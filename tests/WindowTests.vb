@@ -73,7 +73,7 @@ Public Class WindowTests
     End Sub
 
     ''' <summary>Runs this test program as a child with the same environment and returns what it wrote.</summary>
-    Private Function Child(ParamArray args As String()) As String
+    Friend Shared Function Child(ParamArray args As String()) As String
         Dim start As New ProcessStartInfo("mono", """" & GetType(WindowTests).Assembly.Location & """ " & String.Join(" ", args)) With {
             .UseShellExecute = False, .RedirectStandardOutput = True}
         Using p = Process.Start(start)
@@ -96,11 +96,23 @@ Public Class WindowTests
 End Class
 
 ' The child of ClosingKeepsTheWindowStateAndViewStyleAndTheStartAfterAQuitOpens: it opens the main window and quits, or sets
-' the view style, puts the window back to Normal and closes it (the program ends itself); "settings" writes what My.Settings kept.
+' the view style, puts the window back to Normal and closes it (the program ends itself); "settings" writes what My.Settings kept;
+' "broken" serves StartTests.AFileListThatCannotBeReadIsReportedAndTheProgramCloses.
 Module Child
     Sub Main(args As String())
         If args(0) = "settings" Then
             Console.Write(MySettings.Default.Window_State & " " & MySettings.Default.FileView_ViewType)
+            Return
+        End If
+        If args(0) = "broken" Then
+            ' What the program said is written when it ends; "went on" first if the start or New returned.
+            AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() Console.Write(String.Join(" | ", Seen))
+            Dim opened = MainWindow()
+            If args.Length > 1 Then
+                Sql(args(1), "DROP VIEW SearchText")
+                Run(Sub() opened.btn_New.PerformClick())
+            End If
+            Console.Write("went on | ")
             Return
         End If
         Dim window = MainWindow()
