@@ -61,6 +61,7 @@ Partial Public Class FilingCabinet
                                 .Parameters.AddWithValue("?", File_ID.Text)
                                 .ExecuteNonQuery()
                                 lbl_Index.Text = tbx_Index.Text
+                                FileIndex(ItemCount) = tbx_Index.Text
                             End If
                         End If
                         If lbl_Name.Text <> tbx_Name.Text Then

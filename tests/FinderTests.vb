@@ -220,4 +220,19 @@ Public Class FinderTests
         Assert.False(Directory.Exists(folder & "/100-199 Accounts/102 - Tax Returns"))
         Assert.True(Directory.Exists(folder & "/400-499 Suppliers/403 - Cleaning"))
     End Sub
+
+    <Fact>
+    Public Sub ANewIndexForAFolderGoneFromDiskIsListed()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Run(Sub() window.tbx_Search.Text = "tax")
+        Directory.Delete(folder & "/100-199 Accounts/102 - Tax Returns", True)
+        Run(Sub()
+                window.btn_Edit.PerformClick()
+                window.tbx_Index.Text = "109"
+                window.btn_Save.PerformClick()
+            End Sub)
+        Dim results As ListBox = Field(window, "List_Results")
+        Assert.Equal({"109 - Tax Returns: tax, returns"}, results.Items.Cast(Of String)())
+    End Sub
 End Class
