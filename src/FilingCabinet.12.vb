@@ -45,7 +45,7 @@ Partial Public Class FilingCabinet
             System.Diagnostics.Process.Start(System.Environment.GetEnvironmentVariable("WINDIR") & "\system32\wiaacmgr.exe")
 
         Catch ex As Exception
-            MsgBox(ex.Message, MsgBoxStyle.Information)
+            MsgBox(ex.Message, MsgBoxStyle.Information, "Unable to start the scanner at this time...")
         End Try
     End Sub
 End Class
