@@ -435,7 +435,8 @@ Public Class Categories
         If bol_Loaded = True Then
             If bol_HasChanged = True Then
                 icoSource = ""
-                ' Manilla has no icon file here and falls to Case Else, leaving icoSource empty.
+                ' Manilla has no icon file here and falls to Case Else, leaving icoSource empty,
+                ' so no FolderIcon.ico is copied for it.
                 Select Case cbx_FolderColor.SelectedItem
                     Case "Purple"
                         icoSource = My.Application.Info.DirectoryPath & "\Resources\SD_Purple.ico"
@@ -462,7 +463,7 @@ Public Class Categories
                     Case Else
                 End Select
                 ' Any failure not caught by the inner handlers, including one in the colour-only
-                ' branch, ends here without a message.
+                ' branch, ends here with its message.
                 Try
 
                     ' Folder names take the form "min-max category". For example, location D:\VFC
@@ -501,9 +502,11 @@ Public Class Categories
                                         Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                                 End If
                                 ' The icon is copied on every save, since the colour may have
-                                ' changed.
-                                FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
-                                SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                                ' changed. Manilla has none, so its folder keeps the plain icon.
+                                If icoSource <> "" Then
+                                    FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
+                                    SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                                End If
 
                                 DoesExist = Nothing
                                 DoesExist = Dir(DoesNewExist & "\Desktop.ini", vbHidden)
@@ -554,13 +557,20 @@ Public Class Categories
                                     .Parameters.AddWithValue("@MaxIndex", tbx_MaxIndex.Text)
                                     .Parameters.AddWithValue("@Category", If(Category, ""))
                                     .ExecuteNonQuery()
-                                    ' The Category rename runs last because the MinIndex and
-                                    ' MaxIndex updates above still find the row by its old name.
+                                    .CommandText = "UPDATE Categories SET FolderColor = ? WHERE Category = ?"
+                                    .Parameters.Clear()
+                                    .Parameters.AddWithValue("@FolderColor", If(CStr(cbx_FolderColor.SelectedItem), ""))
+                                    .Parameters.AddWithValue("@Category", If(Category, ""))
+                                    .ExecuteNonQuery()
+                                    ' The Category rename runs last because the MinIndex, MaxIndex
+                                    ' and FolderColor updates above still find the row by its old
+                                    ' name.
                                     .CommandText = "UPDATE Categories SET Category = ? WHERE Category = ?"
                                     .Parameters.Clear()
                                     .Parameters.AddWithValue("@NewCategory", tbx_Category.Text)
                                     .Parameters.AddWithValue("@Category", If(Category, ""))
                                     .ExecuteNonQuery()
+                                    .Connection.Close()
 
                                 End With
                                 ' Stored values are refreshed only after the database updates
@@ -570,8 +580,11 @@ Public Class Categories
                                 SD_Category = tbx_Category.Text
                                 SD_FolderColor = cbx_FolderColor.SelectedItem
                             Catch ex As Exception
-                                ' The boxes are reset from the stored values, which have not been
-                                ' updated on this path.
+                                ' A folder already renamed gets its old name back, so it still
+                                ' matches the stored values, which the boxes are reset from; the
+                                ' attribute call after this branch then finds it.
+                                If Dir(CurrentDBSwitch, vbDirectory) = "" Then My.Computer.FileSystem.RenameDirectory(DoesNewExist, MinValue & "-" & MaxValue & " " & Category)
+                                DoesNewExist = CurrentDBSwitch
                                 MsgBox(ex.Message & vbCr & "Unable to rename this folder at the moment, try again later, when other people are not using documents within this category.", MsgBoxStyle.OkOnly)
                                 tbx_MinIndex.Text = SD_MinValue
                                 tbx_MaxIndex.Text = SD_MaxValue
@@ -598,8 +611,10 @@ Public Class Categories
                                         Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                                 End If
 
-                                FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
-                                SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                                If icoSource <> "" Then
+                                    FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
+                                    SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                                End If
 
                                 DoesExist = Nothing
                                 DoesExist = Dir(DoesNewExist & "\Desktop.ini", vbHidden)
@@ -640,8 +655,9 @@ Public Class Categories
                                     .Parameters.AddWithValue("@MaxIndex", tbx_MaxIndex.Text)
                                     .Parameters.AddWithValue("@Category", If(Category, ""))
                                     .ExecuteNonQuery()
-                                    ' As above, the name changes last so the earlier updates still
-                                    ' match the old category.
+                                    ' As above, the name changes after the index updates so they
+                                    ' still match the old category; the colour, set after it, finds
+                                    ' the row by the new name.
                                     .CommandText = "UPDATE Categories SET Category = ? WHERE Category = ?"
                                     .Parameters.Clear()
                                     .Parameters.AddWithValue("@NewCategory", tbx_Category.Text)
@@ -650,8 +666,9 @@ Public Class Categories
                                     .CommandText = "UPDATE Categories SET FolderColor = ? WHERE Category = ?"
                                     .Parameters.Clear()
                                     .Parameters.AddWithValue("@FolderColor", If(CStr(cbx_FolderColor.SelectedItem), ""))
-                                    .Parameters.AddWithValue("@Category", If(Category, ""))
+                                    .Parameters.AddWithValue("@Category", tbx_Category.Text)
                                     .ExecuteNonQuery()
+                                    .Connection.Close()
 
 
                                 End With
@@ -681,8 +698,10 @@ Public Class Categories
                                 Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                         End If
 
-                        FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
-                        SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                        If icoSource <> "" Then
+                            FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
+                            SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                        End If
 
                         DoesExist = Nothing
                         DoesExist = Dir(DoesNewExist & "\Desktop.ini", vbHidden)
@@ -716,6 +735,7 @@ Public Class Categories
                             .Parameters.AddWithValue("@FolderColor", If(CStr(cbx_FolderColor.SelectedItem), ""))
                             .Parameters.AddWithValue("@Category", If(Category, ""))
                             .ExecuteNonQuery()
+                            .Connection.Close()
                         End With
                         SD_FolderColor = cbx_FolderColor.SelectedItem
                     End If
@@ -724,7 +744,7 @@ Public Class Categories
                     SetAttr(DoesNewExist, vbSystem)
 
                 Catch ex As Exception
-
+                    MsgBox(ex.Message)
                 End Try
             End If
         End If

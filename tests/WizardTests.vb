@@ -83,4 +83,47 @@ Public Class WizardTests
         Assert.Equal("Victorian Schools Import Options", Seen(1))
         Assert.Equal(Path.GetDirectoryName(folder) & "\Cabinet", Registry.LocalMachine.OpenSubKey("SOFTWARE\VFC").GetValue("VFC Location:"))
     End Sub
+
+    ''' <summary>The Category Wizard's drawer list (a licensed page), its control made on a form of its own.</summary>
+    Private Function DrawerList() As Cat_Control
+        Dim list As New Cat_Control, host As New Form
+        host.Controls.Add(list)
+        host.Show()
+        Return list
+    End Function
+
+    ' A Manilla drawer renamed and a drawer turned Manilla are saved, as the list read again shows.
+    <Fact>
+    Public Sub CategoryWizardSavesManillaDrawers()
+        Dim folder = Cabinet()
+        Sql(folder, "UPDATE Categories SET FolderColor = 'Manilla' WHERE Category = 'Staff'")
+        Dim name = "", colour = ""
+        Run(Sub()
+                Dim list = DrawerList()
+                Dim staff = Field(list, "Categories3")
+                Field(staff, "tbx_Category").Text = "Staff Room"
+                staff.SaveNow()
+                Field(Field(list, "Categories1"), "cbx_FolderColor").SelectedItem = "Manilla"
+                list.Refresh_Cat_Control()
+                name = Field(list, "Categories3").Category
+                colour = Field(list, "Categories1").FolderColor
+                list.FindForm().Close()
+            End Sub)
+        Assert.Equal("Staff Room", name)
+        Assert.Equal("Manilla", colour)
+        Assert.True(Directory.Exists(folder & "/300-399 Staff Room"))
+    End Sub
+
+    ' A colour that cannot be saved (the drawer's folder is gone) is not passed over in silence.
+    <Fact>
+    Public Sub CategoryWizardTellsWhenAColourIsNotSaved()
+        Dim folder = Cabinet()
+        Directory.Delete(folder & "/400-499 Suppliers", True)
+        Run(Sub()
+                Dim list = DrawerList()
+                Field(Field(list, "Categories4"), "cbx_FolderColor").SelectedItem = "Green"
+                list.FindForm().Close()
+            End Sub)
+        Assert.Contains(Seen, Function(s) s.Contains("400-499 Suppliers"))
+    End Sub
 End Class
