@@ -22,7 +22,7 @@ Public Class Print_Wizard
     Dim FileDisabled(1000)
     ''' <summary>
     ''' Each array has 1001 slots, indices 0 to 1000, and row n read from Numerical goes into slot
-    ''' n.
+    ''' n; FileMarked and FileFile_ID grow when Numerical has more rows.
     ''' </summary>
     Dim FileMarked(1000)
     Dim FileIconIndex(1000)
@@ -59,6 +59,8 @@ Public Class Print_Wizard
                         End With
                     Catch SQLEX As OleDbException
                         MsgBox(SQLEX.Message)
+                        cmdFolderData.Connection.Close()
+                        cmdFolderData.Dispose()
                         Exit Sub
                     End Try
                     cmdFolderData.Connection.Close()
@@ -75,6 +77,8 @@ Public Class Print_Wizard
                         End With
                     Catch SQLEX As OleDbException
                         MsgBox(SQLEX.Message)
+                        cmdFolderData.Connection.Close()
+                        cmdFolderData.Dispose()
                         Exit Sub
                     End Try
                     cmdFolderData.Connection.Close()
@@ -107,6 +111,7 @@ Public Class Print_Wizard
                     .Items.Clear()
                     .BeginUpdate()
                     Do Until Not NumericalDataReader.Read
+                        If int_records > UBound(FileMarked) Then ReDim Preserve FileMarked(int_records), FileFile_ID(int_records)
                         FileMarked(int_records) = NumericalDataReader.Item("Marked")
                         ' A row is shown ticked only when Marked equals "true"; any other value
                         ' adds it unticked.
@@ -125,6 +130,8 @@ Public Class Print_Wizard
                     Loop
                     .EndUpdate()
                 End With
+                NumericalDataReader.Close()
+                .Connection.Close()
             End With
         Catch SQLEX As OleDbException
             MsgBox(SQLEX.Message)
@@ -196,6 +203,7 @@ Public Class Print_Wizard
                     .Items.Clear()
                     .BeginUpdate()
                     Do Until Not NumericalDataReader.Read
+                        If int_records > UBound(FileMarked) Then ReDim Preserve FileMarked(int_records), FileFile_ID(int_records)
                         FileMarked(int_records) = NumericalDataReader.Item("Marked")
                         If FileMarked(int_records) = ("true") Then
                             .Items.Add(NumericalDataReader.Item("Index").ToString & " - " & NumericalDataReader.Item("Name").ToString, True)
@@ -208,6 +216,8 @@ Public Class Print_Wizard
                     Loop
                     .EndUpdate()
                 End With
+                NumericalDataReader.Close()
+                .Connection.Close()
             End With
         Catch SQLEX As OleDbException
             MsgBox(SQLEX.Message)
@@ -254,6 +264,7 @@ Public Class Print_Wizard
                     .Items.Clear()
                     .BeginUpdate()
                     Do Until Not NumericalDataReader.Read
+                        If int_records > UBound(FileMarked) Then ReDim Preserve FileMarked(int_records), FileFile_ID(int_records)
                         FileMarked(int_records) = NumericalDataReader.Item("Marked")
                         If FileMarked(int_records) = ("true") Then
                             .Items.Add(NumericalDataReader.Item("Index").ToString & " - " & NumericalDataReader.Item("Name").ToString, True)
@@ -266,6 +277,8 @@ Public Class Print_Wizard
                     Loop
                     .EndUpdate()
                 End With
+                NumericalDataReader.Close()
+                .Connection.Close()
             End With
         Catch SQLEX As OleDbException
             MsgBox(SQLEX.Message)
@@ -382,6 +395,7 @@ Public Class Print_Wizard
                     .Items.Clear()
                     .BeginUpdate()
                     Do Until Not NumericalDataReader.Read
+                        If int_records > UBound(FileMarked) Then ReDim Preserve FileMarked(int_records), FileFile_ID(int_records)
                         FileMarked(int_records) = NumericalDataReader.Item("Marked")
                         If FileMarked(int_records) = ("true") Then
                             .Items.Add(NumericalDataReader.Item("Index").ToString & " - " & NumericalDataReader.Item("Name").ToString, True)
@@ -394,6 +408,8 @@ Public Class Print_Wizard
                     Loop
                     .EndUpdate()
                 End With
+                NumericalDataReader.Close()
+                .Connection.Close()
             End With
         Catch SQLEX As OleDbException
             MsgBox(SQLEX.Message)

@@ -64,4 +64,47 @@ Public Class PrintTests
         Assert.False(nextEnabled)
         Assert.True(licenceShown)
     End Sub
+
+    ' How many files this process holds open on the cabinet's database.
+    Private Function OpenOnDatabase(cabinet As String) As Integer
+        Dim ls = Process.Start(New ProcessStartInfo("ls", "-l /proc/" & Process.GetCurrentProcess().Id & "/fd") With {.RedirectStandardOutput = True, .UseShellExecute = False})
+        Return ls.StandardOutput.ReadToEnd().Split(CChar(vbLf)).Count(Function(l) l.EndsWith(Path.GetDirectoryName(cabinet) & "/VFC.dll"))
+    End Function
+
+    ' The Print Wizard's list (a licensed page, filled as the wizard loads and again by Clear All, whose
+    ' handler is called here and answered No) leaves the database closed each time.
+    <Fact>
+    Public Sub PrintWizardListLeavesTheDatabaseClosed()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Dim before = 0, loaded = 0, reloaded = 0
+        Run(Sub()
+                GC.Collect()
+                GC.WaitForPendingFinalizers()
+                before = OpenOnDatabase(folder)
+                window.btn_PrintWizard.PerformClick()
+            End Sub, New Action(Of Form)(Sub(d)
+                                             loaded = OpenOnDatabase(folder)
+                                             d.GetType().GetMethod("btn_ClearAll_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(d, {Nothing, Nothing})
+                                             reloaded = OpenOnDatabase(folder)
+                                             d.Close()
+                                         End Sub), "No")
+        Assert.Equal(before, loaded)
+        Assert.Equal(before, reloaded)
+    End Sub
+
+    ' More than 1001 files all reach the list.
+    <Fact>
+    Public Sub PrintWizardListsMoreThan1001Files()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Sql(folder, "INSERT INTO Filing_Cabinet (File_Index, Name, Category) WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i < 1100) SELECT 1000 + i, 'File ' || i, 'Accounts' FROM n")
+        Dim listed = 0
+        Run(Sub() window.btn_PrintWizard.PerformClick(),
+            New Action(Of Form)(Sub(d)
+                                    listed = Field(d, "CheckedListBox1").Items.Count
+                                    d.Close()
+                                End Sub))
+        Assert.Equal(1112, listed)
+    End Sub
 End Class
