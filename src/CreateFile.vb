@@ -9,8 +9,8 @@ Imports SkySoftware.FolderViewControl
 Public Class CreateFile
 
     ''' <summary>
-    ''' Slots 0 to 20 hold at most 21 drawers, so Filing_Cabinet_Drawers must return no more than 21
-    ''' rows.
+    ''' Slots 0 to 20 hold 21 drawers; the four arrays grow together when Filing_Cabinet_Drawers
+    ''' returns more rows.
     ''' </summary>
     Dim Categories(20), CatMin(20), CatMax(20), CatIcon(20) As String
     Dim R_Database_Location, R_License_Number, R_Licensed_To, R_Licensed_Type, R_VFC_Location, NetworkDBConnectionString As String
@@ -80,13 +80,13 @@ Public Class CreateFile
             tbxIndex.SelectionStart = Len(tbxIndex.Text)
         End If
 
-        ' Drawers are matched by string comparison, and both bounds are strict. With CatMin "100"
-        ' and CatMax "199", the index "150" matches, and so does "1500", but "100" and "199" do
-        ' not. Slots never filled hold Nothing, which compares as "". No text is less than "", so
-        ' empty slots never match. If several drawers match, the last one wins.
-        For i As Object = 0 To 20
-            If tbxIndex.Text > CatMin(i) Then
-                If tbxIndex.Text < CatMax(i) Then
+        ' Drawers are matched by the index's number, bounds included. With CatMin "100" and
+        ' CatMax "199", the indexes "100", "150B" and "199" match, but "1500" and "45" do not.
+        ' Slots never filled hold Nothing and an empty index matches no drawer. If several drawers
+        ' match, the last one wins.
+        For i As Object = 0 To UBound(Categories)
+            If tbxIndex.Text <> "" AndAlso CatMin(i) <> "" AndAlso Val(tbxIndex.Text) >= Val(CatMin(i)) Then
+                If Val(tbxIndex.Text) <= Val(CatMax(i)) Then
                     cbxCategory.Text = Categories(i)
                     ' Cleared before the root changes, so only a match recorded by
                     ' FolderView1_NodeAdd under the new root leads to SelectNode.
@@ -318,6 +318,7 @@ Public Class CreateFile
 
                 cbxCategory.Items.Add(oReader.Item("Category").ToString)
 
+                If Drawer > UBound(Categories) Then ReDim Preserve Categories(Drawer), CatMin(Drawer), CatMax(Drawer), CatIcon(Drawer)
                 Categories(Drawer) = (oReader.Item("Category").ToString)
                 CatMin(Drawer) = (oReader.Item("MinIndex").ToString)
                 CatMax(Drawer) = (oReader.Item("MaxIndex").ToString)
@@ -487,10 +488,9 @@ Public Class CreateFile
                             .ExecuteNonQuery()
                         End With
 
-                        ' Unlike cmdSave_Click, there is no existence check here. An existing
-                        ' folder makes MkDir raise, and the catch clears the inputs while the
-                        ' inserted row stays.
-                        MkDir(newpath)
+                        ' As in cmdSave_Click, an existing folder is reused rather than
+                        ' recreated.
+                        If Dir(newpath, vbDirectory) = vbNullString Then MkDir(newpath)
                         SetAttr(newpath, vbSystem)
                     Catch ex As Exception
                         tbxIndex.Text = ""
@@ -644,6 +644,7 @@ Public Class CreateFile
 
                 cbxCategory.Items.Add(oReader.Item("Category").ToString)
 
+                If Drawer > UBound(Categories) Then ReDim Preserve Categories(Drawer), CatMin(Drawer), CatMax(Drawer), CatIcon(Drawer)
                 Categories(Drawer) = (oReader.Item("Category").ToString)
                 CatMin(Drawer) = (oReader.Item("MinIndex").ToString)
                 CatMax(Drawer) = (oReader.Item("MaxIndex").ToString)
@@ -717,10 +718,10 @@ Public Class CreateFile
             tbxIndex.SelectionStart = Len(tbxIndex.Text)
         End If
 
-        ' Drawer is reused here as the slot counter for the same 0 to 20 range.
-        For Drawer = 0 To 20
-            If tbxIndex.Text > CatMin(Drawer) Then
-                If tbxIndex.Text < CatMax(Drawer) Then
+        ' Drawer is reused here as the slot counter over the same slots.
+        For Drawer = 0 To UBound(Categories)
+            If tbxIndex.Text <> "" AndAlso CatMin(Drawer) <> "" AndAlso Val(tbxIndex.Text) >= Val(CatMin(Drawer)) Then
+                If Val(tbxIndex.Text) <= Val(CatMax(Drawer)) Then
                     cbxCategory.Text = Categories(Drawer)
                     FirstNodeHit = ""
                     FolderView1.RootFolder = R_VFC_Location & "\" & CatMin(Drawer) & "-" & CatMax(Drawer) & " " & Categories(Drawer)

@@ -181,4 +181,60 @@ Public Class FinderTests
         Assert.Equal("", window.tbx_Search.Text)
         Assert.Equal(12, Field(window, "List_Results").Items.Count)
     End Sub
+
+    ' The index picks the drawer whose range holds its number, bounds included.
+    <Fact>
+    Public Sub NewFolderIndexPicksTheDrawerByItsNumber()
+        Cabinet()
+        Dim window = MainWindow()
+        Dim longer = "", bound = ""
+        Run(Sub() window.btn_New.PerformClick(),
+            New Action(Of Form)(Sub(d)
+                                    d.Controls.Find("tbxIndex", True)(0).Text = "45"
+                                    longer = d.Controls.Find("cbxCategory", True)(0).Text
+                                    d.Controls.Find("tbxIndex", True)(0).Text = "199"
+                                    bound = d.Controls.Find("cbxCategory", True)(0).Text
+                                    d.Close()
+                                End Sub))
+        Assert.Equal("", longer)
+        Assert.Equal("Accounts", bound)
+    End Sub
+
+    ' Save & Add Another files a folder whose folder is already on disk, as Save does.
+    <Fact>
+    Public Sub SaveAndAddAnotherKeepsAFolderAlreadyOnDisk()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Directory.CreateDirectory(folder & "/100-199 Accounts/104 - Petty Cash")
+        Run(Sub() window.btn_New.PerformClick(),
+            New Action(Of Form)(Sub(d)
+                                    d.Controls.Find("tbxIndex", True)(0).Text = "104"
+                                    d.Controls.Find("tbxName", True)(0).Text = "Petty Cash"
+                                    CType(d.Controls.Find("cmdSaveAnother", True)(0), Button).PerformClick()
+                                    d.Close()
+                                End Sub))
+        Assert.Contains("Save was successfull...: Petty Cash was successfully saved.", Seen)
+    End Sub
+
+    ' More than 21 drawers, when the dialog opens and when Add Category (its dialog closed) reads them again
+    ' with more added meanwhile: a drawer past the 21st is picked by its index.
+    <Fact>
+    Public Sub NewFolderTakesMoreThan21Drawers()
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        Dim drawers = "INSERT INTO Categories (Category, MinIndex, MaxIndex, FolderColor) WITH RECURSIVE n(i) AS (SELECT {0} UNION ALL SELECT i+1 FROM n WHERE i < {1}) SELECT 'Drawer ' || i, i * 100, i * 100 + 99, 'Blue' FROM n"
+        Sql(folder, String.Format(drawers, 5, 24))
+        Dim picked = ""
+        Run(Sub() window.btn_New.PerformClick(),
+            New Action(Of Form)(Sub(d)
+                                    Sql(folder, String.Format(drawers, 25, 30))
+                                    CType(d.Controls.Find("cmd_AddCategory", True)(0), Button).PerformClick()
+                                    d.Controls.Find("tbxIndex", True)(0).Text = "3001"
+                                    picked = d.Controls.Find("cbxCategory", True)(0).Text
+                                    ' The main window reads the drawers again after the dialog; more than 21 there are not this test's.
+                                    Sql(folder, "DELETE FROM Categories WHERE MinIndex >= 500")
+                                    d.Close()
+                                End Sub))
+        Assert.Equal("Drawer 30", picked)
+    End Sub
 End Class
