@@ -274,6 +274,8 @@ Public Class Cat_Control
         Catch ex As OleDbException
             MsgBox(ex.Message)
             Me.ResumeLayout(True)
+            OleObjCommand.Connection.Close()
+            OleObjCommand.Dispose()
             Return
         End Try
 

@@ -29,6 +29,8 @@ Public Class Installation_Wizard
             R_Database_Location = NetworkDB
             'Write new value to registry
             objRegKey.SetValue("Database Location:", NetworkDB)
+            objRegKey.Close()
+            objRegKey4.Close()
             'Resets the DBConnection string to match the new Data soure.
             NetworkDBConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & R_Database_Location & ";"
         End If
@@ -75,6 +77,8 @@ Public Class Installation_Wizard
 
             'Write new value to registry
             objRegKey.SetValue("VFC Location:", NetworkDB)
+            objRegKey.Close()
+            objRegKey4.Close()
         End If
     End Sub
     'Click this button to Verify network filing cabinet
@@ -121,8 +125,8 @@ Public Class Installation_Wizard
             Else
                 'The VFC is Installed, check that each drawer folder exists, then update settings.
                 Dim VFC_People_Folder_Count = 0
+                Dim currentPeopleCommand = New OleDb.OleDbCommand
                 Try
-                    Dim currentPeopleCommand = New OleDb.OleDbCommand
                     Dim objCmdDrawerRead = currentPeopleCommand
                     objCmdDrawerRead.Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
                     objCmdDrawerRead.Connection.Open()
@@ -160,6 +164,7 @@ Public Class Installation_Wizard
                 Catch ex As OleDb.OleDbException
                     Step1_Picture.Image = My.Resources.Cross
                     cmdInstall_VFC.Enabled = False
+                    currentPeopleCommand.Connection.Close()
                     Exit Sub
                 End Try
 
@@ -391,7 +396,7 @@ Public Class Installation_Wizard
         If VirtualFilingCabinet = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
         VirtualFilingCabinet = Nothing
@@ -399,7 +404,7 @@ Public Class Installation_Wizard
         If VirtualFilingCabinet = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Database")
             SetAttr(R_VFC_Location & "\Required Files\Database", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files\Database", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files\Database", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
         Dim Database_File = R_VFC_Location & "\Required Files\Database\VFC.mdb"
@@ -425,6 +430,8 @@ Public Class Installation_Wizard
         R_Database_Location = Database_File
         'Write new value to registry
         objRegKey3.SetValue("Database Location:", Database_File)
+        objRegKey3.Close()
+        objRegKey2.Close()
         'Resets the DBConnection string to match the new Data soure.
         NetworkDBConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source= " & R_Database_Location & ";"
         ' If the new database has no drawer rows, Wizard_Refresh opens the Import Wizard and ends

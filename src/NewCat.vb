@@ -246,10 +246,13 @@ Public Class NewCat
                                     .Parameters.AddWithValue("@FolderColor", If(CStr(Me.cbx_FolderColor.SelectedItem), ""))
                                     .ExecuteNonQuery()
                                 Catch ex As Exception
-                                    ' On this path the folder, FolderIcon.ico and Desktop.ini
-                                    ' already written stay on disk with no Categories row. The
-                                    ' dialog closes with the wait cursor still set.
+                                    ' The folder just made here goes again with its FolderIcon.ico
+                                    ' and Desktop.ini, so no folder is left without a Categories
+                                    ' row. The dialog closes with the wait cursor still set.
                                     MsgBox(ex.Message, MsgBoxStyle.Critical, "Unable to create the folder at this time...")
+                                    .Connection.Close()
+                                    cmd.Dispose()
+                                    My.Computer.FileSystem.DeleteDirectory(New_Folder_Location, Microsoft.VisualBasic.FileIO.DeleteDirectoryOption.DeleteAllContents)
                                     Me.Close()
                                     Exit Sub
                                 End Try
