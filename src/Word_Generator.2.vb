@@ -47,6 +47,7 @@ Partial Public Class Word_Generator
             Loop
         Catch OleDbException As OleDb.OleDbException
             MsgBox(OleDbException.Message)
+            xlApp.Quit()
             Exit Sub
         End Try
 
@@ -54,6 +55,7 @@ Partial Public Class Word_Generator
         If ArrayCount = 0 Then
             MsgBox("There are no marked folders to create tabs for, please edit and select marked for any items you wish to print first, then run the marked tabs again.", MsgBoxStyle.Information, "No Marked Items to Print...")
             Me.Refresh()
+            xlApp.Quit()
             Close()
             Exit Sub
         End If
@@ -371,6 +373,7 @@ Partial Public Class Word_Generator
         xlApp.ActiveDocument.Protect(2, True, "Copyright")
         xlApp.ActiveDocument.SaveAs(FileName:=VFC_Docs_Folder, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
         xlApp.ActiveDocument.Close()
+        xlApp.Quit()
         ' The progress form closes before the saved document is opened with its associated
         ' application.
         Close()

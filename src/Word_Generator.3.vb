@@ -52,6 +52,7 @@ Partial Public Class Word_Generator
 
         Catch ex As OleDbException
             MsgBox(ex.Message)
+            Word.Quit()
             Exit Sub
         End Try
 
@@ -60,6 +61,7 @@ Partial Public Class Word_Generator
         If Counter = 0 Then
             MsgBox("There are no marked folders to create labels for, please edit and select marked for any items you wish to print first, then run the marked labels again.", vbInformation, "No Marked Items to Print...")
             Refresh()
+            Word.Quit()
             Close()
             Exit Sub
         End If
@@ -323,6 +325,7 @@ Partial Public Class Word_Generator
         Word.ActiveDocument.SaveAs(FileName:=strFile, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
 
         Word.ActiveDocument.Close()
+        Word.Quit()
         Close()
 
         Document = Nothing

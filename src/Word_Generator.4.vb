@@ -50,6 +50,7 @@ Partial Public Class Word_Generator
 
             ' On a database error the message is shown and nothing is written to Word.
             MsgBox(ex.Message)
+            oWord.Quit()
             Exit Sub
 
         End Try
@@ -289,6 +290,7 @@ Partial Public Class Word_Generator
         ' The document is closed before Process.Start so the Word automation instance no longer
         ' holds the file that is opened next.
         oWord.ActiveDocument.Close()
+        oWord.Quit()
 
         Me.Close()
 

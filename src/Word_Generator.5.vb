@@ -62,6 +62,7 @@ Partial Public Class Word_Generator
             Loop
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            WordApp.Quit()
             Exit Sub
         End Try
         ' The progress maximum is the total folder count plus 20 for setup steps. For example,
@@ -173,6 +174,7 @@ Partial Public Class Word_Generator
                     Loop
                 Catch ex As OleDb.OleDbException
                     MsgBox(ex.Message)
+                    WordApp.Quit()
                     Exit Sub
                 End Try
                 'Set First and Last Page Numbers for Headers
@@ -369,6 +371,7 @@ Partial Public Class Word_Generator
         WordApp.ActiveDocument.Protect(2, True, "Copyright")
         WordApp.ActiveDocument.SaveAs(FileName, 0, False, "", False, "", False, False, False, False, False)
         WordApp.ActiveDocument.Close()
+        WordApp.Quit()
         Me.Close()
         ActiveDoc = Nothing
         WordApp = Nothing

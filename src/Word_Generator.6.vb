@@ -76,6 +76,7 @@ Partial Public Class Word_Generator
 
         Catch myerror As OleDbException
             MsgBox(myerror.Message)
+            myexcel.Quit()
             Exit Sub
 
         End Try
@@ -219,6 +220,7 @@ Partial Public Class Word_Generator
 
                 Catch myerror As OleDbException
                     MsgBox(myerror.Message)
+                    myexcel.Quit()
                     Exit Sub
 
                 End Try
@@ -434,6 +436,7 @@ DoNothing:
         ' FileFormat 0 is the Word .doc format, which matches the extension.
         myexcel.ActiveDocument.SaveAs(FileName:=FileName, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
         myexcel.ActiveDocument.Close()
+        myexcel.Quit()
 
         Me.Close()
 

@@ -61,6 +61,7 @@ Partial Public Class Word_Generator
         Catch ex As OleDbException
 
             MsgBox(ex.Message)
+            WordApp.Quit()
 
 
             Exit Sub
@@ -302,6 +303,7 @@ Partial Public Class Word_Generator
         ' The document is closed before Process.Start so this Word instance no longer holds the
         ' file.
         WordApp.ActiveDocument.Close()
+        WordApp.Quit()
         Me.Close()
 
         'Clean RAM

@@ -48,6 +48,7 @@ Partial Public Class Word_Generator
 
         Catch myerror As OleDb.OleDbException
             MsgBox(myerror.Message)
+            Word.Quit()
             Exit Sub
         End Try
 
@@ -347,6 +348,7 @@ Partial Public Class Word_Generator
             SaveFormsData:=False, SaveAsAOCELetter:=False)
         ' The document is closed before the shell opens the saved file.
         Word.ActiveDocument.Close()
+        Word.Quit()
         Close()
         'Release memory
         NewDoc = Nothing

@@ -5,11 +5,15 @@ Imports System.IO
 ' Print Wizard's evaluation gate. Each print job ends by handing its document to the desktop.
 <Collection("UI")>
 Public Class PrintTests
-    ' Clicks the menu item on a fresh evaluation cabinet and returns the saved document's text.
-    Private Function Print(menuItem As String, document As String) As String
+    ' Clicks the menu item on a fresh evaluation cabinet (after the SQL, if any, has changed its
+    ' database) and returns the saved document's text; the job has told Word to quit by then.
+    Private Function Print(menuItem As String, document As String, Optional statement As String = "") As String
         Dim folder = Cabinet()
         Dim window = MainWindow()
+        If statement <> "" Then Sql(folder, statement)
+        Dim running = Word.Application.Running
         Run(Sub() Assert.Throws(Of Win32Exception)(Sub() Field(window, menuItem).PerformClick()))
+        Assert.Equal(running, Word.Application.Running)
         Return File.ReadAllText(folder & "/Required Files/Documents/" & document).Replace(vbTab, " ")
     End Function
 
@@ -45,6 +49,20 @@ Public Class PrintTests
             at = text.IndexOf(entry, at)
             Assert.True(at >= 0, entry & " is missing or out of order in:" & vbLf & text)
         Next
+    End Sub
+
+    ' A job that stops early, with nothing marked or the database gone, also tells Word to quit.
+    <Theory>
+    <InlineData("Print_Tabs_NPR", "UPDATE Filing_Cabinet SET Marked = 0")>
+    <InlineData("Print_Index_CatAlpha", "")>
+    Public Sub WordQuitsWhenAJobStopsEarly(menuItem As String, statement As String)
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        If statement = "" Then File.Delete(Path.GetDirectoryName(folder) & "/VFC.dll") Else Sql(folder, statement)
+        Dim running = Word.Application.Running
+        Run(Sub() Field(window, menuItem).PerformClick())
+        Assert.Single(Seen)
+        Assert.Equal(running, Word.Application.Running)
     End Sub
 
     <Theory>

@@ -1,7 +1,8 @@
 ' Stands in for Word (a host program this machine lacks): the application, its documents and the
 ' selection, as the program drives them late-bound. It keeps the text typed, in order, and each
 ' table's cells row by row; SaveAs writes that as plain text. Layout, fonts and colours are
-' accepted and not kept.
+' accepted and not kept. It counts the instances running, as Word's processes would be, until
+' each is told to quit.
 Imports System.IO
 Imports System.Runtime.InteropServices
 
@@ -12,6 +13,15 @@ Public Class Application
     Public ActiveWindow As New Format
 
     Public Documents As Application = Me
+    Public Shared Running As Integer
+
+    Public Sub New()
+        Running += 1
+    End Sub
+
+    Public Sub Quit()
+        Running -= 1
+    End Sub
 
     ' Documents.Add: a new empty document, with the selection at its start.
     Public Function Add() As Document
