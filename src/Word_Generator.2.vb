@@ -14,8 +14,7 @@ Partial Public Class Word_Generator
         Dim xlApp As Object
         xlApp = CreateObject("Word.Application")
 
-        ' Each array has indices 0 to 1000, so it holds at most 1001 marked records. The grid fill
-        ' can also read slots past the last record, up to rows * 3 - 1.
+        ' Each array starts with indices 0 to 1000 and grows with the marked records read.
         Dim CategorisedCatArray(1000) As String, CategorisedIndexArray(1000) As String, CategorisedNameArray(1000) As String, CategorisedColourArray(1000) As String
 
         ProgressBar1.Minimum = 0
@@ -44,6 +43,7 @@ Partial Public Class Word_Generator
                 CategorisedNameArray(ArrayCount) = CategorisedMarkedRS.Item("Name").ToString
                 CategorisedColourArray(ArrayCount) = CategorisedMarkedRS.Item("FolderColor").ToString
                 ArrayCount += 1
+                If ArrayCount > UBound(CategorisedCatArray) Then ReDim Preserve CategorisedCatArray(ArrayCount), CategorisedIndexArray(ArrayCount), CategorisedNameArray(ArrayCount), CategorisedColourArray(ArrayCount)
             Loop
         Catch OleDbException As OleDb.OleDbException
             MsgBox(OleDbException.Message)
@@ -154,11 +154,10 @@ Partial Public Class Word_Generator
 
         Buggy0 = Buggy0 / 3
 
-        ' Worked example for the row count: 7 records give 7 / 3 = 2.33, CInt rounds that to 2,
-        ' and adding 1 gives 3 rows (9 cells). 6 records give 2 + 1 = 3 rows, and 5 records give
-        ' 1.67, which rounds to 2, plus 1 = 3 rows. The grid therefore always has at least as many
-        ' cells as records.
-        Buggy0 = CInt(Buggy0) + 1
+        ' Worked example for the row count: 7 records give 7 / 3 = 2.33, which rounds up to 3 rows
+        ' (9 cells); 6 records give 2 rows and 5 records 1.67, so 2 rows. The grid therefore always
+        ' has at least as many cells as records, and fewer than three more.
+        Buggy0 = Math.Ceiling(CDbl(Buggy0))
 
         ' The bar advances one step per table row, not per record.
         ProgressBar1.Maximum = Buggy0
@@ -256,7 +255,9 @@ Partial Public Class Word_Generator
         End With
 
         ' ArrayCount is reused here as the read position. Cells are filled row by row, left to
-        ' right, so record k goes to row k \ 3 + 1 and column k Mod 3 + 1.
+        ' right, so record k goes to row k \ 3 + 1 and column k Mod 3 + 1. The cells after the
+        ' last record stay empty.
+        Dim Marked As Integer = ArrayCount
         ArrayCount = 0
         lblKeywords.Text = "Creating Document..."
         Me.Refresh()
@@ -271,14 +272,14 @@ Partial Public Class Word_Generator
             End If
 
             For J As Integer = 1 To 3
+                If ArrayCount = Marked Then Exit For
                 ' Shading, fonts and typed text below act on the Selection, so each cell must be
                 ' selected before it is written.
                 With BuggyRuleNo.Cell(I, J)
                     .Select()
                     With xlApp.Selection.Cells.Shading
-                        ' Cells beyond the last record read array slots that were never set. Those
-                        ' slots, like "White", "Black" and any unlisted colour name, leave the
-                        ' cell's shading unchanged.
+                        ' "White", "Black" and any unlisted colour name leave the cell's shading
+                        ' unchanged.
                         Select Case CategorisedColourArray(ArrayCount)
                             Case "White"
                             Case "Black"

@@ -14,7 +14,7 @@ Partial Public Class Word_Generator
 
         Word = CreateObject("Word.Application")
 
-        ' Each array holds indexes 0 to 1000, so at most 1001 marked records fit.
+        ' Each array starts with indexes 0 to 1000 and grows with the marked records read.
         Dim Category(1000) As String
         Dim Index(1000) As String
         Dim Name(1000) As String
@@ -48,6 +48,7 @@ Partial Public Class Word_Generator
                 FolderColor(Counter) = DBReader.Item("FolderColor").ToString
 
                 Counter += 1
+                If Counter > UBound(Category) Then ReDim Preserve Category(Counter), Index(Counter), Name(Counter), FolderColor(Counter)
             End While
 
         Catch ex As OleDbException
@@ -206,6 +207,8 @@ Partial Public Class Word_Generator
 
         End With
 
+        ' The labels after the last record stay empty.
+        Dim Marked As Integer = Counter
         Counter = 0
 
         lblKeywords.Text = "Creating Document..."
@@ -227,6 +230,7 @@ Partial Public Class Word_Generator
             ' ends the loop.
             For j = 1 To 2
                 If j = 2 Then j += 1
+                If Counter = Marked Then Exit For
 
                 NewTable.Cell(i, j).Select()
 
@@ -256,8 +260,6 @@ Partial Public Class Word_Generator
 
                             Word.Selection.TypeText(Text:=Name(Counter))
 
-                            ' Counter advances only when the name is non-empty, so a record with
-                            ' an empty name does not move on to the next record.
                             Counter += 1
                         Else
                             Word.Selection.Font.Name = "Times New Roman"
@@ -269,6 +271,8 @@ Partial Public Class Word_Generator
 
                             Counter += 1
                         End If
+                    Else
+                        Counter += 1
                     End If
 
                     Word.Selection.Font.Size = 7

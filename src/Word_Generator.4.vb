@@ -11,8 +11,8 @@ Partial Public Class Word_Generator
 
         Dim oWord = CreateObject("Word.Application")
 
-        ' Each array holds indices 0 to 1000, so at most 1001 records fit. A further record raises
-        ' an IndexOutOfRangeException, which the OleDbException handler below does not catch.
+        ' Each array starts with indices 0 to 1000 and grows with the records read, always one slot
+        ' ahead for the table's extra last row.
         Dim strCategory(1000) As String
         Dim strIndex(1000) As String
         Dim strColor(1000) As String
@@ -43,6 +43,7 @@ Partial Public Class Word_Generator
                 strName(iLcv) = rdrSelect.Item("Name").ToString
                 strColor(iLcv) = rdrSelect.Item("FolderColor").ToString
                 iLcv = (iLcv + 1)
+                If iLcv > UBound(strCategory) Then ReDim Preserve strCategory(iLcv), strIndex(iLcv), strColor(iLcv), strName(iLcv)
 
             Loop
 

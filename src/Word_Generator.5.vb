@@ -17,8 +17,8 @@ Partial Public Class Word_Generator
         WordApp = CreateObject("Word.Application")
 
 
-        ' Fixed capacities: indices 0 to 100 for the folders of one drawer and 0 to 20 for
-        ' drawers. The loops below index these arrays directly.
+        ' Starting capacities: indices 0 to 100 for the folders of one drawer and 0 to 20 for
+        ' drawers. Both grow with the rows read, always one slot ahead.
         Dim Category(100) As String
         Dim CatIndex(100) As String
         Dim SubHeading(100) As String
@@ -59,6 +59,7 @@ Partial Public Class Word_Generator
                 NumFolders(CH_Counter) = cmd("Count").ToString
 
                 CH_Counter += 1
+                If CH_Counter > UBound(CatHeading) Then ReDim Preserve CatHeading(CH_Counter), Minimum(CH_Counter), Maximum(CH_Counter), NumFolders(CH_Counter), Color(CH_Counter)
             Loop
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
@@ -68,7 +69,7 @@ Partial Public Class Word_Generator
         ' The progress maximum is the total folder count plus 20 for setup steps. For example,
         ' drawers of 10, 20 and 30 folders give a maximum of 80.
         Dim TotalF As String = 0
-        For CounterJ As Object = 0 To 20
+        For CounterJ As Object = 0 To UBound(NumFolders)
             TotalF = CInt(TotalF) + NumFolders(CounterJ)
         Next
         Me.lblName.Text = "Preparing Word"
@@ -140,7 +141,7 @@ Partial Public Class Word_Generator
         ' Passed to Tables.Add as the column count: one column for the index and one for the name.
         Dim PageCount As String = 2
         Dim LastPage As String
-        For CounterA As Object = 0 To 20
+        For CounterA As Object = 0 To UBound(Color)
             ' An empty colour marks an unused drawer slot. The first one ends the loop.
             If Color(CounterA) <> "" Then
 
@@ -171,6 +172,7 @@ Partial Public Class Word_Generator
                         SubHeading(CH_Counter) = cmd("Name").ToString
                         FolderColor(CH_Counter) = cmd("FolderColor").ToString
                         CH_Counter += 1
+                        If CH_Counter > UBound(Category) Then ReDim Preserve Category(CH_Counter), CatIndex(CH_Counter), SubHeading(CH_Counter), FolderColor(CH_Counter)
                     Loop
                 Catch ex As OleDb.OleDbException
                     MsgBox(ex.Message)

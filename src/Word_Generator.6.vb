@@ -27,8 +27,7 @@ Partial Public Class Word_Generator
         Dim NoOfRecs, CategoryArrayN1(100), IndexArrayN1(100), NameArrayN1(100), FolderColourArrayN1(100) As String
         Dim ProgressCount As Object
 
-        ' Slots run from 0 to 20, so at most 21 drawers are held. A 22nd row would raise an index
-        ' error, and that error is not an OleDbException.
+        ' Slots start from 0 to 20 and grow with the drawer rows read, always one slot ahead.
         Dim CategoryArrayC(20), MinIndexArrayC(20), MaxIndexArrayC(20) As String
         Dim CountArrayC(20) As Object
         Dim FolderColourArrayC(20) As String
@@ -70,6 +69,7 @@ Partial Public Class Word_Generator
                 CountArrayC(CategoryCountC) = MyReader.Item("Count").ToString
 
                 CategoryCountC = CategoryCountC + 1
+                If CategoryCountC > UBound(CategoryArrayC) Then ReDim Preserve CategoryArrayC(CategoryCountC), MinIndexArrayC(CategoryCountC), MaxIndexArrayC(CategoryCountC), CountArrayC(CategoryCountC), FolderColourArrayC(CategoryCountC)
 
 
             Loop
@@ -178,7 +178,7 @@ Partial Public Class Word_Generator
         'start the table
 
 
-        For I1 = 0 To 20
+        For I1 = 0 To UBound(FolderColourArrayC)
 
             ' Stops at the first drawer with no folder colour. Later drawers are not printed, and
             ' unused slots also end the loop.
@@ -186,8 +186,7 @@ Partial Public Class Word_Generator
 
                 'build arrays from categorised records
                 Try
-                    ' Cleared for each drawer. A drawer with more than 101 folders overflows these
-                    ' arrays.
+                    ' Cleared for each drawer, and grown below with its folders.
                     ReDim CategoryArrayN1(100)
                     ReDim IndexArrayN1(100)
                     ReDim NameArrayN1(100)
@@ -214,6 +213,7 @@ Partial Public Class Word_Generator
 
 
                         CategoryCountC = CategoryCountC + 1
+                        If CategoryCountC > UBound(CategoryArrayN1) Then ReDim Preserve CategoryArrayN1(CategoryCountC), IndexArrayN1(CategoryCountC), NameArrayN1(CategoryCountC), FolderColourArrayN1(CategoryCountC)
 
 
                     Loop

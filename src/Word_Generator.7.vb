@@ -15,7 +15,8 @@ Partial Public Class Word_Generator
         Rem For the index.
         Dim Cmd As OleDbCommand
         Dim Dr As OleDbDataReader
-        ' Upper bounds of 1000 give slots 0 to 1000, so the arrays hold at most 1001 records.
+        ' Upper bounds of 1000 give slots 0 to 1000 to start with; the arrays grow with the records
+        ' read, always one slot ahead for the table's extra row.
         Dim Category(1000) As String
         Dim Index(1000) As String
         Dim Name(1000) As String
@@ -57,6 +58,7 @@ Partial Public Class Word_Generator
                 Name(Count) = Dr.Item("Name").ToString
                 FolderColor(Count) = Dr.Item("FolderColor").ToString
                 Count += 1
+                If Count > UBound(Category) Then ReDim Preserve Category(Count), Index(Count), Name(Count), FolderColor(Count)
             End While
         Catch ex As OleDbException
 

@@ -32,8 +32,8 @@ Partial Public Class Word_Generator
             With MyCommand1
                 .Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
                 .Connection.Open()
-                ' Reads every drawer row. The arrays hold indices 0 to 20, so at most 21 drawers
-                ' fit, and a 22nd row throws an error that this Catch does not handle.
+                ' Reads every drawer row. The arrays start with indices 0 to 20 and grow with the
+                ' rows read.
                 .CommandText = "SELECT * FROM Filing_Cabinet_Drawers"
                 MyDataReader = .ExecuteReader()
             End With
@@ -44,6 +44,7 @@ Partial Public Class Word_Generator
                 MaxIndex(iConnect) = MyDataReader.Item("MaxIndex").ToString
                 Color(iConnect) = MyDataReader.Item("FolderColor").ToString
                 iConnect += 1
+                If iConnect > UBound(Categories) Then ReDim Preserve Categories(iConnect), MinIndex(iConnect), MaxIndex(iConnect), Color(iConnect)
             End While
 
         Catch myerror As OleDb.OleDbException

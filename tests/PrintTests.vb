@@ -51,6 +51,22 @@ Public Class PrintTests
         Next
     End Sub
 
+    Private Const ManyFolders = "INSERT INTO Filing_Cabinet (File_Index, Name, Category, Marked) WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i < 1098) SELECT 1000+i, 'Folder '||i, 'Accounts', 1 FROM n"
+    Private Const FullDrawer = "INSERT INTO Filing_Cabinet (File_Index, Name, Category) WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i < 99) SELECT 103+i, 'Folder '||i, 'Accounts' FROM n"
+
+    ' More than 1001 (marked) folders, more than 101 in a drawer, a marked folder without a name:
+    ' the document still reaches the last entry.
+    <Theory>
+    <InlineData("Print_Tabs_NPR", "Tabs - Marked.doc", ManyFolders, "2098 - Folder 1098")>
+    <InlineData("Print_Index_Num", "Index - Numerical.doc", ManyFolders, "2098 Folder 1098")>
+    <InlineData("Print_Index_Alp", "Index - Alphabetical.doc", ManyFolders, "2098 Folder 1098")>
+    <InlineData("Print_Index_CatAlpha", "Index - Categorised & Alphabetical.doc", FullDrawer, "202 Folder 99")>
+    <InlineData("Print_Index_CatNumer", "Index - Categorised & Numerical.doc", FullDrawer, "202 Folder 99")>
+    <InlineData("Print_Labels_NPR", "Labels - Marked.doc", "UPDATE Filing_Cabinet SET Name = '' WHERE File_Index = '201'", "402 - Printing")>
+    Public Sub DocumentsReachTheLastEntry(menuItem As String, document As String, statement As String, last As String)
+        Assert.Contains(last, Print(menuItem, document, statement))
+    End Sub
+
     ' A job that stops early, with nothing marked or the database gone, also tells Word to quit.
     <Theory>
     <InlineData("Print_Tabs_NPR", "UPDATE Filing_Cabinet SET Marked = 0")>
