@@ -66,8 +66,8 @@ Partial Public Class Word_Generator
             WordApp.Quit()
             Exit Sub
         End Try
-        ' The progress maximum is the total folder count plus 20 for setup steps. For example,
-        ' drawers of 10, 20 and 30 folders give a maximum of 80.
+        ' The progress maximum is the total folder count plus the two heading rows of each
+        ' drawer. For example, drawers of 10, 20 and 30 folders give a maximum of 66.
         Dim TotalF As String = 0
         For CounterJ As Object = 0 To UBound(NumFolders)
             TotalF = CInt(TotalF) + NumFolders(CounterJ)
@@ -75,7 +75,7 @@ Partial Public Class Word_Generator
         Me.lblName.Text = "Preparing Word"
         lblKeywords.Text = "Page Setup..."
         ProgressBar1.Value = 0
-        ProgressBar1.Maximum = TotalF + 20
+        ProgressBar1.Maximum = TotalF + 2 * CH_Counter
         Me.Refresh()
 
         Dim ActiveDoc As Object

@@ -83,9 +83,9 @@ Partial Public Class Word_Generator
 
         NoOfRecs = 0
 
-        ' The total of every drawer's Count sets the progress bar range. Slots that were never
-        ' read are included in the loop.
-        For I = 0 To 20
+        ' The total of every drawer's Count, plus the two heading rows of each drawer, sets the
+        ' progress bar range. Slots that were never read are included in the loop.
+        For I = 0 To UBound(CountArrayC)
             NoOfRecs = CInt(NoOfRecs) + CountArrayC(I)
         Next
 
@@ -93,7 +93,7 @@ Partial Public Class Word_Generator
         lblName.Text = "Preparing Word"
         lblKeywords.Text = "Page Setup..."
         ProgressBar1.Value = 0
-        ProgressBar1.Maximum = NoOfRecs + 20
+        ProgressBar1.Maximum = NoOfRecs + 2 * CategoryCountC
 
         Me.Refresh()
 

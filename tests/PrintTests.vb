@@ -53,15 +53,19 @@ Public Class PrintTests
 
     Private Const ManyFolders = "INSERT INTO Filing_Cabinet (File_Index, Name, Category, Marked) WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i < 1098) SELECT 1000+i, 'Folder '||i, 'Accounts', 1 FROM n"
     Private Const FullDrawer = "INSERT INTO Filing_Cabinet (File_Index, Name, Category) WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i < 99) SELECT 103+i, 'Folder '||i, 'Accounts' FROM n"
+    Private Const ElevenDrawers = "INSERT INTO Categories (Category, MinIndex, MaxIndex, FolderColor) WITH RECURSIVE n(i) AS (SELECT 5 UNION ALL SELECT i+1 FROM n WHERE i < 11) SELECT 'Drawer '||i, i*100, i*100+99, 'Blue' FROM n; " &
+        "INSERT INTO Filing_Cabinet (File_Index, Name, Category) SELECT MinIndex+1, Category||' Folder', Category FROM Categories WHERE MinIndex >= 500"
 
-    ' More than 1001 (marked) folders, more than 101 in a drawer, a marked folder without a name:
-    ' the document still reaches the last entry.
+    ' More than 1001 (marked) folders, more than 101 in a drawer, more than ten drawers, a marked
+    ' folder without a name: the document still reaches the last entry.
     <Theory>
     <InlineData("Print_Tabs_NPR", "Tabs - Marked.doc", ManyFolders, "2098 - Folder 1098")>
     <InlineData("Print_Index_Num", "Index - Numerical.doc", ManyFolders, "2098 Folder 1098")>
     <InlineData("Print_Index_Alp", "Index - Alphabetical.doc", ManyFolders, "2098 Folder 1098")>
     <InlineData("Print_Index_CatAlpha", "Index - Categorised & Alphabetical.doc", FullDrawer, "202 Folder 99")>
     <InlineData("Print_Index_CatNumer", "Index - Categorised & Numerical.doc", FullDrawer, "202 Folder 99")>
+    <InlineData("Print_Index_CatAlpha", "Index - Categorised & Alphabetical.doc", ElevenDrawers, "1101 Drawer 11 Folder")>
+    <InlineData("Print_Index_CatNumer", "Index - Categorised & Numerical.doc", ElevenDrawers, "1101 Drawer 11 Folder")>
     <InlineData("Print_Labels_NPR", "Labels - Marked.doc", "UPDATE Filing_Cabinet SET Name = '' WHERE File_Index = '201'", "402 - Printing")>
     Public Sub DocumentsReachTheLastEntry(menuItem As String, document As String, statement As String, last As String)
         Assert.Contains(last, Print(menuItem, document, statement))
