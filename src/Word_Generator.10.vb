@@ -245,6 +245,7 @@ Partial Public Class Word_Generator
 
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            cmdGetData.Connection.Close()
             Exit Sub
         End Try
 
@@ -273,8 +274,11 @@ Partial Public Class Word_Generator
             End While
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            cmdCountData.Connection.Close()
             Exit Sub
         End Try
+        rdrCountData.Close()
+        cmdCountData.Connection.Close()
 
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ' Initialising Progress Bar
@@ -390,11 +394,12 @@ Partial Public Class Word_Generator
             End While
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            cmdGetData.Connection.Close()
             Exit Sub
         End Try
 
-        ' These are reached only after both loops finish; the database error paths leave the form
-        ' open.
+        ' These are reached only after both loops finish; the database error paths close only the
+        ' connection and leave the form open.
         rdrGetData.Close()
         cmdGetData.Connection.Close()
 

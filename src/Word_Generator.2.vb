@@ -45,6 +45,8 @@ Partial Public Class Word_Generator
                 ArrayCount += 1
                 If ArrayCount > UBound(CategorisedCatArray) Then ReDim Preserve CategorisedCatArray(ArrayCount), CategorisedIndexArray(ArrayCount), CategorisedNameArray(ArrayCount), CategorisedColourArray(ArrayCount)
             Loop
+            CategorisedMarkedRS.Close()
+            CategorisedMarkedCMD.Connection.Close()
         Catch OleDbException As OleDb.OleDbException
             MsgBox(OleDbException.Message)
             xlApp.Quit()

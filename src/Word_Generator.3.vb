@@ -50,6 +50,8 @@ Partial Public Class Word_Generator
                 Counter += 1
                 If Counter > UBound(Category) Then ReDim Preserve Category(Counter), Index(Counter), Name(Counter), FolderColor(Counter)
             End While
+            DBReader.Close()
+            DBCmdObj.Connection.Close()
 
         Catch ex As OleDbException
             MsgBox(ex.Message)

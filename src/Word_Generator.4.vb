@@ -46,6 +46,8 @@ Partial Public Class Word_Generator
                 If iLcv > UBound(strCategory) Then ReDim Preserve strCategory(iLcv), strIndex(iLcv), strColor(iLcv), strName(iLcv)
 
             Loop
+            rdrSelect.Close()
+            objcmd.Connection.Close()
 
         Catch ex As OleDbException
 

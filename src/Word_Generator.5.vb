@@ -61,6 +61,8 @@ Partial Public Class Word_Generator
                 CH_Counter += 1
                 If CH_Counter > UBound(CatHeading) Then ReDim Preserve CatHeading(CH_Counter), Minimum(CH_Counter), Maximum(CH_Counter), NumFolders(CH_Counter), Color(CH_Counter)
             Loop
+            cmd.Close()
+            NOFolders.Connection.Close()
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
             WordApp.Quit()
@@ -174,6 +176,8 @@ Partial Public Class Word_Generator
                         CH_Counter += 1
                         If CH_Counter > UBound(Category) Then ReDim Preserve Category(CH_Counter), CatIndex(CH_Counter), SubHeading(CH_Counter), FolderColor(CH_Counter)
                     Loop
+                    cmd.Close()
+                    NOFolders.Connection.Close()
                 Catch ex As OleDb.OleDbException
                     MsgBox(ex.Message)
                     WordApp.Quit()

@@ -73,6 +73,8 @@ Partial Public Class Word_Generator
 
 
             Loop
+            MyReader.Close()
+            ComCategoryC1.Connection.Close()
 
         Catch myerror As OleDbException
             MsgBox(myerror.Message)
@@ -217,6 +219,8 @@ Partial Public Class Word_Generator
 
 
                     Loop
+                    MyReader.Close()
+                    ComCategoryC1.Connection.Close()
 
                 Catch myerror As OleDbException
                     MsgBox(myerror.Message)

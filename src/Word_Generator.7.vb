@@ -60,6 +60,8 @@ Partial Public Class Word_Generator
                 Count += 1
                 If Count > UBound(Category) Then ReDim Preserve Category(Count), Index(Count), Name(Count), FolderColor(Count)
             End While
+            Dr.Close()
+            Cmd.Connection.Close()
         Catch ex As OleDbException
 
             MsgBox(ex.Message)

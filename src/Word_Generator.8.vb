@@ -46,6 +46,8 @@ Partial Public Class Word_Generator
                 iConnect += 1
                 If iConnect > UBound(Categories) Then ReDim Preserve Categories(iConnect), MinIndex(iConnect), MaxIndex(iConnect), Color(iConnect)
             End While
+            MyDataReader.Close()
+            MyCommand1.Connection.Close()
 
         Catch myerror As OleDb.OleDbException
             MsgBox(myerror.Message)

@@ -191,6 +191,7 @@ Partial Public Class Word_Generator
                                 .Parameters.Clear()
                                 .Parameters.AddWithValue("@Category", NewFName)
                                 .ExecuteNonQuery()
+                                .Connection.Close()
                             End With
                         Catch excpt As Exception
                             MsgBox(excpt.Message + _
@@ -331,6 +332,7 @@ Partial Public Class Word_Generator
                                 .Parameters.Clear()
                                 .Parameters.AddWithValue("@Name", NewFName)
                                 .ExecuteNonQuery()
+                                .Connection.Close()
                             End With
                         Catch excpt As Exception
                             MsgBox(excpt.Message + _
