@@ -307,7 +307,7 @@ Partial Public Class Word_Generator
         If TempDir = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         Else
 
         End If
@@ -319,7 +319,7 @@ Partial Public Class Word_Generator
         If TempDir = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         Else
 
         End If

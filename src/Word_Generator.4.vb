@@ -276,14 +276,14 @@ Partial Public Class Word_Generator
         If fMan = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         End If
         fMan = Nothing
         fMan = Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
         If fMan = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         End If
         strCoverName = R_VFC_Location & "\Required Files\Documents\Index - Alphabetical.doc"
 

@@ -363,14 +363,14 @@ Partial Public Class Word_Generator
         If VFC_Dir = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         End If
         VFC_Dir = Nothing
         VFC_Dir = Dir(R_VFC_Location & "\Required Files\Documents", FileAttribute.Directory)
         If VFC_Dir = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         End If
         FileName = R_VFC_Location & "\Required Files\Documents\Index - Categorised & Alphabetical" & ".doc"
         ' Protection is applied before saving so that the saved file carries it.

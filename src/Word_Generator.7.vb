@@ -281,7 +281,7 @@ Partial Public Class Word_Generator
         If FolderTest = Nothing Then
             MkDir(R_VFC_Location + "\Required Files")
             SetAttr(R_VFC_Location + "\Required Files", FileAttribute.System)
-            SetAttr(R_VFC_Location + "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location + "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
 
@@ -290,7 +290,7 @@ Partial Public Class Word_Generator
         If FolderTest = Nothing Then
             MkDir(R_VFC_Location + "\Required Files\Documents")
             SetAttr(R_VFC_Location + "\Required Files\Documents", FileAttribute.System)
-            SetAttr(R_VFC_Location + "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location + "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
 

@@ -327,7 +327,7 @@ Partial Public Class Word_Generator
         If FolderCheck = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
         FolderCheck = Nothing
@@ -336,7 +336,7 @@ Partial Public Class Word_Generator
         If FolderCheck = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
 
