@@ -137,8 +137,8 @@ Partial Public Class Word_Generator
 
                 Dim FolderIconSource As String = ""
 
-                ' The colour must equal one of these names; any other value leaves
-                ' FolderIconSource empty for the copy below.
+                ' The colour must equal one of these names; any other value (Manilla among them)
+                ' leaves FolderIconSource empty, and no icon is copied below.
                 Select Case varFolderColor
 
                     Case "Purple"
@@ -193,7 +193,7 @@ Partial Public Class Word_Generator
 
                 varSearchResult = Nothing
                 varSearchResult = Dir(varPath & varFullCategory & "\FolderIcon.ico", FileAttribute.Hidden)
-                If varSearchResult = Nothing Then
+                If varSearchResult = Nothing And FolderIconSource <> "" Then
                     ' The icon is copied only when missing, so a colour changed later in the
                     ' database does not replace an icon already in the drawer.
                     FileCopy(FolderIconSource, varPath & varFullCategory & "\FolderIcon.ico")
