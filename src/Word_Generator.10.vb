@@ -137,8 +137,8 @@ Partial Public Class Word_Generator
 
                 Dim FolderIconSource As String = ""
 
-                ' The colour must equal one of these names; any other value leaves
-                ' FolderIconSource empty for the copy below.
+                ' The colour must equal one of these names; any other value (Manilla among them)
+                ' leaves FolderIconSource empty, and no icon is copied below.
                 Select Case varFolderColor
 
                     Case "Purple"
@@ -193,7 +193,7 @@ Partial Public Class Word_Generator
 
                 varSearchResult = Nothing
                 varSearchResult = Dir(varPath & varFullCategory & "\FolderIcon.ico", FileAttribute.Hidden)
-                If varSearchResult = Nothing Then
+                If varSearchResult = Nothing And FolderIconSource <> "" Then
                     ' The icon is copied only when missing, so a colour changed later in the
                     ' database does not replace an icon already in the drawer.
                     FileCopy(FolderIconSource, varPath & varFullCategory & "\FolderIcon.ico")
@@ -245,6 +245,7 @@ Partial Public Class Word_Generator
 
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            cmdGetData.Connection.Close()
             Exit Sub
         End Try
 
@@ -273,8 +274,11 @@ Partial Public Class Word_Generator
             End While
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            cmdCountData.Connection.Close()
             Exit Sub
         End Try
+        rdrCountData.Close()
+        cmdCountData.Connection.Close()
 
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
         ' Initialising Progress Bar
@@ -390,11 +394,12 @@ Partial Public Class Word_Generator
             End While
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            cmdGetData.Connection.Close()
             Exit Sub
         End Try
 
-        ' These are reached only after both loops finish; the database error paths leave the form
-        ' open.
+        ' These are reached only after both loops finish; the database error paths close only the
+        ' connection and leave the form open.
         rdrGetData.Close()
         cmdGetData.Connection.Close()
 

@@ -14,7 +14,7 @@ Partial Public Class Word_Generator
 
         Word = CreateObject("Word.Application")
 
-        ' Each array holds indexes 0 to 1000, so at most 1001 marked records fit.
+        ' Each array starts with indexes 0 to 1000 and grows with the marked records read.
         Dim Category(1000) As String
         Dim Index(1000) As String
         Dim Name(1000) As String
@@ -48,10 +48,14 @@ Partial Public Class Word_Generator
                 FolderColor(Counter) = DBReader.Item("FolderColor").ToString
 
                 Counter += 1
+                If Counter > UBound(Category) Then ReDim Preserve Category(Counter), Index(Counter), Name(Counter), FolderColor(Counter)
             End While
+            DBReader.Close()
+            DBCmdObj.Connection.Close()
 
         Catch ex As OleDbException
             MsgBox(ex.Message)
+            Word.Quit()
             Exit Sub
         End Try
 
@@ -60,6 +64,7 @@ Partial Public Class Word_Generator
         If Counter = 0 Then
             MsgBox("There are no marked folders to create labels for, please edit and select marked for any items you wish to print first, then run the marked labels again.", vbInformation, "No Marked Items to Print...")
             Refresh()
+            Word.Quit()
             Close()
             Exit Sub
         End If
@@ -204,6 +209,8 @@ Partial Public Class Word_Generator
 
         End With
 
+        ' The labels after the last record stay empty.
+        Dim Marked As Integer = Counter
         Counter = 0
 
         lblKeywords.Text = "Creating Document..."
@@ -225,6 +232,7 @@ Partial Public Class Word_Generator
             ' ends the loop.
             For j = 1 To 2
                 If j = 2 Then j += 1
+                If Counter = Marked Then Exit For
 
                 NewTable.Cell(i, j).Select()
 
@@ -254,8 +262,6 @@ Partial Public Class Word_Generator
 
                             Word.Selection.TypeText(Text:=Name(Counter))
 
-                            ' Counter advances only when the name is non-empty, so a record with
-                            ' an empty name does not move on to the next record.
                             Counter += 1
                         Else
                             Word.Selection.Font.Name = "Times New Roman"
@@ -267,6 +273,8 @@ Partial Public Class Word_Generator
 
                             Counter += 1
                         End If
+                    Else
+                        Counter += 1
                     End If
 
                     Word.Selection.Font.Size = 7
@@ -299,7 +307,7 @@ Partial Public Class Word_Generator
         If TempDir = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         Else
 
         End If
@@ -311,7 +319,7 @@ Partial Public Class Word_Generator
         If TempDir = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         Else
 
         End If
@@ -323,6 +331,7 @@ Partial Public Class Word_Generator
         Word.ActiveDocument.SaveAs(FileName:=strFile, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
 
         Word.ActiveDocument.Close()
+        Word.Quit()
         Close()
 
         Document = Nothing

@@ -11,8 +11,8 @@ Partial Public Class Word_Generator
 
         Dim oWord = CreateObject("Word.Application")
 
-        ' Each array holds indices 0 to 1000, so at most 1001 records fit. A further record raises
-        ' an IndexOutOfRangeException, which the OleDbException handler below does not catch.
+        ' Each array starts with indices 0 to 1000 and grows with the records read, always one slot
+        ' ahead for the table's extra last row.
         Dim strCategory(1000) As String
         Dim strIndex(1000) As String
         Dim strColor(1000) As String
@@ -43,13 +43,17 @@ Partial Public Class Word_Generator
                 strName(iLcv) = rdrSelect.Item("Name").ToString
                 strColor(iLcv) = rdrSelect.Item("FolderColor").ToString
                 iLcv = (iLcv + 1)
+                If iLcv > UBound(strCategory) Then ReDim Preserve strCategory(iLcv), strIndex(iLcv), strColor(iLcv), strName(iLcv)
 
             Loop
+            rdrSelect.Close()
+            objcmd.Connection.Close()
 
         Catch ex As OleDbException
 
             ' On a database error the message is shown and nothing is written to Word.
             MsgBox(ex.Message)
+            oWord.Quit()
             Exit Sub
 
         End Try
@@ -272,14 +276,14 @@ Partial Public Class Word_Generator
         If fMan = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         End If
         fMan = Nothing
         fMan = Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
         If fMan = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         End If
         strCoverName = R_VFC_Location & "\Required Files\Documents\Index - Alphabetical.doc"
 
@@ -289,6 +293,7 @@ Partial Public Class Word_Generator
         ' The document is closed before Process.Start so the Word automation instance no longer
         ' holds the file that is opened next.
         oWord.ActiveDocument.Close()
+        oWord.Quit()
 
         Me.Close()
 

@@ -17,8 +17,8 @@ Partial Public Class Word_Generator
         WordApp = CreateObject("Word.Application")
 
 
-        ' Fixed capacities: indices 0 to 100 for the folders of one drawer and 0 to 20 for
-        ' drawers. The loops below index these arrays directly.
+        ' Starting capacities: indices 0 to 100 for the folders of one drawer and 0 to 20 for
+        ' drawers. Both grow with the rows read, always one slot ahead.
         Dim Category(100) As String
         Dim CatIndex(100) As String
         Dim SubHeading(100) As String
@@ -59,21 +59,25 @@ Partial Public Class Word_Generator
                 NumFolders(CH_Counter) = cmd("Count").ToString
 
                 CH_Counter += 1
+                If CH_Counter > UBound(CatHeading) Then ReDim Preserve CatHeading(CH_Counter), Minimum(CH_Counter), Maximum(CH_Counter), NumFolders(CH_Counter), Color(CH_Counter)
             Loop
+            cmd.Close()
+            NOFolders.Connection.Close()
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
+            WordApp.Quit()
             Exit Sub
         End Try
-        ' The progress maximum is the total folder count plus 20 for setup steps. For example,
-        ' drawers of 10, 20 and 30 folders give a maximum of 80.
+        ' The progress maximum is the total folder count plus the two heading rows of each
+        ' drawer. For example, drawers of 10, 20 and 30 folders give a maximum of 66.
         Dim TotalF As String = 0
-        For CounterJ As Object = 0 To 20
+        For CounterJ As Object = 0 To UBound(NumFolders)
             TotalF = CInt(TotalF) + NumFolders(CounterJ)
         Next
         Me.lblName.Text = "Preparing Word"
         lblKeywords.Text = "Page Setup..."
         ProgressBar1.Value = 0
-        ProgressBar1.Maximum = TotalF + 20
+        ProgressBar1.Maximum = TotalF + 2 * CH_Counter
         Me.Refresh()
 
         Dim ActiveDoc As Object
@@ -139,7 +143,7 @@ Partial Public Class Word_Generator
         ' Passed to Tables.Add as the column count: one column for the index and one for the name.
         Dim PageCount As String = 2
         Dim LastPage As String
-        For CounterA As Object = 0 To 20
+        For CounterA As Object = 0 To UBound(Color)
             ' An empty colour marks an unused drawer slot. The first one ends the loop.
             If Color(CounterA) <> "" Then
 
@@ -170,9 +174,13 @@ Partial Public Class Word_Generator
                         SubHeading(CH_Counter) = cmd("Name").ToString
                         FolderColor(CH_Counter) = cmd("FolderColor").ToString
                         CH_Counter += 1
+                        If CH_Counter > UBound(Category) Then ReDim Preserve Category(CH_Counter), CatIndex(CH_Counter), SubHeading(CH_Counter), FolderColor(CH_Counter)
                     Loop
+                    cmd.Close()
+                    NOFolders.Connection.Close()
                 Catch ex As OleDb.OleDbException
                     MsgBox(ex.Message)
+                    WordApp.Quit()
                     Exit Sub
                 End Try
                 'Set First and Last Page Numbers for Headers
@@ -355,20 +363,21 @@ Partial Public Class Word_Generator
         If VFC_Dir = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         End If
         VFC_Dir = Nothing
         VFC_Dir = Dir(R_VFC_Location & "\Required Files\Documents", FileAttribute.Directory)
         If VFC_Dir = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         End If
         FileName = R_VFC_Location & "\Required Files\Documents\Index - Categorised & Alphabetical" & ".doc"
         ' Protection is applied before saving so that the saved file carries it.
         WordApp.ActiveDocument.Protect(2, True, "Copyright")
         WordApp.ActiveDocument.SaveAs(FileName, 0, False, "", False, "", False, False, False, False, False)
         WordApp.ActiveDocument.Close()
+        WordApp.Quit()
         Me.Close()
         ActiveDoc = Nothing
         WordApp = Nothing

@@ -27,8 +27,7 @@ Partial Public Class Word_Generator
         Dim NoOfRecs, CategoryArrayN1(100), IndexArrayN1(100), NameArrayN1(100), FolderColourArrayN1(100) As String
         Dim ProgressCount As Object
 
-        ' Slots run from 0 to 20, so at most 21 drawers are held. A 22nd row would raise an index
-        ' error, and that error is not an OleDbException.
+        ' Slots start from 0 to 20 and grow with the drawer rows read, always one slot ahead.
         Dim CategoryArrayC(20), MinIndexArrayC(20), MaxIndexArrayC(20) As String
         Dim CountArrayC(20) As Object
         Dim FolderColourArrayC(20) As String
@@ -70,21 +69,25 @@ Partial Public Class Word_Generator
                 CountArrayC(CategoryCountC) = MyReader.Item("Count").ToString
 
                 CategoryCountC = CategoryCountC + 1
+                If CategoryCountC > UBound(CategoryArrayC) Then ReDim Preserve CategoryArrayC(CategoryCountC), MinIndexArrayC(CategoryCountC), MaxIndexArrayC(CategoryCountC), CountArrayC(CategoryCountC), FolderColourArrayC(CategoryCountC)
 
 
             Loop
+            MyReader.Close()
+            ComCategoryC1.Connection.Close()
 
         Catch myerror As OleDbException
             MsgBox(myerror.Message)
+            myexcel.Quit()
             Exit Sub
 
         End Try
 
         NoOfRecs = 0
 
-        ' The total of every drawer's Count sets the progress bar range. Slots that were never
-        ' read are included in the loop.
-        For I = 0 To 20
+        ' The total of every drawer's Count, plus the two heading rows of each drawer, sets the
+        ' progress bar range. Slots that were never read are included in the loop.
+        For I = 0 To UBound(CountArrayC)
             NoOfRecs = CInt(NoOfRecs) + CountArrayC(I)
         Next
 
@@ -92,7 +95,7 @@ Partial Public Class Word_Generator
         lblName.Text = "Preparing Word"
         lblKeywords.Text = "Page Setup..."
         ProgressBar1.Value = 0
-        ProgressBar1.Maximum = NoOfRecs + 20
+        ProgressBar1.Maximum = NoOfRecs + 2 * CategoryCountC
 
         Me.Refresh()
 
@@ -177,7 +180,7 @@ Partial Public Class Word_Generator
         'start the table
 
 
-        For I1 = 0 To 20
+        For I1 = 0 To UBound(FolderColourArrayC)
 
             ' Stops at the first drawer with no folder colour. Later drawers are not printed, and
             ' unused slots also end the loop.
@@ -185,8 +188,7 @@ Partial Public Class Word_Generator
 
                 'build arrays from categorised records
                 Try
-                    ' Cleared for each drawer. A drawer with more than 101 folders overflows these
-                    ' arrays.
+                    ' Cleared for each drawer, and grown below with its folders.
                     ReDim CategoryArrayN1(100)
                     ReDim IndexArrayN1(100)
                     ReDim NameArrayN1(100)
@@ -213,12 +215,16 @@ Partial Public Class Word_Generator
 
 
                         CategoryCountC = CategoryCountC + 1
+                        If CategoryCountC > UBound(CategoryArrayN1) Then ReDim Preserve CategoryArrayN1(CategoryCountC), IndexArrayN1(CategoryCountC), NameArrayN1(CategoryCountC), FolderColourArrayN1(CategoryCountC)
 
 
                     Loop
+                    MyReader.Close()
+                    ComCategoryC1.Connection.Close()
 
                 Catch myerror As OleDbException
                     MsgBox(myerror.Message)
+                    myexcel.Quit()
                     Exit Sub
 
                 End Try
@@ -410,7 +416,7 @@ DoNothing:
         If ProgressCount = vbNullString Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         Else
         End If
 
@@ -420,7 +426,7 @@ DoNothing:
         If ProgressCount = vbNullString Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", vbSystem)
-            SetAttr(R_VFC_Location & "\Required Files", vbHidden)
+            SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         Else
         End If
 
@@ -434,6 +440,7 @@ DoNothing:
         ' FileFormat 0 is the Word .doc format, which matches the extension.
         myexcel.ActiveDocument.SaveAs(FileName:=FileName, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
         myexcel.ActiveDocument.Close()
+        myexcel.Quit()
 
         Me.Close()
 

@@ -15,7 +15,8 @@ Partial Public Class Word_Generator
         Rem For the index.
         Dim Cmd As OleDbCommand
         Dim Dr As OleDbDataReader
-        ' Upper bounds of 1000 give slots 0 to 1000, so the arrays hold at most 1001 records.
+        ' Upper bounds of 1000 give slots 0 to 1000 to start with; the arrays grow with the records
+        ' read, always one slot ahead for the table's extra row.
         Dim Category(1000) As String
         Dim Index(1000) As String
         Dim Name(1000) As String
@@ -57,10 +58,14 @@ Partial Public Class Word_Generator
                 Name(Count) = Dr.Item("Name").ToString
                 FolderColor(Count) = Dr.Item("FolderColor").ToString
                 Count += 1
+                If Count > UBound(Category) Then ReDim Preserve Category(Count), Index(Count), Name(Count), FolderColor(Count)
             End While
+            Dr.Close()
+            Cmd.Connection.Close()
         Catch ex As OleDbException
 
             MsgBox(ex.Message)
+            WordApp.Quit()
 
 
             Exit Sub
@@ -276,7 +281,7 @@ Partial Public Class Word_Generator
         If FolderTest = Nothing Then
             MkDir(R_VFC_Location + "\Required Files")
             SetAttr(R_VFC_Location + "\Required Files", FileAttribute.System)
-            SetAttr(R_VFC_Location + "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location + "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
 
@@ -285,7 +290,7 @@ Partial Public Class Word_Generator
         If FolderTest = Nothing Then
             MkDir(R_VFC_Location + "\Required Files\Documents")
             SetAttr(R_VFC_Location + "\Required Files\Documents", FileAttribute.System)
-            SetAttr(R_VFC_Location + "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location + "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
 
@@ -302,6 +307,7 @@ Partial Public Class Word_Generator
         ' The document is closed before Process.Start so this Word instance no longer holds the
         ' file.
         WordApp.ActiveDocument.Close()
+        WordApp.Quit()
         Me.Close()
 
         'Clean RAM

@@ -32,8 +32,8 @@ Partial Public Class Word_Generator
             With MyCommand1
                 .Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
                 .Connection.Open()
-                ' Reads every drawer row. The arrays hold indices 0 to 20, so at most 21 drawers
-                ' fit, and a 22nd row throws an error that this Catch does not handle.
+                ' Reads every drawer row. The arrays start with indices 0 to 20 and grow with the
+                ' rows read.
                 .CommandText = "SELECT * FROM Filing_Cabinet_Drawers"
                 MyDataReader = .ExecuteReader()
             End With
@@ -44,10 +44,14 @@ Partial Public Class Word_Generator
                 MaxIndex(iConnect) = MyDataReader.Item("MaxIndex").ToString
                 Color(iConnect) = MyDataReader.Item("FolderColor").ToString
                 iConnect += 1
+                If iConnect > UBound(Categories) Then ReDim Preserve Categories(iConnect), MinIndex(iConnect), MaxIndex(iConnect), Color(iConnect)
             End While
+            MyDataReader.Close()
+            MyCommand1.Connection.Close()
 
         Catch myerror As OleDb.OleDbException
             MsgBox(myerror.Message)
+            Word.Quit()
             Exit Sub
         End Try
 
@@ -323,7 +327,7 @@ Partial Public Class Word_Generator
         If FolderCheck = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
         FolderCheck = Nothing
@@ -332,7 +336,7 @@ Partial Public Class Word_Generator
         If FolderCheck = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", FileAttribute.System)
-            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.Hidden)
+            SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
 
@@ -347,6 +351,7 @@ Partial Public Class Word_Generator
             SaveFormsData:=False, SaveAsAOCELetter:=False)
         ' The document is closed before the shell opens the saved file.
         Word.ActiveDocument.Close()
+        Word.Quit()
         Close()
         'Release memory
         NewDoc = Nothing

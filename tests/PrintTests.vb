@@ -5,11 +5,15 @@ Imports System.IO
 ' Print Wizard's evaluation gate. Each print job ends by handing its document to the desktop.
 <Collection("UI")>
 Public Class PrintTests
-    ' Clicks the menu item on a fresh evaluation cabinet and returns the saved document's text.
-    Private Function Print(menuItem As String, document As String) As String
+    ' Clicks the menu item on a fresh evaluation cabinet (after the SQL, if any, has changed its
+    ' database) and returns the saved document's text; the job has told Word to quit by then.
+    Private Function Print(menuItem As String, document As String, Optional statement As String = "") As String
         Dim folder = Cabinet()
         Dim window = MainWindow()
+        If statement <> "" Then Sql(folder, statement)
+        Dim running = Word.Application.Running
         Run(Sub() Assert.Throws(Of Win32Exception)(Sub() Field(window, menuItem).PerformClick()))
+        Assert.Equal(running, Word.Application.Running)
         Return File.ReadAllText(folder & "/Required Files/Documents/" & document).Replace(vbTab, " ")
     End Function
 
@@ -45,6 +49,40 @@ Public Class PrintTests
             at = text.IndexOf(entry, at)
             Assert.True(at >= 0, entry & " is missing or out of order in:" & vbLf & text)
         Next
+    End Sub
+
+    Private Const ManyFolders = "INSERT INTO Filing_Cabinet (File_Index, Name, Category, Marked) WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i < 1098) SELECT 1000+i, 'Folder '||i, 'Accounts', 1 FROM n"
+    Private Const FullDrawer = "INSERT INTO Filing_Cabinet (File_Index, Name, Category) WITH RECURSIVE n(i) AS (SELECT 1 UNION ALL SELECT i+1 FROM n WHERE i < 99) SELECT 103+i, 'Folder '||i, 'Accounts' FROM n"
+    Private Const ElevenDrawers = "INSERT INTO Categories (Category, MinIndex, MaxIndex, FolderColor) WITH RECURSIVE n(i) AS (SELECT 5 UNION ALL SELECT i+1 FROM n WHERE i < 11) SELECT 'Drawer '||i, i*100, i*100+99, 'Blue' FROM n; " &
+        "INSERT INTO Filing_Cabinet (File_Index, Name, Category) SELECT MinIndex+1, Category||' Folder', Category FROM Categories WHERE MinIndex >= 500"
+
+    ' More than 1001 (marked) folders, more than 101 in a drawer, more than ten drawers, a marked
+    ' folder without a name: the document still reaches the last entry.
+    <Theory>
+    <InlineData("Print_Tabs_NPR", "Tabs - Marked.doc", ManyFolders, "2098 - Folder 1098")>
+    <InlineData("Print_Index_Num", "Index - Numerical.doc", ManyFolders, "2098 Folder 1098")>
+    <InlineData("Print_Index_Alp", "Index - Alphabetical.doc", ManyFolders, "2098 Folder 1098")>
+    <InlineData("Print_Index_CatAlpha", "Index - Categorised & Alphabetical.doc", FullDrawer, "202 Folder 99")>
+    <InlineData("Print_Index_CatNumer", "Index - Categorised & Numerical.doc", FullDrawer, "202 Folder 99")>
+    <InlineData("Print_Index_CatAlpha", "Index - Categorised & Alphabetical.doc", ElevenDrawers, "1101 Drawer 11 Folder")>
+    <InlineData("Print_Index_CatNumer", "Index - Categorised & Numerical.doc", ElevenDrawers, "1101 Drawer 11 Folder")>
+    <InlineData("Print_Labels_NPR", "Labels - Marked.doc", "UPDATE Filing_Cabinet SET Name = '' WHERE File_Index = '201'", "402 - Printing")>
+    Public Sub DocumentsReachTheLastEntry(menuItem As String, document As String, statement As String, last As String)
+        Assert.Contains(last, Print(menuItem, document, statement))
+    End Sub
+
+    ' A job that stops early, with nothing marked or the database gone, also tells Word to quit.
+    <Theory>
+    <InlineData("Print_Tabs_NPR", "UPDATE Filing_Cabinet SET Marked = 0")>
+    <InlineData("Print_Index_CatAlpha", "")>
+    Public Sub WordQuitsWhenAJobStopsEarly(menuItem As String, statement As String)
+        Dim folder = Cabinet()
+        Dim window = MainWindow()
+        If statement = "" Then File.Delete(Path.GetDirectoryName(folder) & "/VFC.dll") Else Sql(folder, statement)
+        Dim running = Word.Application.Running
+        Run(Sub() Field(window, menuItem).PerformClick())
+        Assert.Single(Seen)
+        Assert.Equal(running, Word.Application.Running)
     End Sub
 
     <Theory>
