@@ -547,10 +547,10 @@ Partial Public Class FilingCabinet
     Private Sub lbl_Category_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lbl_Category.LinkClicked
         Dim i As Object
 
-        ' Categories has 20 slots, 0 to 19. A string compared with Nothing is also True when it is
-        ' "", so empty slots are skipped. There is no Exit For, so the last matching slot decides
+        ' Every slot of Categories is checked. A string compared with Nothing is also True when it
+        ' is "", so empty slots are skipped. There is no Exit For, so the last matching slot decides
         ' the folder.
-        For i = 0 To 19 Step 1
+        For i = 0 To UBound(Categories) Step 1
             If Categories(i) = Nothing = True Then
             Else
                 If lbl_Category.Text = Categories(i) = True Then

@@ -202,9 +202,11 @@ Partial Public Class FilingCabinet
 
             Counter = 0
             cbx_Category.Items.Clear()
-            ' The category arrays are not resized here. The padding loop below runs to index 20,
-            ' so they must hold at least 21 entries.
+            ' The category arrays keep at least 21 entries, as the padding loop below runs to index
+            ' 20, and grow together to keep one slot past the last drawer for the loops that run to
+            ' CategoryCount.
             While DBReader.Read()
+                If Counter + 1 > UBound(Categories) Then ReDim Preserve Categories(Counter + 1), CategoriesMin(Counter + 1), CategoriesMax(Counter + 1), CategoriesFull(Counter + 1), CategoriesIcon(Counter + 1)
                 Categories(Counter) = DBReader("Category")
                 CategoriesMin(Counter) = DBReader("MinIndex").ToString
                 CategoriesMax(Counter) = DBReader("MaxIndex").ToString

@@ -162,8 +162,9 @@ Partial Public Class FilingCabinet
                 k = 0
                 cbx_Category.Items.Clear()
                 Do While DBReader.Read
-                    ' These arrays are written by position without resizing here, so they must
-                    ' already have a slot for every drawer row.
+                    ' These arrays are written by position, and grow together to keep one slot past
+                    ' the last drawer.
+                    If k + 1 > UBound(Categories) Then ReDim Preserve Categories(k + 1), CategoriesMin(k + 1), CategoriesMax(k + 1), CategoriesFull(k + 1), CategoriesIcon(k + 1)
                     Categories(k) = DBReader.Item("Category")
                     CategoriesMin(k) = DBReader.Item("MinIndex").ToString
                     CategoriesMax(k) = DBReader.Item("MaxIndex").ToString
@@ -293,9 +294,9 @@ Partial Public Class FilingCabinet
         Title.Visible = True
         Keywords.Visible = True
         Category.Visible = True
-        ' Only the first 21 drawer slots are checked. If no drawer name matches the label, the
-        ' category box keeps its previous text.
-        For CategoryNo = 0 To 20
+        ' Every drawer slot is checked. If no drawer name matches the label, the category box
+        ' keeps its previous text.
+        For CategoryNo = 0 To UBound(Categories)
             If Categories(CategoryNo) = lbl_Category.Text Then
                 cbx_Category.Text = CategoriesFull(CategoryNo)
                 Exit For

@@ -303,9 +303,9 @@ Partial Public Class FilingCabinet
         Try
             FileView1.GoUp()
             Dim i
-            ' Only the first 21 entries of CategoriesFull are compared; a shorter array or a
-            ' failing GoUp ends the work through the empty Catch.
-            For i = 0 To 20 Step 1
+            ' Every entry of CategoriesFull is compared; a failing GoUp ends the work through the
+            ' empty Catch.
+            For i = 0 To UBound(CategoriesFull) Step 1
                 If FileView1.CurrentFolderDisplayName = CategoriesFull(i) Then
                     FolderView1.SelectedNode.Expanded = False
                 End If

@@ -234,6 +234,7 @@ Public Class FinderTests
             End Sub)
         Dim results As ListBox = Field(window, "List_Results")
         Assert.Equal({"109 - Tax Returns: tax, returns"}, results.Items.Cast(Of String)())
+    End Sub
 
     ' The index picks the drawer whose range holds its number, bounds included.
     <Fact>
@@ -270,7 +271,7 @@ Public Class FinderTests
     End Sub
 
     ' More than 21 drawers, when the dialog opens and when Add Category (its dialog closed) reads them again
-    ' with more added meanwhile: a drawer past the 21st is picked by its index.
+    ' with more added meanwhile: a drawer past the 21st is picked by its index, and the main window takes them.
     <Fact>
     Public Sub NewFolderTakesMoreThan21Drawers()
         Dim folder = Cabinet()
@@ -284,10 +285,10 @@ Public Class FinderTests
                                     CType(d.Controls.Find("cmd_AddCategory", True)(0), Button).PerformClick()
                                     d.Controls.Find("tbxIndex", True)(0).Text = "3001"
                                     picked = d.Controls.Find("cbxCategory", True)(0).Text
-                                    ' The main window reads the drawers again after the dialog; more than 21 there are not this test's.
-                                    Sql(folder, "DELETE FROM Categories WHERE MinIndex >= 500")
                                     d.Close()
                                 End Sub))
         Assert.Equal("Drawer 30", picked)
+        ' The main window reads them all again after the dialog.
+        Assert.Equal(30, window.cbx_Category.Items.Count)
     End Sub
 End Class
