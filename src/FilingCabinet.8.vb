@@ -180,43 +180,37 @@ Partial Public Class FilingCabinet
                         'update EFolder if there is a change
                         If Chbx_NetworkFolder.Checked <> FileEFolder(ItemCount) Then
                             ' The category folder is created first if it is missing, then the
-                            ' record's folder inside it. Both get the System attribute. EFolder is
-                            ' set only if they are made; on failure a message is shown and the save
-                            ' carries on.
+                            ' record's folder inside it. Both get the System attribute.
                             If Chbx_NetworkFolder.CheckState = CheckState.Checked Then
                                 Dim FolderLoc As Object = R_VFC_Location & "\"
                                 Dim FolderName As Object
                                 Dim FolderResults As Object
                                 FolderName = cbx_Category.Text
-                                Try
-                                    FolderResults = Microsoft.VisualBasic.Dir(FolderLoc & FolderName, FileAttribute.Directory)
-                                    ' Dir returns an empty string when nothing matches, and VB
-                                    ' compares an empty string as equal to Nothing.
-                                    If FolderResults = Nothing Then
-                                        MkDir(FolderLoc & FolderName)
-                                        SetAttr(FolderLoc & FolderName, FileAttribute.System)
-                                    Else
-                                        'do Nothing
-                                    End If
-                                    FolderLoc = FolderLoc & FolderName & "\"
-                                    FolderName = tbx_Index.Text & " - " & tbx_Name.Text
-                                    FolderResults = Nothing
-                                    FolderResults = Microsoft.VisualBasic.Dir(FolderLoc & FolderName, FileAttribute.Directory)
-                                    If FolderResults = Nothing Then
-                                        'code to create the network folder
-                                        MkDir(FolderLoc & FolderName)
-                                        SetAttr(FolderLoc & FolderName, FileAttribute.System)
-                                    Else
+                                FolderResults = Microsoft.VisualBasic.Dir(FolderLoc & FolderName, FileAttribute.Directory)
+                                ' Dir returns an empty string when nothing matches, and VB
+                                ' compares an empty string as equal to Nothing.
+                                If FolderResults = Nothing Then
+                                    MkDir(FolderLoc & FolderName)
+                                    SetAttr(FolderLoc & FolderName, FileAttribute.System)
+                                Else
+                                    'do Nothing
+                                End If
+                                FolderLoc = FolderLoc & FolderName & "\"
+                                FolderName = tbx_Index.Text & " - " & tbx_Name.Text
+                                FolderResults = Nothing
+                                FolderResults = Microsoft.VisualBasic.Dir(FolderLoc & FolderName, FileAttribute.Directory)
+                                If FolderResults = Nothing Then
+                                    'code to create the network folder
+                                    MkDir(FolderLoc & FolderName)
+                                    SetAttr(FolderLoc & FolderName, FileAttribute.System)
+                                Else
 
-                                    End If
-                                    .CommandText = "UPDATE Filing_Cabinet SET EFolder = ? WHERE File_ID = ?"
-                                    .Parameters.Clear()
-                                    .Parameters.AddWithValue("?", CStr(Chbx_NetworkFolder.CheckState))
-                                    .Parameters.AddWithValue("?", File_ID.Text)
-                                    .ExecuteNonQuery()
-                                Catch ex As Exception
-                                    MsgBox(ex.Message, MsgBoxStyle.Information, "Unable to create that folder at this time...")
-                                End Try
+                                End If
+                                .CommandText = "UPDATE Filing_Cabinet SET EFolder = ? WHERE File_ID = ?"
+                                .Parameters.Clear()
+                                .Parameters.AddWithValue("?", CStr(Chbx_NetworkFolder.CheckState))
+                                .Parameters.AddWithValue("?", File_ID.Text)
+                                .ExecuteNonQuery()
                             Else
                                 'you are removing a network folder
                                 Dim FolderLoc As Object = R_VFC_Location & "\"
@@ -258,7 +252,7 @@ Partial Public Class FilingCabinet
                         ' exiting early.
                         BolChanged = False
                     End With
-                Catch ex As OleDb.OleDbException
+                Catch ex As Exception
                     MsgBox(ex.Message)
                     DBCom.Connection.Close()
                     Me.Cursor = Cursors.Default
