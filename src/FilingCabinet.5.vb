@@ -299,9 +299,7 @@ Partial Public Class FilingCabinet
                 .Items.Clear()
                 .BeginUpdate()
                 While DBReader.Read()
-                    If Counter + 1 > UBound(FileIndex) Then ReDim Preserve FileIndex(Counter + 1), FileName(Counter + 1), FileKeyWords(Counter + 1), FileGroup(Counter + 1), FileFullText(Counter + 1), _
-                        FileColour(Counter + 1), FileFullCategory(Counter + 1), FileMinIndex(Counter + 1), FileMaxIndex(Counter + 1), FileEFolder(Counter + 1), _
-                        FileFile_ID(Counter + 1), FileDisabled(Counter + 1), FileMarked(Counter + 1), FileIconIndex(Counter + 1)
+                    If Counter + 1 > UBound(FileIndex) Then GrowFileArrays(Counter + 1)
                     ' RetrieveDB finds a file by comparing against this exact text format.
                     List_Results.Items.Add(DBReader("Index").ToString & " - " & DBReader("FullText").ToString)
                     FileName(Counter) = DBReader("Name").ToString

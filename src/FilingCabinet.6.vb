@@ -107,9 +107,7 @@ Partial Public Class FilingCabinet
                     .BeginUpdate()
                     'Loading of Data
                     Do While DBReader.Read
-                        If k + 1 > UBound(FileIndex) Then ReDim Preserve FileIndex(k + 1), FileName(k + 1), FileKeyWords(k + 1), FileGroup(k + 1), FileFullText(k + 1), _
-                            FileColour(k + 1), FileFullCategory(k + 1), FileMinIndex(k + 1), FileMaxIndex(k + 1), FileEFolder(k + 1), _
-                            FileFile_ID(k + 1), FileDisabled(k + 1), FileMarked(k + 1), FileIconIndex(k + 1)
+                        If k + 1 > UBound(FileIndex) Then GrowFileArrays(k + 1)
                         .Items.Add(DBReader.Item("Index").ToString & " - " & DBReader.Item("FullText").ToString)
                         FileName(k) = DBReader.Item("Name").ToString
                         FileIndex(k) = DBReader.Item("Index").ToString
@@ -361,9 +359,7 @@ Partial Public Class FilingCabinet
                 .BeginUpdate()
                 'Loading of Data
                 Do While RefreshReader.Read
-                    If k + 1 > UBound(FileIndex) Then ReDim Preserve FileIndex(k + 1), FileName(k + 1), FileKeyWords(k + 1), FileGroup(k + 1), FileFullText(k + 1), _
-                        FileColour(k + 1), FileFullCategory(k + 1), FileMinIndex(k + 1), FileMaxIndex(k + 1), FileEFolder(k + 1), _
-                        FileFile_ID(k + 1), FileDisabled(k + 1), FileMarked(k + 1), FileIconIndex(k + 1)
+                    If k + 1 > UBound(FileIndex) Then GrowFileArrays(k + 1)
                     .Items.Add(RefreshReader.Item("Index").ToString & " - " & RefreshReader.Item("FullText").ToString)
                     FileName(k) = RefreshReader.Item("Name").ToString
                     FileIndex(k) = RefreshReader.Item("Index").ToString

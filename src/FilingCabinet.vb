@@ -121,7 +121,8 @@ Partial Public Class FilingCabinet
 
     ''' <summary>
     ''' Bound 20 gives 21 slots, indices 0 to 20, in this and every Categories and icon-name array
-    ''' below. Index 21 throws, and changing the bound means changing all nine arrays together.
+    ''' below. The drawer loads grow the five Categories arrays together past that; the icon-name
+    ''' arrays keep their 21 slots, which the icon code indexes one by one.
     ''' </summary>
     Dim Categories(20) As String
     Dim CategoriesMin(20) As String
@@ -179,6 +180,14 @@ Partial Public Class FilingCabinet
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Grows every File array together to upper bound Size, keeping what they hold.
+    ''' </summary>
+    Private Sub GrowFileArrays(ByVal Size As Integer)
+        ReDim Preserve FileIndex(Size), FileName(Size), FileKeyWords(Size), FileGroup(Size), FileFullText(Size), FileColour(Size), FileFullCategory(Size), _
+            FileMinIndex(Size), FileMaxIndex(Size), FileEFolder(Size), FileFile_ID(Size), FileDisabled(Size), FileMarked(Size), FileIconIndex(Size)
     End Sub
 
 End Class
