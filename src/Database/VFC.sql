@@ -18,7 +18,7 @@ CREATE TABLE Filing_Cabinet (
     Marked BOOLEAN NOT NULL DEFAULT 0,
     EFolder BOOLEAN NOT NULL DEFAULT 0);
 
--- A drawer's file folders follow its renaming and deletion (Categories.vb, Word_Generator.9.vb).
+-- A drawer's file folders follow its renaming and deletion (Categories.vb, Word_Generator.Checks.vb).
 CREATE TRIGGER DrawerRenamed AFTER UPDATE OF Category ON Categories BEGIN
     UPDATE Filing_Cabinet SET Category = new.Category WHERE Category = old.Category; END;
 CREATE TRIGGER DrawerDeleted AFTER DELETE ON Categories BEGIN
