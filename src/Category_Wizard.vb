@@ -35,7 +35,7 @@ Public Class Category_Wizard
     ''' Close-time handler. All twenty category slots are checked before deciding. One changed slot
     ''' is enough to force the restart path.
     ''' </summary>
-    Private Sub Import_Wizard_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Category_Wizard_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim bool_Close As Boolean = False
 
         If Cat_Control1.Categories1.bol_Reload = True Then
@@ -131,7 +131,7 @@ Public Class Category_Wizard
     ''' The returned edition string is discarded; only the control changes made by VersionCheck
     ''' matter here.
     ''' </summary>
-    Private Sub Import_Wizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Category_Wizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         VersionCheck()
     End Sub
 

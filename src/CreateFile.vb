@@ -291,7 +291,7 @@ Public Class CreateFile
     ''' VersionCheck must run first because it sets NetworkDBConnectionString and R_VFC_Location,
     ''' which are used by every query and path in this form.
     ''' </summary>
-    Private Sub Edit_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub CreateFile_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         VersionCheck()
 

@@ -516,7 +516,7 @@ Partial Public Class FilingCabinet
         Safe_Mode.Checked = True
         Advanced_Mode.Checked = False
 
-        FileFinder2_Resize(Me, e)
+        FilingCabinet_Resize(Me, e)
 
         mnu_LicenseCategory.Visible = False
         mnu_Setup_Wizard.Visible = False
@@ -535,7 +535,7 @@ Partial Public Class FilingCabinet
         Advanced_Mode.Checked = True
         Safe_Mode.Checked = False
 
-        FileFinder2_Resize(Me, e)
+        FilingCabinet_Resize(Me, e)
 
         mnu_LicenseCategory.Visible = True
         mnu_Setup_Wizard.Visible = True
@@ -574,7 +574,7 @@ Partial Public Class FilingCabinet
         VersionCheck()
     End Sub
 
-    Private Sub MenuItem39_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_LicenseCategory.Click
+    Private Sub mnu_LicenseCategory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_LicenseCategory.Click
         Dim SettingsTips As New Category_Wizard
         SettingsTips.ShowDialog()
     End Sub

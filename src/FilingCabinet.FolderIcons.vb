@@ -203,7 +203,7 @@ Partial Public Class FilingCabinet
     ''' The balloon and animation are on only while minimised; maximised and normal both turn them
     ''' off.
     ''' </summary>
-    Private Sub FileFinder2_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
+    Private Sub FilingCabinet_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
         Select Case Me.WindowState
             Case FormWindowState.Maximized
                 ShellNotifyIcon1.BalloonStyle = False

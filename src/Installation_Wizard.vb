@@ -201,7 +201,7 @@ Public Class Installation_Wizard
         Wizard_Refresh()
     End Sub
 
-    Private Sub cmdNetworkFolderLibrary_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVFC_Location.Click
+    Private Sub cmdVFC_Location_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdVFC_Location.Click
         Wizard_Network_Folder_Location()
         Wizard_Refresh()
     End Sub
@@ -211,7 +211,7 @@ Public Class Installation_Wizard
         Wizard_Refresh()
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Installation_Wizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Wizard_Refresh()
     End Sub
 

@@ -90,7 +90,7 @@ Public Class Print_Wizard
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Print_Wizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' This must run before any query, as it sets NetworkDBConnectionString from the registry
         ' and enables or disables the Next button.

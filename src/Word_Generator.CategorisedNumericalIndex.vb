@@ -23,7 +23,7 @@ Partial Public Class Word_Generator
 
         ' Word is driven by late binding, which is why the file needs Option Strict Off. Word must
         ' be installed on the machine.
-        Dim myexcel As Object = CreateObject("Word.Application")
+        Dim WordApp As Object = CreateObject("Word.Application")
         Dim NoOfRecs, CategoryArrayN1(100), IndexArrayN1(100), NameArrayN1(100), FolderColourArrayN1(100) As String
         Dim ProgressCount As Object
 
@@ -78,7 +78,7 @@ Partial Public Class Word_Generator
 
         Catch myerror As OleDbException
             MsgBox(myerror.Message)
-            myexcel.Quit()
+            WordApp.Quit()
             Exit Sub
 
         End Try
@@ -100,7 +100,7 @@ Partial Public Class Word_Generator
         Me.Refresh()
 
 
-        DOC = myexcel.Documents.Add
+        DOC = WordApp.Documents.Add
         With DOC.PageSetup
             .LineNumbering.Active = False
             .Orientation = 0
@@ -130,49 +130,49 @@ Partial Public Class Word_Generator
 
 
         ' Closes a split pane so the header and footer seeks below act on a single pane.
-        If myexcel.ActiveWindow.View.SplitSpecial <> 0 Then myexcel.ActiveWindow.Panes.Item(2).Close()
+        If WordApp.ActiveWindow.View.SplitSpecial <> 0 Then WordApp.ActiveWindow.Panes.Item(2).Close()
 
         ' Normal (1) and outline (2) views are switched to print layout (3), because SeekView to a
         ' header or footer needs print layout.
-        If (myexcel.ActiveWindow.ActivePane.View.Type = 1) Or (myexcel.ActiveWindow.ActivePane.View.Type = 2) Then _
-            myexcel.ActiveWindow.ActivePane.View.Type = 3
+        If (WordApp.ActiveWindow.ActivePane.View.Type = 1) Or (WordApp.ActiveWindow.ActivePane.View.Type = 2) Then _
+            WordApp.ActiveWindow.ActivePane.View.Type = 3
 
         'Add Footer
 
-        myexcel.ActiveWindow.ActivePane.View.SeekView = 9 'wdSeekCurrentPageFooter
-        myexcel.Selection.ParagraphFormat.TabStops.ClearAll()
+        WordApp.ActiveWindow.ActivePane.View.SeekView = 9 'wdSeekCurrentPageFooter
+        WordApp.Selection.ParagraphFormat.TabStops.ClearAll()
 
 
-        myexcel.Selection.Font.Name = "Times New Roman"
-        myexcel.Selection.Font.Size = 14
-        myexcel.Selection.Font.Bold = True
-        myexcel.Selection.Font.Color = 0
+        WordApp.Selection.Font.Name = "Times New Roman"
+        WordApp.Selection.Font.Size = 14
+        WordApp.Selection.Font.Bold = True
+        WordApp.Selection.Font.Color = 0
         ' The first footer line is the licensee, in 14pt bold, followed by a 10pt dark blue
         ' subtitle.
-        myexcel.Selection.TypeText(Text:=R_Licensed_To)
-        myexcel.Selection.TypeParagraph()
+        WordApp.Selection.TypeText(Text:=R_Licensed_To)
+        WordApp.Selection.TypeParagraph()
 
-        myexcel.Selection.Font.Name = "Times New Roman"
-        myexcel.Selection.Font.Size = 10
-        myexcel.Selection.Font.Color = 8388608 'wdColorDarkBlue
-        myexcel.Selection.Font.Bold = False
-        myexcel.Selection.TypeText(Text:="Categorised & Numerical Index")
+        WordApp.Selection.Font.Name = "Times New Roman"
+        WordApp.Selection.Font.Size = 10
+        WordApp.Selection.Font.Color = 8388608 'wdColorDarkBlue
+        WordApp.Selection.Font.Bold = False
+        WordApp.Selection.TypeText(Text:="Categorised & Numerical Index")
 
-        myexcel.ActiveWindow.View.SeekView = 10 'wdSeekCurrentPageHeader
+        WordApp.ActiveWindow.View.SeekView = 10 'wdSeekCurrentPageHeader
 
-        myexcel.Selection.ParagraphFormat.TabStops.ClearAll()
+        WordApp.Selection.ParagraphFormat.TabStops.ClearAll()
         ' A centre-aligned tab (alignment 1) at 240 pt. The vbTab typed before the text places it
         ' on this stop.
-        myexcel.Selection.ParagraphFormat.TabStops.Add(Position:=240, Alignment:=1, Leader:=0)
-        myexcel.Selection.Font.Name = "Times New Roman"
-        myexcel.Selection.Font.Size = 8
-        myexcel.Selection.Font.Color = 8388608 'wdColorDarkBlue
+        WordApp.Selection.ParagraphFormat.TabStops.Add(Position:=240, Alignment:=1, Leader:=0)
+        WordApp.Selection.Font.Name = "Times New Roman"
+        WordApp.Selection.Font.Size = 8
+        WordApp.Selection.Font.Color = 8388608 'wdColorDarkBlue
 
-        myexcel.Selection.Font.Bold = True
-        myexcel.Selection.TypeText(Text:=vbTab & "Created by the Contoso Software Virtual Filing Cabinet - www.contoso-software.example")
+        WordApp.Selection.Font.Bold = True
+        WordApp.Selection.TypeText(Text:=vbTab & "Created by the Contoso Software Virtual Filing Cabinet - www.contoso-software.example")
 
         ' Returns to the body so the tables are not inserted into the header.
-        myexcel.ActiveWindow.ActivePane.View.SeekView = 0 'wdSeekMainDocument
+        WordApp.ActiveWindow.ActivePane.View.SeekView = 0 'wdSeekMainDocument
 
         TableGridColumns = 2
 
@@ -224,7 +224,7 @@ Partial Public Class Word_Generator
 
                 Catch myerror As OleDbException
                     MsgBox(myerror.Message)
-                    myexcel.Quit()
+                    WordApp.Quit()
                     Exit Sub
 
                 End Try
@@ -234,44 +234,44 @@ Partial Public Class Word_Generator
                 TableGridHeading = CategoryCountC + 2
                 ' Every drawer after the first begins on a new page. Unit 6 is the whole story.
                 If I1 > 0 Then
-                    myexcel.Selection.EndKey(Unit:=6, Extend:=0) 'wdStory, wdMove
-                    myexcel.Selection.InsertBreak([Type]:=7) 'wdPageBreak
+                    WordApp.Selection.EndKey(Unit:=6, Extend:=0) 'wdStory, wdMove
+                    WordApp.Selection.InsertBreak([Type]:=7) 'wdPageBreak
                 Else
-                    myexcel.Selection.TypeParagraph()
+                    WordApp.Selection.TypeParagraph()
                 End If
 
-                ws = myexcel.Selection.Range
+                ws = WordApp.Selection.Range
 
                 ' Behaviour 1 gives a Word 2000 style table and AutoFit 0 keeps the column widths
                 ' fixed.
                 Mycells = ws.Tables.Add(ws, TableGridHeading, TableGridColumns, 1, 0)
-                myexcel.Selection.Tables.Item(1).Select()
+                WordApp.Selection.Tables.Item(1).Select()
 
                 ' Font size shrinks with row count: 51 to 58 rows gives 10pt, 59 to 65 gives 9pt,
                 ' and more than 65 gives 8pt.
                 If TableGridHeading > 65 Then
-                    myexcel.Selection.Font.Size = 8
+                    WordApp.Selection.Font.Size = 8
                 ElseIf TableGridHeading > 58 Then
-                    myexcel.Selection.Font.Size = 9
+                    WordApp.Selection.Font.Size = 9
                 ElseIf TableGridHeading > 50 Then
-                    myexcel.Selection.Font.Size = 10
+                    WordApp.Selection.Font.Size = 10
                 ElseIf TableGridHeading <= 50 Then
-                    myexcel.Selection.Font.Size = 12
+                    WordApp.Selection.Font.Size = 12
                 End If
 
-                myexcel.Selection.Tables.Item(1).Spacing = 0
-                myexcel.Selection.Tables.Item(1).AllowPageBreaks = True
-                myexcel.Selection.Tables.Item(1).AllowAutoFit = False
-                myexcel.Selection.Cells.VerticalAlignment = 1
-                myexcel.Selection.Tables.Item(1).Rows.Alignment = 0
+                WordApp.Selection.Tables.Item(1).Spacing = 0
+                WordApp.Selection.Tables.Item(1).AllowPageBreaks = True
+                WordApp.Selection.Tables.Item(1).AllowAutoFit = False
+                WordApp.Selection.Cells.VerticalAlignment = 1
+                WordApp.Selection.Tables.Item(1).Rows.Alignment = 0
 
-                myexcel.Selection.Tables.Item(1).Select()
+                WordApp.Selection.Tables.Item(1).Select()
                 ' 76.7 + 320 = 396.7 pt, which is narrower than the 481.95 pt text width (595.35 -
                 ' 2 × 56.7).
-                myexcel.Selection.Columns.Item(1).PreferredWidth = 76.7
-                myexcel.Selection.Columns.Item(2).PreferredWidth = 320
+                WordApp.Selection.Columns.Item(1).PreferredWidth = 76.7
+                WordApp.Selection.Columns.Item(2).PreferredWidth = 320
 
-                myexcel.Selection.Tables.Item(1).Rows.Alignment = 0
+                WordApp.Selection.Tables.Item(1).Rows.Alignment = 0
 
                 With Mycells
                     ' Removes the top, left, bottom, right, inside horizontal, inside vertical and
@@ -287,28 +287,28 @@ Partial Public Class Word_Generator
                     .Borders.Shadow = False
                 End With
 
-                myexcel.Selection.Tables.Item(1).Select()
+                WordApp.Selection.Tables.Item(1).Select()
                 Mycells.Cell(1, 1).Select()
-                myexcel.Selection.MoveRight(Unit:=1, Count:=1)
+                WordApp.Selection.MoveRight(Unit:=1, Count:=1)
 
                 ' For example, MinIndex 1, MaxIndex 50 and Category "Accounts" give "1 - 50
                 ' Accounts", typed into cell (1,2).
                 NumericFolderTitleN = MinIndexArrayC(I1) & " - " & MaxIndexArrayC(I1) & " " & CategoryArrayC(I1)
-                myexcel.Selection.TypeText(Text:=NumericFolderTitleN)
+                WordApp.Selection.TypeText(Text:=NumericFolderTitleN)
                 ' Extends the selection back to the line start so only the title becomes 16pt
                 ' bold.
-                myexcel.Selection.HomeKey(Unit:=5, Extend:=1)
-                myexcel.Selection.Font.Bold = True
-                myexcel.Selection.Font.Size = 16
-                myexcel.Selection.HomeKey(Unit:=5)
-                myexcel.Selection.MoveLeft(Unit:=1, Count:=1)
+                WordApp.Selection.HomeKey(Unit:=5, Extend:=1)
+                WordApp.Selection.Font.Bold = True
+                WordApp.Selection.Font.Size = 16
+                WordApp.Selection.HomeKey(Unit:=5)
+                WordApp.Selection.MoveLeft(Unit:=1, Count:=1)
 
 
                 ' The selection extended here is the range that gets the drawer colour shading.
-                myexcel.Selection.MoveRight(Unit:=1, Count:=3, Extend:=1)
+                WordApp.Selection.MoveRight(Unit:=1, Count:=3, Extend:=1)
 
 
-                With myexcel.Selection.Cells
+                With WordApp.Selection.Cells
                     With .Shading
                         .Texture = 0
                         .ForegroundPatternColor = -16777216 'wdcolorAutomatic
@@ -364,19 +364,19 @@ DoNothing:
 
 
                     Mycells.Cell(hi, 1).Select()
-                    myexcel.Selection.Font.Name = "Times New Roman"
-                    myexcel.Selection.Font.Color = 0
-                    myexcel.Selection.Font.Bold = True
-                    myexcel.Selection.TypeText(Text:=IndexArrayN1(CategoryCountC))
+                    WordApp.Selection.Font.Name = "Times New Roman"
+                    WordApp.Selection.Font.Color = 0
+                    WordApp.Selection.Font.Bold = True
+                    WordApp.Selection.TypeText(Text:=IndexArrayN1(CategoryCountC))
                     lblIndex.Text = IndexArrayN1(CategoryCountC)
 
                     lblCategory.Text = CategoryArrayN1(CategoryCountC)
 
                     Mycells.Cell(hi, 2).Select()
-                    myexcel.Selection.Font.Name = "Times New Roman"
-                    myexcel.Selection.Font.Color = 0
-                    myexcel.Selection.Font.Bold = False
-                    myexcel.Selection.TypeText(Text:=NameArrayN1(CategoryCountC))
+                    WordApp.Selection.Font.Name = "Times New Roman"
+                    WordApp.Selection.Font.Color = 0
+                    WordApp.Selection.Font.Bold = False
+                    WordApp.Selection.TypeText(Text:=NameArrayN1(CategoryCountC))
                     lblName.Text = NameArrayN1(CategoryCountC)
 
                     Me.Refresh()
@@ -436,16 +436,16 @@ DoNothing:
 
         ' Protection is applied before SaveAs so that the saved file carries it. Type 2 allows
         ' only form fields.
-        myexcel.ActiveDocument.Protect(2, True, "Copyright")
+        WordApp.ActiveDocument.Protect(2, True, "Copyright")
         ' FileFormat 0 is the Word .doc format, which matches the extension.
-        myexcel.ActiveDocument.SaveAs(FileName:=FileName, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
-        myexcel.ActiveDocument.Close()
-        myexcel.Quit()
+        WordApp.ActiveDocument.SaveAs(FileName:=FileName, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
+        WordApp.ActiveDocument.Close()
+        WordApp.Quit()
 
         Me.Close()
 
         DOC = Nothing
-        myexcel = Nothing
+        WordApp = Nothing
         ' Opens the saved file with whatever application is associated with .doc.
         Process.Start(FileName)
 

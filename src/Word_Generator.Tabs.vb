@@ -11,8 +11,8 @@ Partial Public Class Word_Generator
 
         Me.Refresh()
 
-        Dim xlApp As Object
-        xlApp = CreateObject("Word.Application")
+        Dim WordApp As Object
+        WordApp = CreateObject("Word.Application")
 
         ' Each array starts with indices 0 to 1000 and grows with the marked records read.
         Dim CategorisedCatArray(1000) As String, CategorisedIndexArray(1000) As String, CategorisedNameArray(1000) As String, CategorisedColourArray(1000) As String
@@ -49,7 +49,7 @@ Partial Public Class Word_Generator
             CategorisedMarkedCMD.Connection.Close()
         Catch OleDbException As OleDb.OleDbException
             MsgBox(OleDbException.Message)
-            xlApp.Quit()
+            WordApp.Quit()
             Exit Sub
         End Try
 
@@ -57,7 +57,7 @@ Partial Public Class Word_Generator
         If ArrayCount = 0 Then
             MsgBox("There are no marked folders to create tabs for, please edit and select marked for any items you wish to print first, then run the marked tabs again.", MsgBoxStyle.Information, "No Marked Items to Print...")
             Me.Refresh()
-            xlApp.Quit()
+            WordApp.Quit()
             Close()
             Exit Sub
         End If
@@ -69,7 +69,7 @@ Partial Public Class Word_Generator
         Me.Refresh()
 
         Dim NewDoc As Object
-        NewDoc = xlApp.Documents.Add
+        NewDoc = WordApp.Documents.Add
         With NewDoc.PageSetup
             .LineNumbering.Active = False
             .Orientation = 0
@@ -95,58 +95,58 @@ Partial Public Class Word_Generator
             .GutterPos = 0
         End With
 
-        If xlApp.ActiveWindow.View.SplitSpecial <> 0 Then
-            xlApp.ActiveWindow.Panes.Item(2).Close()
+        If WordApp.ActiveWindow.View.SplitSpecial <> 0 Then
+            WordApp.ActiveWindow.Panes.Item(2).Close()
         End If
 
-        If xlApp.ActiveWindow.ActivePane.View.Type = 1 _
-            Or xlApp.ActiveWindow.ActivePane.View.Type = 2 Then
-            xlApp.ActiveWindow.ActivePane.View.Type = 3
+        If WordApp.ActiveWindow.ActivePane.View.Type = 1 _
+            Or WordApp.ActiveWindow.ActivePane.View.Type = 2 Then
+            WordApp.ActiveWindow.ActivePane.View.Type = 3
         End If
-        xlApp.ActiveWindow.ActivePane.View.SeekView = 9
-        xlApp.Selection.ParagraphFormat.TabStops.ClearAll()
-        xlApp.Selection.ParagraphFormat.TabStops.Add(Position:=14.17, Alignment:=0, Leader:=0)
-        xlApp.Selection.ParagraphFormat.TabStops.Add(Position:=467, Alignment:=2, Leader:=0)
+        WordApp.ActiveWindow.ActivePane.View.SeekView = 9
+        WordApp.Selection.ParagraphFormat.TabStops.ClearAll()
+        WordApp.Selection.ParagraphFormat.TabStops.Add(Position:=14.17, Alignment:=0, Leader:=0)
+        WordApp.Selection.ParagraphFormat.TabStops.Add(Position:=467, Alignment:=2, Leader:=0)
 
-        With xlApp.Selection.Font
+        With WordApp.Selection.Font
             .Name = "Times New Roman"
             .Size = 14
             .Bold = True
             .Color = 0
         End With
 
-        xlApp.Selection.TypeText(Text:=R_Licensed_To)
-        xlApp.Selection.TypeParagraph()
+        WordApp.Selection.TypeText(Text:=R_Licensed_To)
+        WordApp.Selection.TypeParagraph()
 
-        With xlApp.Selection.Font
+        With WordApp.Selection.Font
             .Name = "Times New Roman"
             .Size = 12
             .Color = 8388608
             .Bold = False
         End With
 
-        xlApp.Selection.TypeText(Text:="CRYSTAL TABS")
-        xlApp.Selection.TypeParagraph()
+        WordApp.Selection.TypeText(Text:="CRYSTAL TABS")
+        WordApp.Selection.TypeParagraph()
 
-        xlApp.Selection.TypeText(Text:="HANDY HINT! - Use Card Stock when printing - it won't fall out of your tabs later on!")
-        xlApp.Selection.TypeParagraph()
+        WordApp.Selection.TypeText(Text:="HANDY HINT! - Use Card Stock when printing - it won't fall out of your tabs later on!")
+        WordApp.Selection.TypeParagraph()
 
-        xlApp.ActiveWindow.View.SeekView = 10
-        xlApp.Selection.ParagraphFormat.TabStops.ClearAll()
-        xlApp.Selection.ParagraphFormat.TabStops.Add(Position:=237, Alignment:=1, Leader:=0)
+        WordApp.ActiveWindow.View.SeekView = 10
+        WordApp.Selection.ParagraphFormat.TabStops.ClearAll()
+        WordApp.Selection.ParagraphFormat.TabStops.Add(Position:=237, Alignment:=1, Leader:=0)
 
-        With xlApp.Selection.Font
+        With WordApp.Selection.Font
             .Name = "Times New Roman"
             .Size = 12
             .Color = 8388608
             .Bold = True
         End With
 
-        xlApp.Selection.TypeText(Text:=vbTab & "Created by the Example Software Virtual Filing Cabinet - www.vendor.example")
+        WordApp.Selection.TypeText(Text:=vbTab & "Created by the Example Software Virtual Filing Cabinet - www.vendor.example")
 
-        xlApp.ActiveWindow.ActivePane.View.SeekView = 0
-        xlApp.Selection.WholeStory()
-        xlApp.Selection.Font.Size = 1
+        WordApp.ActiveWindow.ActivePane.View.SeekView = 0
+        WordApp.Selection.WholeStory()
+        WordApp.Selection.Font.Size = 1
 
         Dim Buggy0 As String
         Dim Buggy1 As String
@@ -173,32 +173,32 @@ Partial Public Class Word_Generator
         Dim WDStorage As Object
         Dim BuggyRuleNo As Object
 
-        WDStorage = xlApp.Selection.Range
+        WDStorage = WordApp.Selection.Range
         BuggyRuleNo = WDStorage.Tables.Add(WDStorage, Buggy0, Buggy1, 1, 0)
 
         ' The row, column and cell settings that follow go through the Selection, so the table is
         ' selected first. It is selected again before the column width is set.
-        xlApp.Selection.Tables.Item(1).Select()
+        WordApp.Selection.Tables.Item(1).Select()
 
-        xlApp.Selection.Tables.Item(1).TopPadding = 2.83
-        xlApp.Selection.Tables.Item(1).BottomPadding = 2.83
-        xlApp.Selection.Tables.Item(1).LeftPadding = 5.39
-        xlApp.Selection.Tables.Item(1).RightPadding = 5.39
+        WordApp.Selection.Tables.Item(1).TopPadding = 2.83
+        WordApp.Selection.Tables.Item(1).BottomPadding = 2.83
+        WordApp.Selection.Tables.Item(1).LeftPadding = 5.39
+        WordApp.Selection.Tables.Item(1).RightPadding = 5.39
 
-        xlApp.Selection.Tables.Item(1).Spacing = 0
-        xlApp.Selection.Tables.Item(1).AllowPageBreaks = True
-        xlApp.Selection.Tables.Item(1).AllowAutoFit = False
-        xlApp.Selection.Rows.HeightRule = 2
-        xlApp.Selection.Rows.Height = 38.83
-        xlApp.Selection.Cells.VerticalAlignment = 0
-        xlApp.Selection.Tables.Item(1).Rows.Alignment = 0
+        WordApp.Selection.Tables.Item(1).Spacing = 0
+        WordApp.Selection.Tables.Item(1).AllowPageBreaks = True
+        WordApp.Selection.Tables.Item(1).AllowAutoFit = False
+        WordApp.Selection.Rows.HeightRule = 2
+        WordApp.Selection.Rows.Height = 38.83
+        WordApp.Selection.Cells.VerticalAlignment = 0
+        WordApp.Selection.Tables.Item(1).Rows.Alignment = 0
 
-        xlApp.Selection.Tables.Item(1).Select()
+        WordApp.Selection.Tables.Item(1).Select()
         ' Three columns of 158.76 pt come to 476.28 pt. The text width is 595.35 - 2 * 56.7 =
         ' 481.95 pt, so the grid fits inside the margins with 5.67 pt to spare.
-        xlApp.Selection.Columns.PreferredWidth = 158.76
+        WordApp.Selection.Columns.PreferredWidth = 158.76
 
-        xlApp.Selection.Tables.Item(1).Rows.Alignment = 1
+        WordApp.Selection.Tables.Item(1).Rows.Alignment = 1
 
         With BuggyRuleNo
 
@@ -279,7 +279,7 @@ Partial Public Class Word_Generator
                 ' selected before it is written.
                 With BuggyRuleNo.Cell(I, J)
                     .Select()
-                    With xlApp.Selection.Cells.Shading
+                    With WordApp.Selection.Cells.Shading
                         ' "White", "Black" and any unlisted colour name leave the cell's shading
                         ' unchanged.
                         Select Case CategorisedColourArray(ArrayCount)
@@ -308,32 +308,32 @@ Partial Public Class Word_Generator
                             Case Else
                         End Select
                     End With
-                    xlApp.Selection.Font.Name = "Times New Roman"
-                    xlApp.Selection.Font.Size = 12
-                    xlApp.Selection.Font.Color = 0
-                    xlApp.Selection.Font.Bold = True
+                    WordApp.Selection.Font.Name = "Times New Roman"
+                    WordApp.Selection.Font.Size = 12
+                    WordApp.Selection.Font.Color = 0
+                    WordApp.Selection.Font.Bold = True
 
-                    xlApp.Selection.TypeText(Text:=CategorisedIndexArray(ArrayCount) + " - ")
+                    WordApp.Selection.TypeText(Text:=CategorisedIndexArray(ArrayCount) + " - ")
                     lblIndex.Text = CategorisedIndexArray(ArrayCount)
                     lblCategory.Text = CategorisedCatArray(ArrayCount)
 
                     ' Names over 40 characters use 10 point instead of 11, so longer names take
                     ' less room in the cell.
                     If Len(CategorisedNameArray(ArrayCount)) > 40 Then
-                        xlApp.Selection.Font.Name = "Times New Roman"
-                        xlApp.Selection.Font.Size = 10
-                        xlApp.Selection.Font.Color = 0
-                        xlApp.Selection.Font.Bold = False
-                        xlApp.Selection.TypeText(Text:=CategorisedNameArray(ArrayCount))
+                        WordApp.Selection.Font.Name = "Times New Roman"
+                        WordApp.Selection.Font.Size = 10
+                        WordApp.Selection.Font.Color = 0
+                        WordApp.Selection.Font.Bold = False
+                        WordApp.Selection.TypeText(Text:=CategorisedNameArray(ArrayCount))
                         lblName.Text = CategorisedNameArray(ArrayCount)
                         Me.Refresh()
                         ArrayCount += 1
                     Else
-                        xlApp.Selection.Font.Name = "Times New Roman"
-                        xlApp.Selection.Font.Size = 11
-                        xlApp.Selection.Font.Color = 0
-                        xlApp.Selection.Font.Bold = False
-                        xlApp.Selection.TypeText(Text:=CategorisedNameArray(ArrayCount) + " ")
+                        WordApp.Selection.Font.Name = "Times New Roman"
+                        WordApp.Selection.Font.Size = 11
+                        WordApp.Selection.Font.Color = 0
+                        WordApp.Selection.Font.Bold = False
+                        WordApp.Selection.TypeText(Text:=CategorisedNameArray(ArrayCount) + " ")
                         lblName.Text = CategorisedNameArray(ArrayCount)
                         Me.Refresh()
                         ArrayCount += 1
@@ -342,7 +342,7 @@ Partial Public Class Word_Generator
             Next
         Next
 
-        xlApp.Selection.HomeKey(Unit:=6, Extend:=0)
+        WordApp.Selection.HomeKey(Unit:=6, Extend:=0)
 
         Dim VFC_Docs_Folder As String
         VFC_Docs_Folder = ""
@@ -373,16 +373,16 @@ Partial Public Class Word_Generator
         VFC_Docs_Folder = R_VFC_Location & "\Required Files\Documents\Tabs - Marked.doc"
 
         ' Protection is applied before SaveAs so that it is stored in the saved file.
-        xlApp.ActiveDocument.Protect(2, True, "Copyright")
-        xlApp.ActiveDocument.SaveAs(FileName:=VFC_Docs_Folder, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
-        xlApp.ActiveDocument.Close()
-        xlApp.Quit()
+        WordApp.ActiveDocument.Protect(2, True, "Copyright")
+        WordApp.ActiveDocument.SaveAs(FileName:=VFC_Docs_Folder, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
+        WordApp.ActiveDocument.Close()
+        WordApp.Quit()
         ' The progress form closes before the saved document is opened with its associated
         ' application.
         Close()
 
         NewDoc = Nothing
-        xlApp = Nothing
+        WordApp = Nothing
         Process.Start(VFC_Docs_Folder)
 
     End Sub
