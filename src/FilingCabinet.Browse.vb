@@ -68,7 +68,7 @@ Partial Public Class FilingCabinet
                                 picture_fix.Visible = False
                                 ' A colour not listed below leaves the previous background image
                                 ' in place.
-                                FolderColor = CStr(myReader("FolderColor").ToString)
+                                FolderColor = myReader("FolderColor").ToString
                                 If FolderColor = "White" Then
                                     FileFinder_Background.BackgroundImage = My.Resources.SD_White
                                 ElseIf FolderColor = "Black" Then
@@ -142,7 +142,7 @@ Partial Public Class FilingCabinet
 
                                     '' check the folder icon color
                                     picture_fix.Visible = False
-                                    FolderColor = CStr(myReader("FolderColor").ToString)
+                                    FolderColor = myReader("FolderColor").ToString
                                     If FolderColor = "White" Then
                                         FileFinder_Background.BackgroundImage = My.Resources.SD_Drawer_White
                                     ElseIf FolderColor = "Black" Then

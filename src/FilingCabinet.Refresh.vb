@@ -1,15 +1,6 @@
-Imports cor = System.Text
 Imports System.IO
-Imports System.Security
-Imports cco = System.Configuration
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.TextBox
 Imports System.Data.OleDb
-Imports System.Security.Cryptography
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ToolBar
-Imports System.Windows.Forms.VisualStyles.VisualStyleElement.ProgressBar
 Imports System.Windows.Forms
-Imports System.Math
 Imports System.Data
 Imports SkySoftware.FolderViewControl
 Imports SkySoftware.FileViewControl
@@ -36,11 +27,11 @@ Partial Public Class FilingCabinet
         Dim DBReader As OleDbDataReader
 
         'Load Splash
-        Dim SplashImage As New Splash
+        Dim Splash_Form As New Splash
         Dim k As Object = 0
-        My.Application.SplashScreen = SplashImage
+        My.Application.SplashScreen = Splash_Form
         My.Application.SplashScreen.Visible = True
-        SplashImage.Refresh()
+        Splash_Form.Refresh()
 
         FileView1.ViewStyle = Val(My.Settings.FileView_ViewType)
 

@@ -1,7 +1,6 @@
 Imports System.Data
 Imports System.Data.OleDb
 Imports System.IO
-Imports System.Security.Cryptography
 
 Imports SkySoftware.ShellObjects
 Imports SkySoftware.FolderViewControl

@@ -10,12 +10,12 @@ Partial Public Class FilingCabinet
         Me.Cursor = Cursors.WaitCursor
         Dim BolUpdatedDirectory As Boolean = False
         Dim CurrentListItem
-        Dim ItemCount
+        Dim FileNo
 
         Dim DBCom As New OleDb.OleDbCommand
         'go through and match the file_index.text to the index in the database
-        For ItemCount = 0 To FileCount - 1
-            If FileIndex(ItemCount) = lbl_Index.Text Then
+        For FileNo = 0 To FileCount - 1
+            If FileIndex(FileNo) = lbl_Index.Text Then
                 Exit For
             End If
         Next
@@ -47,7 +47,7 @@ Partial Public Class FilingCabinet
                                     .ExecuteNonQuery()
 
                                     lbl_Index.Text = tbx_Index.Text
-                                    FileIndex(ItemCount) = tbx_Index.Text
+                                    FileIndex(FileNo) = tbx_Index.Text
                                 Catch ex As Exception
                                     MsgBox(ex.Message, MsgBoxStyle.Critical, "Unable to rename the directory at this time...")
                                     DBCom.Connection.Close()
@@ -61,7 +61,7 @@ Partial Public Class FilingCabinet
                                 .Parameters.AddWithValue("?", File_ID.Text)
                                 .ExecuteNonQuery()
                                 lbl_Index.Text = tbx_Index.Text
-                                FileIndex(ItemCount) = tbx_Index.Text
+                                FileIndex(FileNo) = tbx_Index.Text
                             End If
                         End If
                         If lbl_Name.Text <> tbx_Name.Text Then
@@ -77,7 +77,7 @@ Partial Public Class FilingCabinet
                                     .ExecuteNonQuery()
 
                                     lbl_Name.Text = tbx_Name.Text
-                                    FileName(ItemCount) = tbx_Name.Text
+                                    FileName(FileNo) = tbx_Name.Text
                                 Catch ex As Exception
                                     MsgBox(ex.Message, MsgBoxStyle.Critical, "Unable to rename the directory at this time...")
                                     DBCom.Connection.Close()
@@ -91,18 +91,18 @@ Partial Public Class FilingCabinet
                                 .Parameters.AddWithValue("?", File_ID.Text)
                                 .ExecuteNonQuery()
                                 lbl_Name.Text = tbx_Name.Text
-                                FileName(ItemCount) = tbx_Name.Text
+                                FileName(FileNo) = tbx_Name.Text
                             End If
                         End If
 
                         'move the folder if there is one
                         If cbx_Category.SelectedIndex <> -1 Then
-                            ' The old category is read from the cached arrays at ItemCount.
-                            If FileFullCategory(ItemCount) <> cbx_Category.Text Then
+                            ' The old category is read from the cached arrays at FileNo.
+                            If FileFullCategory(FileNo) <> cbx_Category.Text Then
                                 ' Both paths use the new index and name, because any rename above
                                 ' has already been applied to the folder. For example, category
                                 ' "Tax" becomes R_VFC_Location & "\Tax\12 - Accounts".
-                                Dim DirectoryLocation As Object = R_VFC_Location & "\" & FileFullCategory(ItemCount) & "\" & tbx_Index.Text & " - " & tbx_Name.Text
+                                Dim DirectoryLocation As Object = R_VFC_Location & "\" & FileFullCategory(FileNo) & "\" & tbx_Index.Text & " - " & tbx_Name.Text
                                 Dim NewFolder As Object = R_VFC_Location & "\" & cbx_Category.Text & "\" & tbx_Index.Text & " - " & tbx_Name.Text
                                 If Microsoft.VisualBasic.Dir(CStr(DirectoryLocation), FileAttribute.Directory) <> "" Then
                                     Try
@@ -118,7 +118,7 @@ Partial Public Class FilingCabinet
                                         .ExecuteNonQuery()
 
                                         lbl_Category.Text = Categories(cbx_Category.SelectedIndex)
-                                        FileGroup(ItemCount) = Categories(cbx_Category.SelectedIndex)
+                                        FileGroup(FileNo) = Categories(cbx_Category.SelectedIndex)
                                     Catch ex As Exception
                                         MsgBox(ex.Message, MsgBoxStyle.Critical, "Unable to rename the directory at this time...")
                                         DBCom.Connection.Close()
@@ -133,11 +133,11 @@ Partial Public Class FilingCabinet
                                     .Parameters.AddWithValue("?", File_ID.Text)
                                     .ExecuteNonQuery()
                                     lbl_Category.Text = Categories(cbx_Category.SelectedIndex)
-                                    FileGroup(ItemCount) = Categories(cbx_Category.SelectedIndex)
+                                    FileGroup(FileNo) = Categories(cbx_Category.SelectedIndex)
                                 End If
-                                FileMinIndex(ItemCount) = CategoriesMin(cbx_Category.SelectedIndex)
-                                FileMaxIndex(ItemCount) = CategoriesMax(cbx_Category.SelectedIndex)
-                                FileFullCategory(ItemCount) = cbx_Category.Text
+                                FileMinIndex(FileNo) = CategoriesMin(cbx_Category.SelectedIndex)
+                                FileMaxIndex(FileNo) = CategoriesMax(cbx_Category.SelectedIndex)
+                                FileFullCategory(FileNo) = cbx_Category.Text
                             End If
                         End If
 
@@ -150,11 +150,11 @@ Partial Public Class FilingCabinet
                             .ExecuteNonQuery()
 
                             lbl_Keywords.Text = tbx_Keywords.Text
-                            FileKeyWords(ItemCount) = tbx_Keywords.Text
+                            FileKeyWords(FileNo) = tbx_Keywords.Text
                         End If
 
                         'Update the mark status if there is a change
-                        If Chbx_Marked.Checked <> FileMarked(ItemCount) Then
+                        If Chbx_Marked.Checked <> FileMarked(FileNo) Then
                             .CommandText = "UPDATE Filing_Cabinet SET Marked = ? WHERE File_ID = ?"
                             .Parameters.Clear()
                             .Parameters.AddWithValue("?", CStr(Chbx_Marked.CheckState))
@@ -178,7 +178,7 @@ Partial Public Class FilingCabinet
                         End If
 
                         'update EFolder if there is a change
-                        If Chbx_NetworkFolder.Checked <> FileEFolder(ItemCount) Then
+                        If Chbx_NetworkFolder.Checked <> FileEFolder(FileNo) Then
                             ' The category folder is created first if it is missing, then the
                             ' record's folder inside it. Both get the System attribute.
                             If Chbx_NetworkFolder.CheckState = CheckState.Checked Then
@@ -267,7 +267,7 @@ Partial Public Class FilingCabinet
 
         ' The search text is rebuilt as "Name: Keywords", for example "Accounts: tax, 2019". This
         ' runs even when nothing was written.
-        FileFullText(ItemCount) = FileName(ItemCount) & ": " & FileKeyWords(ItemCount)
+        FileFullText(FileNo) = FileName(FileNo) & ": " & FileKeyWords(FileNo)
 
         tool_search.Enabled = True
         tool_fileview.Enabled = True

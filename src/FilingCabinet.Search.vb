@@ -234,19 +234,19 @@ Partial Public Class FilingCabinet
     Public Sub SearchDB()
         Dim xCount As Object
         Dim result As Object
-        Dim find_index As Object
-        Dim everything_else As Object
+        Dim search_pattern As Object
+        Dim entry_text As Object
         With List_Results
             .Items.Clear()
             .BeginUpdate()
             For xCount = 0 To (FileCount - 1)
                 ' Characters such as ? # * [ ] in the search text act as Like wildcards rather
                 ' than literal text. An empty search gives "**", which lists every entry.
-                find_index = "*" & LCase(tbx_Search.Text) & "*"
+                search_pattern = "*" & LCase(tbx_Search.Text) & "*"
                 ' The leading space lets a search that starts with a space match the beginning of
                 ' the index. Both sides are lowercased, so the match ignores case.
-                everything_else = " " & LCase(Me.FileIndex(xCount)) & " - " & LCase(Me.FileFullText(xCount))
-                result = everything_else Like find_index
+                entry_text = " " & LCase(Me.FileIndex(xCount)) & " - " & LCase(Me.FileFullText(xCount))
+                result = entry_text Like search_pattern
                 If result = True Then
                     ' The row shows the original casing, with leading blanks trimmed from the full
                     ' text.
