@@ -101,7 +101,7 @@ Public Class Cat_Control
         Dim OleObjCommand As System.Data.OleDb.OleDbCommand
         Dim Reader As OleDbDataReader
         ' Untyped, so this holds an Object. It counts rows read, starting at 1.
-        Dim Increment
+        Dim RowNumber
 
         OleObjCommand = New System.Data.OleDb.OleDbCommand
         ' Layout is suspended while up to twenty slots change. Both exit paths below call
@@ -117,12 +117,12 @@ Public Class Cat_Control
                 Reader = .ExecuteReader
             End With
 
-            Increment = 1
+            RowNumber = 1
             ' The first row fills Categories1, the second Categories2, and so on. From the 21st
-            ' row on, Increment matches no Case, so those rows are read and dropped. For example,
+            ' row on, RowNumber matches no Case, so those rows are read and dropped. For example,
             ' 23 rows fill all twenty slots and discard three.
             Do While Reader.Read = True
-                Select Case Increment
+                Select Case RowNumber
                     Case 1
                         ' Each column is converted with ToString before being assigned. A column
                         ' name missing from the table makes Item throw, and that error is not an
@@ -269,7 +269,7 @@ Public Class Cat_Control
                         Categories20.SD_FolderCount_Set = Reader.Item("Count").ToString
                         Categories20.SD_bol_Loaded_Set = True
                 End Select
-                Increment = Increment + 1
+                RowNumber = RowNumber + 1
             Loop
         Catch ex As OleDbException
             MsgBox(ex.Message)

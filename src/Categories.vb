@@ -430,8 +430,8 @@ Public Class Categories
         ' Every exception in this method is caught, so the cursor reset at the end always runs.
         Me.Cursor = Cursors.WaitCursor
         Dim bol_You_Got_Bad_Data As Boolean = False
-        Dim DBRK As New System.Data.OleDb.OleDbCommand
-        Dim CurrentDBSwitch, icoSource, altCurrentDBSwitch, DoesNewExist As String
+        Dim cmd As New System.Data.OleDb.OleDbCommand
+        Dim OldFolderPath, icoSource, NewFolderName, NewFolderPath As String
         If bol_Loaded = True Then
             If bol_HasChanged = True Then
                 icoSource = ""
@@ -469,63 +469,63 @@ Public Class Categories
                     ' Folder names take the form "min-max category". For example, location D:\VFC
                     ' with 0001, 0100 and Tax gives D:\VFC\0001-0100 Tax. The old path comes from
                     ' the stored values and the new one from the text boxes.
-                    CurrentDBSwitch = R_VFC_Location & "\" & MinValue & "-" & MaxValue & " " & Category
+                    OldFolderPath = R_VFC_Location & "\" & MinValue & "-" & MaxValue & " " & Category
                     ' RenameDirectory takes a bare new name, not a path, so this holds only the
                     ' last part.
-                    altCurrentDBSwitch = tbx_MinIndex.Text & "-" & tbx_MaxIndex.Text & " " & tbx_Category.Text
-                    DoesNewExist = R_VFC_Location & "\" & tbx_MinIndex.Text & "-" & tbx_MaxIndex.Text & " " & tbx_Category.Text
-                    lbl_Path.Text = DoesNewExist
+                    NewFolderName = tbx_MinIndex.Text & "-" & tbx_MaxIndex.Text & " " & tbx_Category.Text
+                    NewFolderPath = R_VFC_Location & "\" & tbx_MinIndex.Text & "-" & tbx_MaxIndex.Text & " " & tbx_Category.Text
+                    lbl_Path.Text = NewFolderPath
 
                     ' Equal paths mean only the colour changed. The folder is then kept and only
                     ' its icon files are rewritten.
-                    If CurrentDBSwitch <> DoesNewExist Then
+                    If OldFolderPath <> NewFolderPath Then
                         'Here we check if the folder needs to be renamed at all
 
-                        If Dir(CurrentDBSwitch, vbDirectory) <> "" Then
+                        If Dir(OldFolderPath, vbDirectory) <> "" Then
                             'Rename the directory
                             Try
                                 Dim DoesExist
                                 ' The old folder exists, so it is renamed in place along with its
                                 ' contents.
-                                My.Computer.FileSystem.RenameDirectory(CurrentDBSwitch, altCurrentDBSwitch)
+                                My.Computer.FileSystem.RenameDirectory(OldFolderPath, NewFolderName)
 
                                 DoesExist = Nothing
                                 ' Dir with vbHidden also finds hidden files, which the icon is
                                 ' after the first save. In VB an empty result equals Nothing, so
                                 ' the first branch means not found.
-                                DoesExist = Dir(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                                DoesExist = Dir(NewFolderPath & "\FolderIcon.ico", vbHidden)
                                 If DoesExist = Nothing Then
 
                                 Else
-                                    My.Computer.FileSystem.DeleteFile(DoesNewExist & "\FolderIcon.ico", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
+                                    My.Computer.FileSystem.DeleteFile(NewFolderPath & "\FolderIcon.ico", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                                         Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, _
                                         Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                                 End If
                                 ' The icon is copied on every save, since the colour may have
                                 ' changed. Manilla has none, so its folder keeps the plain icon.
                                 If icoSource <> "" Then
-                                    FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
-                                    SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                                    FileCopy(icoSource, NewFolderPath & "\FolderIcon.ico")
+                                    SetAttr(NewFolderPath & "\FolderIcon.ico", vbHidden)
                                 End If
 
                                 DoesExist = Nothing
-                                DoesExist = Dir(DoesNewExist & "\Desktop.ini", vbHidden)
+                                DoesExist = Dir(NewFolderPath & "\Desktop.ini", vbHidden)
                                 If DoesExist = Nothing Then
 
                                 Else
-                                    My.Computer.FileSystem.DeleteFile(DoesNewExist & "\Desktop.ini", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
+                                    My.Computer.FileSystem.DeleteFile(NewFolderPath & "\Desktop.ini", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                                         Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, _
                                         Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                                 End If
 
                                 ' False overwrites rather than appends.
-                                Dim objWriter1 As New System.IO.StreamWriter(DoesNewExist & "\Desktop.ini", False)
+                                Dim objWriter1 As New System.IO.StreamWriter(NewFolderPath & "\Desktop.ini", False)
                                 Dim oneLine1 = "[.ShellClassInfo]"
                                 Dim twoLine1 = "IconFile=FolderIcon.ico"
                                 Dim threeLine1 = "IconIndex=0"
                                 ' IconResource holds the full path, so Desktop.ini is rewritten
                                 ' after every rename to follow the new folder name.
-                                Dim fourLine1 = "IconResource=" & DoesNewExist & "\FolderIcon.ico,0"
+                                Dim fourLine1 = "IconResource=" & NewFolderPath & "\FolderIcon.ico,0"
 
                                 objWriter1.WriteLine(oneLine1)
                                 objWriter1.WriteLine(twoLine1)
@@ -533,14 +533,14 @@ Public Class Categories
                                 objWriter1.WriteLine(fourLine1)
 
                                 objWriter1.Close()
-                                SetAttr(DoesNewExist & "\Desktop.ini", vbHidden)
+                                SetAttr(NewFolderPath & "\Desktop.ini", vbHidden)
 
                                 ' Explorer reads Desktop.ini only in a folder marked System or
                                 ' Read-only. SetAttr replaces all attributes, so any others on the
                                 ' folder are cleared.
-                                SetAttr(DoesNewExist, vbSystem)
+                                SetAttr(NewFolderPath, vbSystem)
 
-                                With DBRK
+                                With cmd
                                     .Connection = New System.Data.OleDb.OleDbConnection(NetworkDBConnectionString)
                                     .Connection.Open()
 
@@ -583,8 +583,8 @@ Public Class Categories
                                 ' A folder already renamed gets its old name back, so it still
                                 ' matches the stored values, which the boxes are reset from; the
                                 ' attribute call after this branch then finds it.
-                                If Dir(CurrentDBSwitch, vbDirectory) = "" Then My.Computer.FileSystem.RenameDirectory(DoesNewExist, MinValue & "-" & MaxValue & " " & Category)
-                                DoesNewExist = CurrentDBSwitch
+                                If Dir(OldFolderPath, vbDirectory) = "" Then My.Computer.FileSystem.RenameDirectory(NewFolderPath, MinValue & "-" & MaxValue & " " & Category)
+                                NewFolderPath = OldFolderPath
                                 MsgBox(ex.Message & vbCr & "Unable to rename this folder at the moment, try again later, when other people are not using documents within this category.", MsgBoxStyle.OkOnly)
                                 tbx_MinIndex.Text = SD_MinValue
                                 tbx_MaxIndex.Text = SD_MaxValue
@@ -596,41 +596,41 @@ Public Class Categories
                             ' also writes the colour to the database.
                             Try
                                 Dim DoesExist
-                                MkDir(DoesNewExist)
+                                MkDir(NewFolderPath)
 
                                 ' Marked System straight away so Desktop.ini takes effect once it
                                 ' is written.
-                                SetAttr(DoesNewExist, vbSystem)
+                                SetAttr(NewFolderPath, vbSystem)
                                 DoesExist = Nothing
-                                DoesExist = Dir(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                                DoesExist = Dir(NewFolderPath & "\FolderIcon.ico", vbHidden)
                                 If DoesExist = Nothing Then
 
                                 Else
-                                    My.Computer.FileSystem.DeleteFile(DoesNewExist & "\FolderIcon.ico", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
+                                    My.Computer.FileSystem.DeleteFile(NewFolderPath & "\FolderIcon.ico", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                                         Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, _
                                         Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                                 End If
 
                                 If icoSource <> "" Then
-                                    FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
-                                    SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                                    FileCopy(icoSource, NewFolderPath & "\FolderIcon.ico")
+                                    SetAttr(NewFolderPath & "\FolderIcon.ico", vbHidden)
                                 End If
 
                                 DoesExist = Nothing
-                                DoesExist = Dir(DoesNewExist & "\Desktop.ini", vbHidden)
+                                DoesExist = Dir(NewFolderPath & "\Desktop.ini", vbHidden)
                                 If DoesExist = Nothing Then
 
                                 Else
-                                    My.Computer.FileSystem.DeleteFile(DoesNewExist & "\Desktop.ini", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
+                                    My.Computer.FileSystem.DeleteFile(NewFolderPath & "\Desktop.ini", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                                         Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, _
                                         Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                                 End If
 
-                                Dim objWriter1 As New System.IO.StreamWriter(DoesNewExist & "\Desktop.ini", False)
+                                Dim objWriter1 As New System.IO.StreamWriter(NewFolderPath & "\Desktop.ini", False)
                                 Dim oneLine1 = "[.ShellClassInfo]"
                                 Dim twoLine1 = "IconFile=FolderIcon.ico"
                                 Dim threeLine1 = "IconIndex=0"
-                                Dim fourLine1 = "IconResource=" & DoesNewExist & "\FolderIcon.ico,0"
+                                Dim fourLine1 = "IconResource=" & NewFolderPath & "\FolderIcon.ico,0"
 
                                 objWriter1.WriteLine(oneLine1)
                                 objWriter1.WriteLine(twoLine1)
@@ -638,10 +638,10 @@ Public Class Categories
                                 objWriter1.WriteLine(fourLine1)
 
                                 objWriter1.Close()
-                                SetAttr(DoesNewExist & "\Desktop.ini", vbHidden)
+                                SetAttr(NewFolderPath & "\Desktop.ini", vbHidden)
 
 
-                                With DBRK
+                                With cmd
                                     .Connection = New System.Data.OleDb.OleDbConnection(NetworkDBConnectionString)
                                     .Connection.Open()
 
@@ -689,35 +689,35 @@ Public Class Categories
 
                         Dim DoesExist
                         DoesExist = Nothing
-                        DoesExist = Dir(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                        DoesExist = Dir(NewFolderPath & "\FolderIcon.ico", vbHidden)
                         If DoesExist = Nothing Then
 
                         Else
-                            My.Computer.FileSystem.DeleteFile(DoesNewExist & "\FolderIcon.ico", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
+                            My.Computer.FileSystem.DeleteFile(NewFolderPath & "\FolderIcon.ico", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                                 Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, _
                                 Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                         End If
 
                         If icoSource <> "" Then
-                            FileCopy(icoSource, DoesNewExist & "\FolderIcon.ico")
-                            SetAttr(DoesNewExist & "\FolderIcon.ico", vbHidden)
+                            FileCopy(icoSource, NewFolderPath & "\FolderIcon.ico")
+                            SetAttr(NewFolderPath & "\FolderIcon.ico", vbHidden)
                         End If
 
                         DoesExist = Nothing
-                        DoesExist = Dir(DoesNewExist & "\Desktop.ini", vbHidden)
+                        DoesExist = Dir(NewFolderPath & "\Desktop.ini", vbHidden)
                         If DoesExist = Nothing Then
 
                         Else
-                            My.Computer.FileSystem.DeleteFile(DoesNewExist & "\Desktop.ini", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
+                            My.Computer.FileSystem.DeleteFile(NewFolderPath & "\Desktop.ini", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
                                 Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently, _
                                 Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                         End If
 
-                        Dim objWriter1 As New System.IO.StreamWriter(DoesNewExist & "\Desktop.ini", False)
+                        Dim objWriter1 As New System.IO.StreamWriter(NewFolderPath & "\Desktop.ini", False)
                         Dim oneLine1 = "[.ShellClassInfo]"
                         Dim twoLine1 = "IconFile=FolderIcon.ico"
                         Dim threeLine1 = "IconIndex=0"
-                        Dim fourLine1 = "IconResource=" & DoesNewExist & "\FolderIcon.ico,0"
+                        Dim fourLine1 = "IconResource=" & NewFolderPath & "\FolderIcon.ico,0"
 
                         objWriter1.WriteLine(oneLine1)
                         objWriter1.WriteLine(twoLine1)
@@ -725,9 +725,9 @@ Public Class Categories
                         objWriter1.WriteLine(fourLine1)
 
                         objWriter1.Close()
-                        SetAttr(DoesNewExist & "\Desktop.ini", vbHidden)
+                        SetAttr(NewFolderPath & "\Desktop.ini", vbHidden)
 
-                        With DBRK
+                        With cmd
                             .Connection = New System.Data.OleDb.OleDbConnection(NetworkDBConnectionString)
                             .Connection.Open()
                             .CommandText = "UPDATE Categories SET FolderColor = ? WHERE Category = ?"
@@ -741,7 +741,7 @@ Public Class Categories
                     End If
 
                     ' Runs after every branch, including the colour-only one.
-                    SetAttr(DoesNewExist, vbSystem)
+                    SetAttr(NewFolderPath, vbSystem)
 
                 Catch ex As Exception
                     MsgBox(ex.Message)
@@ -754,23 +754,23 @@ Public Class Categories
     End Sub
 
     Private Sub btn_Delete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Delete.Click
-        Dim bDeleteRecord, DBPath, DoesExist
+        Dim bDeleteRecord, FolderPath, DoesExist
 
         ' Built from stored values, so unsaved edits in the boxes do not change which folder is
         ' deleted.
-        DBPath = R_VFC_Location & "\" & MinValue & "-" & MaxValue & " " & Category
+        FolderPath = R_VFC_Location & "\" & MinValue & "-" & MaxValue & " " & Category
 
         bDeleteRecord = MsgBox("This will DELETE the selected folder from your filing cabinet & DELETE ALL DOCUMENTS on your network in this folder!!!" & vbCr & vbCr _
-                             & "  DELETE:- " & DBPath & " ?" & vbCr, MsgBoxStyle.YesNo, "Are you SURE YOU WANT TO DELETE these files?")
+                             & "  DELETE:- " & FolderPath & " ?" & vbCr, MsgBoxStyle.YesNo, "Are you SURE YOU WANT TO DELETE these files?")
         If bDeleteRecord = MsgBoxResult.Yes Then
             DoesExist = Nothing
-            DoesExist = Dir(DBPath, vbDirectory)
+            DoesExist = Dir(FolderPath, vbDirectory)
             ' When the folder is missing, only the database row is deleted.
             If DoesExist <> Nothing Then
                 Try
                     ' The folder goes to the Recycle Bin. Cancelling the shell dialog throws,
                     ' which exits before the database row is removed.
-                    My.Computer.FileSystem.DeleteDirectory(DBPath, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
+                    My.Computer.FileSystem.DeleteDirectory(FolderPath, Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, Microsoft.VisualBasic.FileIO.UICancelOption.ThrowException)
                 Catch ex As Exception
                     MsgBox("Unable to delete the folder from your network, or the database at this time..." & vbCr & ex.Message)
                     Exit Sub
@@ -780,8 +780,8 @@ Public Class Categories
 
             Try
 
-                Dim DBRK As New System.Data.OleDb.OleDbCommand
-                With DBRK
+                Dim cmd As New System.Data.OleDb.OleDbCommand
+                With cmd
                     .Connection = New System.Data.OleDb.OleDbConnection(NetworkDBConnectionString)
                     'New connection
                     .Connection.Open()
@@ -792,7 +792,7 @@ Public Class Categories
 
                 End With
                 'Clean up control
-                DBRK.Connection.Close()
+                cmd.Connection.Close()
             Catch ex1 As System.Data.OleDb.OleDbException
                 MsgBox(ex1.Message)
                 Exit Sub

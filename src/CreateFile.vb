@@ -104,7 +104,6 @@ Public Class CreateFile
         ' button logic below.
         If Len(tbxIndex.Text) >= 3 Then
 
-            Dim query As Object = tbxIndex.Text
             Dim command As OleDbCommand
             Dim oReader As OleDbDataReader
 
@@ -115,7 +114,7 @@ Public Class CreateFile
                     .Connection = New OleDbConnection(NetworkDBConnectionString)
                     .Connection.Open()
                     .CommandText = "SELECT * " & "FROM Filing_Cabinet WHERE File_Index LIKE ?"
-                    .Parameters.AddWithValue("?", query & "%")
+                    .Parameters.AddWithValue("?", tbxIndex.Text & "%")
                     oReader = .ExecuteReader()
                 End With
 
@@ -240,7 +239,7 @@ Public Class CreateFile
 
         ' Only the first 10 characters are searched, anywhere in FullText. "Annual Report" becomes
         ' LIKE "%Annual Rep%". An empty title gives "%%", which lists every row.
-        Dim test As Object = Microsoft.VisualBasic.Left(tbxName.Text, 10)
+        Dim titleStart As Object = Microsoft.VisualBasic.Left(tbxName.Text, 10)
 
         Dim command As OleDbCommand
         Dim oReader2 As OleDbDataReader
@@ -251,7 +250,7 @@ Public Class CreateFile
                 .Connection = New OleDbConnection(NetworkDBConnectionString)
                 .Connection.Open()
                 .CommandText = "SELECT * " & "FROM SearchText WHERE FullText LIKE ?"
-                .Parameters.AddWithValue("?", "%" & test & "%")
+                .Parameters.AddWithValue("?", "%" & titleStart & "%")
                 oReader2 = .ExecuteReader()
             End With
 
@@ -400,7 +399,7 @@ Public Class CreateFile
                             .Parameters.AddWithValue("?", tbxKeywords.Text)
                             ' Marked is stored as text from the CheckState number: "1" when
                             ' checked, "0" when not.
-                            .Parameters.AddWithValue("?", CStr(CInt(ChbxMarked.CheckState)))
+                            .Parameters.AddWithValue("?", CStr(ChbxMarked.CheckState))
                             .ExecuteNonQuery()
                         End With
 
@@ -484,7 +483,7 @@ Public Class CreateFile
                             .Parameters.AddWithValue("?", tbxName.Text)
                             .Parameters.AddWithValue("?", cbxCategory.Text)
                             .Parameters.AddWithValue("?", tbxKeywords.Text)
-                            .Parameters.AddWithValue("?", CStr(CInt(ChbxMarked.CheckState)))
+                            .Parameters.AddWithValue("?", CStr(ChbxMarked.CheckState))
                             .ExecuteNonQuery()
                         End With
 
@@ -734,8 +733,6 @@ Public Class CreateFile
 
         If Len(tbxIndex.Text) >= 3 Then
 
-            Dim query As Object = tbxIndex.Text
-
             Try
 
                 command = New OleDbCommand
@@ -743,7 +740,7 @@ Public Class CreateFile
                     .Connection = New OleDbConnection(NetworkDBConnectionString)
                     .Connection.Open()
                     .CommandText = "SELECT * " & "FROM Filing_Cabinet WHERE File_Index LIKE ?"
-                    .Parameters.AddWithValue("?", query & "%")
+                    .Parameters.AddWithValue("?", tbxIndex.Text & "%")
                     oReader = .ExecuteReader()
                 End With
 

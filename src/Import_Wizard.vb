@@ -108,7 +108,7 @@ Public Class Import_Wizard
     End Sub
 
     Private Sub btn_FileFinder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_FileFinder.Click
-        Dim freider As New Schools
-        freider.ShowDialog()
+        Dim schoolsForm As New Schools
+        schoolsForm.ShowDialog()
     End Sub
 End Class

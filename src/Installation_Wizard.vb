@@ -39,35 +39,34 @@ Public Class Installation_Wizard
     '
     Private Sub Wizard_Network_Folder_Location()
         Dim Folder_Browse As New FolderBrowserDialog
-        Dim LastFolder = R_VFC_Location
-        Folder_Browse.SelectedPath = LastFolder
+        Folder_Browse.SelectedPath = R_VFC_Location
         If Folder_Browse.ShowDialog() = Windows.Forms.DialogResult.OK Then
-            Dim NetworkDB As String
-            NetworkDB = Folder_Browse.SelectedPath
+            Dim NetworkFolder As String
+            NetworkFolder = Folder_Browse.SelectedPath
             'Check that there are no illegal caracters in the folder name.
-            If InStr(NetworkDB, "'") > 0 Then
+            If InStr(NetworkFolder, "'") > 0 Then
                 MsgBox("Unable to use this folder as your Virtual Filing Cabinet as it contains an illegal character. '" & Chr(13) & _
                        "Please rename the folder, or select another folder.", MsgBoxStyle.Critical)
                 Exit Sub
             End If
             'Append Virtual Filing Cabinet to the path name.
-            If InStr(NetworkDB.ToString, "Filing Cabinet") Then
+            If InStr(NetworkFolder, "Filing Cabinet") Then
             Else
-                If Not NetworkDB.EndsWith("\") Then
-                    NetworkDB = NetworkDB & "\"
+                If Not NetworkFolder.EndsWith("\") Then
+                    NetworkFolder = NetworkFolder & "\"
                 End If
-                NetworkDB = NetworkDB & "Filing Cabinet"
+                NetworkFolder = NetworkFolder & "Filing Cabinet"
             End If
             ' Dir returns an empty string when nothing matches, and an empty string equals Nothing
             ' here, so only a missing folder is created.
-            Dim Folder = Dir(NetworkDB, FileAttribute.Directory)
+            Dim Folder = Dir(NetworkFolder, FileAttribute.Directory)
             If Folder <> Nothing Then
             Else
-                MkDir(NetworkDB)
-                SetAttr(NetworkDB, FileAttribute.System)
+                MkDir(NetworkFolder)
+                SetAttr(NetworkFolder, FileAttribute.System)
             End If
             'Update variables with new value
-            R_VFC_Location = NetworkDB
+            R_VFC_Location = NetworkFolder
             'Set Registry Keys to new value
             'Write new location to the Windows Registry
             Dim objRegKey As RegistryKey
@@ -76,7 +75,7 @@ Public Class Installation_Wizard
             objRegKey = objRegKey4.CreateSubKey("VFC")
 
             'Write new value to registry
-            objRegKey.SetValue("VFC Location:", NetworkDB)
+            objRegKey.SetValue("VFC Location:", NetworkFolder)
             objRegKey.Close()
             objRegKey4.Close()
         End If
@@ -124,23 +123,22 @@ Public Class Installation_Wizard
                 cmdVFC_Location.BackColor = Color.Transparent
             Else
                 'The VFC is Installed, check that each drawer folder exists, then update settings.
-                Dim VFC_People_Folder_Count = 0
-                Dim currentPeopleCommand = New OleDb.OleDbCommand
+                Dim DrawerCount = 0
+                Dim drawerCommand = New OleDb.OleDbCommand
                 Try
-                    Dim objCmdDrawerRead = currentPeopleCommand
-                    objCmdDrawerRead.Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
-                    objCmdDrawerRead.Connection.Open()
-                    objCmdDrawerRead.CommandText = "SELECT * FROM Filing_Cabinet_Drawers"
-                    Dim VFC_People_Folders = objCmdDrawerRead.ExecuteReader
+                    drawerCommand.Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
+                    drawerCommand.Connection.Open()
+                    drawerCommand.CommandText = "SELECT * FROM Filing_Cabinet_Drawers"
+                    Dim DrawerReader = drawerCommand.ExecuteReader
 
                     ' FullCategory is taken as a path relative to R_VFC_Location.
-                    Do While VFC_People_Folders.Read
-                        VFC_People_Folder_Count = VFC_People_Folder_Count + 1
-                        Dim FilingCabinetPeopleFolders As String
-                        FilingCabinetPeopleFolders = VFC_People_Folders.Item("FullCategory")
+                    Do While DrawerReader.Read
+                        DrawerCount = DrawerCount + 1
+                        Dim DrawerFolder As String
+                        DrawerFolder = DrawerReader.Item("FullCategory")
                         Dim folder As String = R_VFC_Location & "\"
                         Dim FullFolder As String
-                        FullFolder = Dir(folder & FilingCabinetPeopleFolders, FileAttribute.Directory)
+                        FullFolder = Dir(folder & DrawerFolder, FileAttribute.Directory)
                         If FullFolder = Nothing Then
                             ' Dealing with individual folders, not the whole drawer structure need to passs values.
                             cmdVFC_Location.BackColor = Color.Transparent
@@ -159,18 +157,18 @@ Public Class Installation_Wizard
                             lbl_Status_FilingCabinetExists.Text = "CONNECTED"
                         End If
                     Loop
-                    VFC_People_Folders.Close()
-                    objCmdDrawerRead.Connection.Close()
+                    DrawerReader.Close()
+                    drawerCommand.Connection.Close()
                 Catch ex As OleDb.OleDbException
                     Step1_Picture.Image = My.Resources.Cross
                     cmdInstall_VFC.Enabled = False
-                    currentPeopleCommand.Connection.Close()
+                    drawerCommand.Connection.Close()
                     Exit Sub
                 End Try
 
                 ' An empty drawer table opens the Import Wizard, then End terminates the process,
                 ' so nothing after this runs.
-                If VFC_People_Folder_Count = 0 Then
+                If DrawerCount = 0 Then
                     Dim Automated_Upgrade As New Import_Wizard
                     Automated_Upgrade.ShowDialog()
                     'Ask user to restart the VFC
@@ -179,9 +177,9 @@ Public Class Installation_Wizard
                     End
                 End If
 
-                Dim VirtualFilingCabinetCount = Nothing
-                VirtualFilingCabinetCount = Dir(R_VFC_Location, FileAttribute.Directory)
-                If VirtualFilingCabinetCount = Nothing Then
+                Dim CabinetFolder = Nothing
+                CabinetFolder = Dir(R_VFC_Location, FileAttribute.Directory)
+                If CabinetFolder = Nothing Then
                 End If
             End If
         Else
@@ -251,37 +249,37 @@ Public Class Installation_Wizard
         End If
 
         Try
-            Dim currentPeopleCommand = New OleDb.OleDbCommand
-            Dim objCmdDrawerRead = currentPeopleCommand
+            Dim drawerCommand = New OleDb.OleDbCommand
+            Dim objCmdDrawerRead = drawerCommand
             objCmdDrawerRead.Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
             objCmdDrawerRead.Connection.Open()
             objCmdDrawerRead.CommandText = "SELECT * FROM Filing_Cabinet_Drawers"
-            Dim VFC_People_Folders = objCmdDrawerRead.ExecuteReader
-            ' Only this variable is cleared. currentPeopleCommand still holds the command, and its
+            Dim DrawerReader = objCmdDrawerRead.ExecuteReader
+            ' Only this variable is cleared. drawerCommand still holds the command, and its
             ' connection is closed below.
             objCmdDrawerRead = Nothing
-            Dim VFC_People_Folder_Count As Boolean
-            VFC_People_Folder_Count = False
+            Dim AllDrawersFound As Boolean
+            AllDrawersFound = False
             ' The first missing drawer folder stops the loop with the flag False. An empty drawer
             ' table never sets the flag, so it also ends the application.
-            Do While VFC_People_Folders.Read
-                Dim FilingCabinetPeopleFolders As String
-                FilingCabinetPeopleFolders = VFC_People_Folders.Item("FullCategory")
+            Do While DrawerReader.Read
+                Dim DrawerFolder As String
+                DrawerFolder = DrawerReader.Item("FullCategory")
                 Dim folder As String = R_VFC_Location & "\"
                 Dim FullFolder As String
-                FullFolder = Dir(folder & FilingCabinetPeopleFolders, FileAttribute.Directory)
+                FullFolder = Dir(folder & DrawerFolder, FileAttribute.Directory)
                 If FullFolder = Nothing Then
-                    VFC_People_Folder_Count = False
+                    AllDrawersFound = False
                     Exit Do
                 Else
-                    VFC_People_Folder_Count = True
+                    AllDrawersFound = True
                 End If
             Loop
-            If VFC_People_Folder_Count = False Then
+            If AllDrawersFound = False Then
                 End
             End If
-            VFC_People_Folders.Close()
-            currentPeopleCommand.Connection.Close()
+            DrawerReader.Close()
+            drawerCommand.Connection.Close()
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message & vbCr & vbCr & "The Virtual Filing Cabinet will now close", MsgBoxStyle.Critical)
             End

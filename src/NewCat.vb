@@ -137,37 +137,37 @@ Public Class NewCat
 
             Dim bol_FolderCreated As Boolean = False
             Dim cmd As OleDb.OleDbCommand = New OleDb.OleDbCommand()
-            Dim Original_Hidden_File As String
+            Dim IconSourcePath As String
             Dim New_Folder, New_Folder_Location As String
-            Dim StreamWriter_Filepath, strmFile, FolderStream As String
+            Dim IniHeaderLine, IconFileLine, IconIndexLine As String
 
             ' bol_Loaded becomes True at the end of Load. While it is False, the click only closes
             ' the dialog.
             If bol_Loaded Then
-                Original_Hidden_File = ""
+                IconSourcePath = ""
                 Select Case Me.cbx_FolderColor.SelectedItem
                     Case "Purple"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Purple.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Purple.ico"
                     Case "Orange"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Orange.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Orange.ico"
                     Case "Blue"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Blue.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Blue.ico"
                     Case "Pink"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Pink.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Pink.ico"
                     Case "Red"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Red.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Red.ico"
                     Case "Light Blue"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_LightBlue.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_LightBlue.ico"
                     Case "Green"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Green.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Green.ico"
                     Case "Yellow"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Yellow.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Yellow.ico"
                     Case "Grey"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Grey.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Grey.ico"
                     Case "White"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_White.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_White.ico"
                     Case "Black"
-                        Original_Hidden_File = My.Application.Info.DirectoryPath & "\Resources\SD_Black.ico"
+                        IconSourcePath = My.Application.Info.DirectoryPath & "\Resources\SD_Black.ico"
                     Case Else
 
                 End Select
@@ -200,8 +200,8 @@ Public Class NewCat
                             End If
                             ' Manilla has no case above, so this path stays empty for it and no
                             ' FolderIcon.ico is copied, although Desktop.ini is still written.
-                            If Not Original_Hidden_File = "" Then
-                                FileCopy(Original_Hidden_File, New_Folder_Location & "\FolderIcon.ico")
+                            If Not IconSourcePath = "" Then
+                                FileCopy(IconSourcePath, New_Folder_Location & "\FolderIcon.ico")
                                 SetAttr(New_Folder_Location & "\FolderIcon.ico", vbHidden)
                             End If
                             ret = Nothing
@@ -216,14 +216,14 @@ Public Class NewCat
                             ' IconResource gives the absolute path; both point at icon 0 of
                             ' FolderIcon.ico.
                             Dim objStreamWriter As New System.IO.StreamWriter(New_Folder_Location & "\Desktop.ini", False)
-                            StreamWriter_Filepath = "[.ShellClassInfo]"
-                            strmFile = "IconFile=FolderIcon.ico"
-                            FolderStream = "IconIndex=0"
+                            IniHeaderLine = "[.ShellClassInfo]"
+                            IconFileLine = "IconFile=FolderIcon.ico"
+                            IconIndexLine = "IconIndex=0"
                             Dim IconResource As String = "IconResource=" & New_Folder_Location & "\FolderIcon.ico,0"
 
-                            objStreamWriter.WriteLine(StreamWriter_Filepath)
-                            objStreamWriter.WriteLine(strmFile)
-                            objStreamWriter.WriteLine(FolderStream)
+                            objStreamWriter.WriteLine(IniHeaderLine)
+                            objStreamWriter.WriteLine(IconFileLine)
+                            objStreamWriter.WriteLine(IconIndexLine)
                             objStreamWriter.WriteLine(IconResource)
                             objStreamWriter.Close()
                             SetAttr(New_Folder_Location & "\Desktop.ini", vbHidden)
