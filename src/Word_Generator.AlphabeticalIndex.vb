@@ -263,33 +263,33 @@ Partial Public Class Word_Generator
         Next
 
         oWord.Selection.HomeKey(Unit:=6, Extend:=0)        'wdStory
-        Dim strCoverName As String = ""
+        Dim strFileName As String = ""
 
 
         ''''############################################################################
         lblKeywords.Text = "Saving..."
         Me.Refresh()
         ''' Save the Manual Generated
-        Dim fMan As Object
+        Dim FolderCheck As Object
         ' Dir returns "" when the folder is missing, and "" equals Nothing in this comparison.
-        fMan = Dir(R_VFC_Location & "\Required Files", vbDirectory)
-        If fMan = Nothing Then
+        FolderCheck = Dir(R_VFC_Location & "\Required Files", vbDirectory)
+        If FolderCheck = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", vbSystem)
             SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         End If
-        fMan = Nothing
-        fMan = Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
-        If fMan = Nothing Then
+        FolderCheck = Nothing
+        FolderCheck = Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
+        If FolderCheck = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", vbSystem)
             SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         End If
-        strCoverName = R_VFC_Location & "\Required Files\Documents\Index - Alphabetical.doc"
+        strFileName = R_VFC_Location & "\Required Files\Documents\Index - Alphabetical.doc"
 
         ' Protection is applied before SaveAs so that the saved file carries it.
         oWord.ActiveDocument.Protect(2, True, "Copyright")
-        oWord.ActiveDocument.SaveAs(FileName:=strCoverName, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
+        oWord.ActiveDocument.SaveAs(FileName:=strFileName, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
         ' The document is closed before Process.Start so the Word automation instance no longer
         ' holds the file that is opened next.
         oWord.ActiveDocument.Close()
@@ -301,7 +301,7 @@ Partial Public Class Word_Generator
         oWord = Nothing
 
         ' The saved .doc opens in whatever application is associated with that file type.
-        System.Diagnostics.Process.Start(strCoverName)
+        System.Diagnostics.Process.Start(strFileName)
         ''''''''###############################################################################
         Return
 

@@ -36,33 +36,33 @@ Partial Public Class Word_Generator
         Me.Refresh()
         'retrieve mainheadings
 
-        Dim NOFolders As OleDb.OleDbCommand
-        Dim cmd As OleDb.OleDbDataReader
+        Dim DBCommand As OleDb.OleDbCommand
+        Dim DBReader As OleDb.OleDbDataReader
 
         Dim CH_Counter As Object = 0
         Try
-            NOFolders = New OleDb.OleDbCommand
-            With NOFolders
+            DBCommand = New OleDb.OleDbCommand
+            With DBCommand
                 .Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
                 .Connection.Open()
                 .CommandText = "SELECT * FROM Filing_Cabinet_Drawers"
-                cmd = .ExecuteReader
+                DBReader = .ExecuteReader
             End With
 
             ' CH_Counter ends as the number of drawer rows read, in the order the reader returns
             ' them.
-            Do While cmd.Read
-                CatHeading(CH_Counter) = cmd("Category").ToString
-                Minimum(CH_Counter) = cmd("MinIndex").ToString
-                Maximum(CH_Counter) = cmd("MaxIndex").ToString
-                Color(CH_Counter) = cmd("FolderColor").ToString
-                NumFolders(CH_Counter) = cmd("Count").ToString
+            Do While DBReader.Read
+                CatHeading(CH_Counter) = DBReader("Category").ToString
+                Minimum(CH_Counter) = DBReader("MinIndex").ToString
+                Maximum(CH_Counter) = DBReader("MaxIndex").ToString
+                Color(CH_Counter) = DBReader("FolderColor").ToString
+                NumFolders(CH_Counter) = DBReader("Count").ToString
 
                 CH_Counter += 1
                 If CH_Counter > UBound(CatHeading) Then ReDim Preserve CatHeading(CH_Counter), Minimum(CH_Counter), Maximum(CH_Counter), NumFolders(CH_Counter), Color(CH_Counter)
             Loop
-            cmd.Close()
-            NOFolders.Connection.Close()
+            DBReader.Close()
+            DBCommand.Connection.Close()
         Catch ex As OleDb.OleDbException
             MsgBox(ex.Message)
             WordApp.Quit()
@@ -141,8 +141,8 @@ Partial Public Class Word_Generator
         WordApp.ActiveWindow.ActivePane.View.SeekView = 0
 
         ' Passed to Tables.Add as the column count: one column for the index and one for the name.
-        Dim PageCount As String = 2
-        Dim LastPage As String
+        Dim ColumnCount As String = 2
+        Dim RowCount As String
         For CounterA As Object = 0 To UBound(Color)
             ' An empty colour marks an unused drawer slot. The first one ends the loop.
             If Color(CounterA) <> "" Then
@@ -157,34 +157,34 @@ Partial Public Class Word_Generator
                     FolderColor = New String(100) {}
 
                     CH_Counter = 0
-                    NOFolders = New OleDb.OleDbCommand
-                    With NOFolders
+                    DBCommand = New OleDb.OleDbCommand
+                    With DBCommand
                         .Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
                         .Connection.Open()
                         .CommandText = "SELECT * FROM AlphaCategorised Where Category = ?"
                         ' OLE DB binds ? placeholders by position, so this parameter's order
                         ' matters, not its name.
                         .Parameters.AddWithValue("@Category", CatHeading(CounterA))
-                        cmd = .ExecuteReader
+                        DBReader = .ExecuteReader
                     End With
 
-                    Do While cmd.Read
-                        Category(CH_Counter) = cmd("Category").ToString
-                        CatIndex(CH_Counter) = cmd("Index").ToString
-                        SubHeading(CH_Counter) = cmd("Name").ToString
-                        FolderColor(CH_Counter) = cmd("FolderColor").ToString
+                    Do While DBReader.Read
+                        Category(CH_Counter) = DBReader("Category").ToString
+                        CatIndex(CH_Counter) = DBReader("Index").ToString
+                        SubHeading(CH_Counter) = DBReader("Name").ToString
+                        FolderColor(CH_Counter) = DBReader("FolderColor").ToString
                         CH_Counter += 1
                         If CH_Counter > UBound(Category) Then ReDim Preserve Category(CH_Counter), CatIndex(CH_Counter), SubHeading(CH_Counter), FolderColor(CH_Counter)
                     Loop
-                    cmd.Close()
-                    NOFolders.Connection.Close()
+                    DBReader.Close()
+                    DBCommand.Connection.Close()
                 Catch ex As OleDb.OleDbException
                     MsgBox(ex.Message)
                     WordApp.Quit()
                     Exit Sub
                 End Try
                 'Set First and Last Page Numbers for Headers
-                LastPage = CH_Counter + 2
+                RowCount = CH_Counter + 2
                 ' Only later drawers get a break, so the first table does not start with a blank
                 ' page.
                 If CounterA > 0 Then
@@ -200,20 +200,20 @@ Partial Public Class Word_Generator
                 Dim TableRange As Object
                 TableRange = WordApp.Selection.Range
                 Dim Table As Object
-                Table = TableRange.Tables.Add(TableRange, LastPage, PageCount, 1, 0)
+                Table = TableRange.Tables.Add(TableRange, RowCount, ColumnCount, 1, 0)
                 WordApp.Selection.Tables.Item(1).Select()
                 ' The font shrinks as the row count grows so that larger drawers stay compact. For
                 ' example, 60 rows give 9 point and 40 rows give 12 point.
-                If LastPage > 65 Then
+                If RowCount > 65 Then
                     WordApp.Selection.Font.Size = 8
                 Else
-                    If LastPage > 58 Then
+                    If RowCount > 58 Then
                         WordApp.Selection.Font.Size = 9
                     Else
-                        If LastPage > 50 Then
+                        If RowCount > 50 Then
                             WordApp.Selection.Font.Size = 10
                         Else
-                            If LastPage <= 50 Then
+                            If RowCount <= 50 Then
                                 WordApp.Selection.Font.Size = 12
                             End If
                         End If
@@ -249,11 +249,11 @@ Partial Public Class Word_Generator
                 Table.Cell(1, 1).Select()
                 WordApp.Selection.MoveRight(1, 1)
                 'Create New Table and write Main Heading into first cell
-                Dim FirstColumn As Object
+                Dim HeadingText As Object
                 ' The heading reads like "1 - 40 Accounts": the drawer's index range, then its
                 ' category.
-                FirstColumn = Minimum(CounterA) & " - " & Maximum(CounterA) & " " & CatHeading(CounterA)
-                WordApp.Selection.TypeText(FirstColumn)
+                HeadingText = Minimum(CounterA) & " - " & Maximum(CounterA) & " " & CatHeading(CounterA)
+                WordApp.Selection.TypeText(HeadingText)
 
                 ' Selects back to the start of the line so only the heading text becomes bold and
                 ' 16 point.
@@ -306,7 +306,7 @@ Partial Public Class Word_Generator
                 Me.Refresh()
 
 
-                For CounterB As Integer = 3 To LastPage Step 1
+                For CounterB As Integer = 3 To RowCount Step 1
                     ' CounterI carries the row totals of earlier drawers, so the bar keeps
                     ' advancing from one drawer to the next.
                     ProgressBar1.Value = CounterI + CounterB
@@ -336,17 +336,17 @@ Partial Public Class Word_Generator
                     Me.Refresh()
                     CH_Counter += 1
                 Next
-                CounterI += LastPage
+                CounterI += RowCount
             Else
                 Exit For
             End If
         Next
 
         ' CH_Counter here holds the row count of the last drawer written.
-        LastPage = CH_Counter
-        LastPage = CInt(LastPage)
-        LastPage = LastPage + 1
-        ProgressBar1.Maximum = LastPage
+        RowCount = CH_Counter
+        RowCount = CInt(RowCount)
+        RowCount = RowCount + 1
+        ProgressBar1.Maximum = RowCount
 
 
         lblName.Text = "Preparing Word"

@@ -1,13 +1,7 @@
 Option Strict Off
 Option Explicit On 
 
-Imports VB = Microsoft.VisualBasic
-Imports System
 Imports System.Data.OleDb
-Imports System.Runtime.InteropServices.Marshal
-
-Imports System.Drawing.Image
-Imports System.Drawing
 
 Partial Public Class Word_Generator
     Inherits System.Windows.Forms.Form
@@ -25,16 +19,16 @@ Partial Public Class Word_Generator
         ' be installed on the machine.
         Dim WordApp As Object = CreateObject("Word.Application")
         Dim NoOfRecs, CategoryArrayN1(100), IndexArrayN1(100), NameArrayN1(100), FolderColourArrayN1(100) As String
-        Dim ProgressCount As Object
+        Dim FolderCheck As Object
 
         ' Slots start from 0 to 20 and grow with the drawer rows read, always one slot ahead.
         Dim CategoryArrayC(20), MinIndexArrayC(20), MaxIndexArrayC(20) As String
         Dim CountArrayC(20) As Object
         Dim FolderColourArrayC(20) As String
 
-        Dim TableGridHeading, TableGridColumns As String
+        Dim TableGridRows, TableGridColumns As String
 
-        Dim ws, Mycells As Object
+        Dim TableRange, NewTable As Object
         Dim DOC As Object
         Dim I, I1 As Object
         Dim hi As Integer
@@ -231,7 +225,7 @@ Partial Public Class Word_Generator
 
                 ' Row 1 holds the heading and data starts at row 3. For example, 40 folders gives
                 ' 42 rows.
-                TableGridHeading = CategoryCountC + 2
+                TableGridRows = CategoryCountC + 2
                 ' Every drawer after the first begins on a new page. Unit 6 is the whole story.
                 If I1 > 0 Then
                     WordApp.Selection.EndKey(Unit:=6, Extend:=0) 'wdStory, wdMove
@@ -240,22 +234,22 @@ Partial Public Class Word_Generator
                     WordApp.Selection.TypeParagraph()
                 End If
 
-                ws = WordApp.Selection.Range
+                TableRange = WordApp.Selection.Range
 
                 ' Behaviour 1 gives a Word 2000 style table and AutoFit 0 keeps the column widths
                 ' fixed.
-                Mycells = ws.Tables.Add(ws, TableGridHeading, TableGridColumns, 1, 0)
+                NewTable = TableRange.Tables.Add(TableRange, TableGridRows, TableGridColumns, 1, 0)
                 WordApp.Selection.Tables.Item(1).Select()
 
                 ' Font size shrinks with row count: 51 to 58 rows gives 10pt, 59 to 65 gives 9pt,
                 ' and more than 65 gives 8pt.
-                If TableGridHeading > 65 Then
+                If TableGridRows > 65 Then
                     WordApp.Selection.Font.Size = 8
-                ElseIf TableGridHeading > 58 Then
+                ElseIf TableGridRows > 58 Then
                     WordApp.Selection.Font.Size = 9
-                ElseIf TableGridHeading > 50 Then
+                ElseIf TableGridRows > 50 Then
                     WordApp.Selection.Font.Size = 10
-                ElseIf TableGridHeading <= 50 Then
+                ElseIf TableGridRows <= 50 Then
                     WordApp.Selection.Font.Size = 12
                 End If
 
@@ -273,7 +267,7 @@ Partial Public Class Word_Generator
 
                 WordApp.Selection.Tables.Item(1).Rows.Alignment = 0
 
-                With Mycells
+                With NewTable
                     ' Removes the top, left, bottom, right, inside horizontal, inside vertical and
                     ' both diagonal borders.
                     .Borders.Item(-1).LineStyle = 0
@@ -288,7 +282,7 @@ Partial Public Class Word_Generator
                 End With
 
                 WordApp.Selection.Tables.Item(1).Select()
-                Mycells.Cell(1, 1).Select()
+                NewTable.Cell(1, 1).Select()
                 WordApp.Selection.MoveRight(Unit:=1, Count:=1)
 
                 ' For example, MinIndex 1, MaxIndex 50 and Category "Accounts" give "1 - 50
@@ -352,7 +346,7 @@ DoNothing:
                 Me.Refresh()
 
                 'Add Data
-                For hi = 3 To CInt(TableGridHeading)
+                For hi = 3 To CInt(TableGridRows)
                     ProgressBar1.Value = ProgressTotal + hi
 
                     ' Toggling the icon on each row makes it blink as progress.
@@ -363,7 +357,7 @@ DoNothing:
                     End If
 
 
-                    Mycells.Cell(hi, 1).Select()
+                    NewTable.Cell(hi, 1).Select()
                     WordApp.Selection.Font.Name = "Times New Roman"
                     WordApp.Selection.Font.Color = 0
                     WordApp.Selection.Font.Bold = True
@@ -372,7 +366,7 @@ DoNothing:
 
                     lblCategory.Text = CategoryArrayN1(CategoryCountC)
 
-                    Mycells.Cell(hi, 2).Select()
+                    NewTable.Cell(hi, 2).Select()
                     WordApp.Selection.Font.Name = "Times New Roman"
                     WordApp.Selection.Font.Color = 0
                     WordApp.Selection.Font.Bold = False
@@ -387,18 +381,18 @@ DoNothing:
                 Next 'add data
 
                 ' Advances the progress offset by this drawer's row count, heading rows included.
-                ProgressTotal = ProgressTotal + TableGridHeading
+                ProgressTotal = ProgressTotal + TableGridRows
 
             Else
                 Exit For
             End If 'drawer has a folder colour
         Next 'I1 for all category list
 
-        TableGridHeading = CategoryCountC
-        TableGridHeading = CInt(TableGridHeading)
-        TableGridHeading = TableGridHeading + 1
+        TableGridRows = CategoryCountC
+        TableGridRows = CInt(TableGridRows)
+        TableGridRows = TableGridRows + 1
 
-        ProgressBar1.Maximum = TableGridHeading
+        ProgressBar1.Maximum = TableGridRows
 
         lblName.Text = "Preparing Word"
         lblKeywords.Text = "Creating Index..."
@@ -411,19 +405,19 @@ DoNothing:
 
 
         ' Dir returns an empty string when the folder does not exist.
-        ProgressCount = Dir(R_VFC_Location & "\Required Files", vbDirectory)
+        FolderCheck = Dir(R_VFC_Location & "\Required Files", vbDirectory)
 
-        If ProgressCount = vbNullString Then
+        If FolderCheck = vbNullString Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", vbSystem)
             SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)
         Else
         End If
 
-        ProgressCount = Nothing
-        ProgressCount = Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
+        FolderCheck = Nothing
+        FolderCheck = Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
 
-        If ProgressCount = vbNullString Then
+        If FolderCheck = vbNullString Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", vbSystem)
             SetAttr(R_VFC_Location & "\Required Files", vbSystem Or vbHidden)

@@ -76,9 +76,9 @@ Partial Public Class Word_Generator
         Me.Refresh()
         Dim ValidateCmd As New OleDb.OleDbCommand
         Dim validated As Boolean
-        Dim FName_values As String, FileName_1, FileName_2, FileNameID As String, UpdateCmd As New OleDb.OleDbCommand
-        FName_values = 0
-        FileName_1 = 0
+        Dim FolderName As String, CategoryName, FileName_2, FileNameID As String, UpdateCmd As New OleDb.OleDbCommand
+        FolderName = 0
+        CategoryName = 0
         FileName_2 = 0
 
         Dim NewFName As String
@@ -100,80 +100,80 @@ Partial Public Class Word_Generator
                 validated = False
                 ' Item returns Object, so a NULL in FullCategory, Category or CategoryIndex raises
                 ' InvalidCastException. The OleDbException handler below does not catch it.
-                FName_values = ValidateReader.Item("FullCategory")
-                FileName_1 = ValidateReader.Item("Category")
+                FolderName = ValidateReader.Item("FullCategory")
+                CategoryName = ValidateReader.Item("Category")
                 FileNameID = ValidateReader.Item("CategoryIndex")
 
                 ' "/", "\" and ":" become a space and the other marks are deleted. For example,
                 ' "Q1: Tax/VAT?" becomes "Q1  Tax VAT", and the double space inside is kept.
-                If InStr(FileName_1, "/", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, "/", " ")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, "/", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, "/", " ")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, "\", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, "\", " ")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, "\", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, "\", " ")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, "?", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, "?", "")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, "?", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, "?", "")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, ":", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, ":", " ")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, ":", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, ":", " ")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, "<", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, "<", "")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, "<", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, "<", "")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, ">", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, ">", "")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, ">", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, ">", "")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, "|", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, "|", "")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, "|", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, "|", "")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, "*", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, "*", "")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, "*", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, "*", "")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, "'", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, "'", "")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, "'", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, "'", "")
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If InStr(FileName_1, """", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FileName_1, """", "")
-                    FileName_1 = NewFName
+                If InStr(CategoryName, """", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(CategoryName, """", "")
+                    CategoryName = NewFName
                     validated = True
                 End If
                 ' Only the last character is tested: InStr starting at Len(name) can match nothing
                 ' earlier. The Len > 0 guard is needed because InStr throws ArgumentException when
                 ' the start is 0. One trailing dot is dropped per row, so "Notes.." becomes
                 ' "Notes.".
-                If Len(FileName_1) > 0 AndAlso InStr(Len(FileName_1), FileName_1, ".", CompareMethod.Text) <> 0 Then
-                    NewFName = Microsoft.VisualBasic.Left(FileName_1, Len(FileName_1) - 1)
-                    FileName_1 = NewFName
+                If Len(CategoryName) > 0 AndAlso InStr(Len(CategoryName), CategoryName, ".", CompareMethod.Text) <> 0 Then
+                    NewFName = Microsoft.VisualBasic.Left(CategoryName, Len(CategoryName) - 1)
+                    CategoryName = NewFName
                     validated = True
                 End If
-                If Len(FileName_1) > 0 AndAlso InStr(Len(FileName_1), FileName_1, " ", CompareMethod.Text) <> 0 Then
-                    NewFName = RTrim(FileName_1)
-                    FileName_1 = NewFName
+                If Len(CategoryName) > 0 AndAlso InStr(Len(CategoryName), CategoryName, " ", CompareMethod.Text) <> 0 Then
+                    NewFName = RTrim(CategoryName)
+                    CategoryName = NewFName
                     validated = True
                 End If
                 ' Left returns "" for an empty string, so no length guard is needed here.
-                If (Microsoft.VisualBasic.Left(FileName_1, 1) = " ") Then
-                    NewFName = LTrim(FileName_1)
-                    FileName_1 = NewFName
+                If (Microsoft.VisualBasic.Left(CategoryName, 1) = " ") Then
+                    NewFName = LTrim(CategoryName)
+                    CategoryName = NewFName
                     validated = True
                 End If
 
@@ -187,7 +187,7 @@ Partial Public Class Word_Generator
                                 .Connection.Open()
                                 ' OLE DB matches ? placeholders by position, not by name. Clear is
                                 ' required because the same UpdateCmd is reused for every row.
-                                .CommandText = "UPDATE Categories SET Category = ? WHERE CategoryIndex = " & FileNameID & ""
+                                .CommandText = "UPDATE Categories SET Category = ? WHERE CategoryIndex = " & FileNameID
                                 .Parameters.Clear()
                                 .Parameters.AddWithValue("@Category", NewFName)
                                 .ExecuteNonQuery()
@@ -196,7 +196,7 @@ Partial Public Class Word_Generator
                         Catch excpt As Exception
                             MsgBox(excpt.Message + _
                                    Chr(13) + Chr(13) + _
-                                   "Unable to validate your category names, please manually edit the category name: " & FileName_1 & " and remove any windows illegal file name characters." & Chr(13) + Chr(13) & "The Virtual Filing Cabinet will now exit.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "ERROR VALIDATING CATEGORIES")
+                                   "Unable to validate your category names, please manually edit the category name: " & CategoryName & " and remove any windows illegal file name characters." & Chr(13) + Chr(13) & "The Virtual Filing Cabinet will now exit.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "ERROR VALIDATING CATEGORIES")
                             End
                         End Try
                         UpdateCmd.Dispose()
@@ -234,92 +234,92 @@ Partial Public Class Word_Generator
             While ValidateReader.Read
                 NewFName = ""
                 validated = False
-                FName_values = ValidateReader.Item("Name")
+                FolderName = ValidateReader.Item("Name")
                 FileNameID = ValidateReader.Item("File_ID")
 
                 ' A NULL in Name or File_ID raises InvalidCastException, which the OleDbException
                 ' handler does not catch.
-                If InStr(FName_values, "/", CompareMethod.Text) <> 0 Then
+                If InStr(FolderName, "/", CompareMethod.Text) <> 0 Then
                     ' The length is measured after the earlier replacements in this row. Below 47
                     ' characters each slash becomes " - ", which adds 2 characters per slash
                     ' ("A/B" becomes "A - B"). At 47 or more it becomes a single space, so the
                     ' length does not change.
-                    If Len(FName_values) < 47 Then
-                        NewFName = Replace(FName_values, "/", " - ")
+                    If Len(FolderName) < 47 Then
+                        NewFName = Replace(FolderName, "/", " - ")
                     Else
-                        NewFName = Replace(FName_values, "/", " ")
+                        NewFName = Replace(FolderName, "/", " ")
                     End If
-                    FName_values = NewFName
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, "\", CompareMethod.Text) <> 0 Then
-                    If Len(FName_values) < 47 Then
-                        NewFName = Replace(FName_values, "\", " - ")
+                If InStr(FolderName, "\", CompareMethod.Text) <> 0 Then
+                    If Len(FolderName) < 47 Then
+                        NewFName = Replace(FolderName, "\", " - ")
                     Else
-                        NewFName = Replace(FName_values, "\", " ")
+                        NewFName = Replace(FolderName, "\", " ")
                     End If
-                    FName_values = NewFName
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, "?", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FName_values, "?", "")
-                    FName_values = NewFName
+                If InStr(FolderName, "?", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(FolderName, "?", "")
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, ":", CompareMethod.Text) <> 0 Then
-                    If Len(FName_values) < 47 Then
-                        NewFName = Replace(FName_values, ":", " - ")
+                If InStr(FolderName, ":", CompareMethod.Text) <> 0 Then
+                    If Len(FolderName) < 47 Then
+                        NewFName = Replace(FolderName, ":", " - ")
                     Else
-                        NewFName = Replace(FName_values, ":", " ")
+                        NewFName = Replace(FolderName, ":", " ")
                     End If
-                    FName_values = NewFName
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, "<", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FName_values, "<", "")
-                    FName_values = NewFName
+                If InStr(FolderName, "<", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(FolderName, "<", "")
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, ">", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FName_values, ">", "")
-                    FName_values = NewFName
+                If InStr(FolderName, ">", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(FolderName, ">", "")
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, "|", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FName_values, "|", "")
-                    FName_values = NewFName
+                If InStr(FolderName, "|", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(FolderName, "|", "")
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, "*", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FName_values, "*", "")
-                    FName_values = NewFName
+                If InStr(FolderName, "*", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(FolderName, "*", "")
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, "'", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FName_values, "'", "")
-                    FName_values = NewFName
+                If InStr(FolderName, "'", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(FolderName, "'", "")
+                    FolderName = NewFName
                     validated = True
                 End If
-                If InStr(FName_values, """", CompareMethod.Text) <> 0 Then
-                    NewFName = Replace(FName_values, """", "")
-                    FName_values = NewFName
+                If InStr(FolderName, """", CompareMethod.Text) <> 0 Then
+                    NewFName = Replace(FolderName, """", "")
+                    FolderName = NewFName
                     validated = True
                 End If
                 ' Same as the drawer pass. The dot check runs before the trailing-space trim, so
                 ' "Notes. " becomes "Notes." and keeps its dot, while "Notes ." becomes "Notes".
-                If Len(FName_values) > 0 AndAlso InStr(Len(FName_values), FName_values, ".", CompareMethod.Text) <> 0 Then
-                    NewFName = Microsoft.VisualBasic.Left(FName_values, Len(FName_values) - 1)
-                    FName_values = NewFName
+                If Len(FolderName) > 0 AndAlso InStr(Len(FolderName), FolderName, ".", CompareMethod.Text) <> 0 Then
+                    NewFName = Microsoft.VisualBasic.Left(FolderName, Len(FolderName) - 1)
+                    FolderName = NewFName
                     validated = True
                 End If
-                If Len(FName_values) > 0 AndAlso InStr(Len(FName_values), FName_values, " ", CompareMethod.Text) <> 0 Then
-                    NewFName = RTrim(FName_values)
-                    FName_values = NewFName
+                If Len(FolderName) > 0 AndAlso InStr(Len(FolderName), FolderName, " ", CompareMethod.Text) <> 0 Then
+                    NewFName = RTrim(FolderName)
+                    FolderName = NewFName
                     validated = True
                 End If
-                If (Microsoft.VisualBasic.Left(FName_values, 1) = " ") Then
-                    NewFName = LTrim(FName_values)
-                    FName_values = NewFName
+                If (Microsoft.VisualBasic.Left(FolderName, 1) = " ") Then
+                    NewFName = LTrim(FolderName)
+                    FolderName = NewFName
                     validated = True
                 End If
                 If validated = True Then
@@ -328,7 +328,7 @@ Partial Public Class Word_Generator
                             With UpdateCmd
                                 .Connection = New OleDb.OleDbConnection(NetworkDBConnectionString)
                                 .Connection.Open()
-                                .CommandText = "UPDATE Filing_Cabinet SET Name = ? WHERE File_ID = " & FileNameID & ""
+                                .CommandText = "UPDATE Filing_Cabinet SET Name = ? WHERE File_ID = " & FileNameID
                                 .Parameters.Clear()
                                 .Parameters.AddWithValue("@Name", NewFName)
                                 .ExecuteNonQuery()
@@ -337,7 +337,7 @@ Partial Public Class Word_Generator
                         Catch excpt As Exception
                             MsgBox(excpt.Message + _
                                    Chr(13) + Chr(13) + _
-                                   "Unable to validate your folder names, please manually edit the folder name: " & FName_values & " and remove any windows illegal file name characters." & Chr(13) + Chr(13) & "The Virtual Filing Cabinet will now exit.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "ERROR VALIDATING FOLDERS")
+                                   "Unable to validate your folder names, please manually edit the folder name: " & FolderName & " and remove any windows illegal file name characters." & Chr(13) + Chr(13) & "The Virtual Filing Cabinet will now exit.", MsgBoxStyle.OkOnly + MsgBoxStyle.Critical, "ERROR VALIDATING FOLDERS")
                             End
                         End Try
                         UpdateCmd.Dispose()

@@ -28,7 +28,7 @@ Partial Public Class Word_Generator
         ' Declare and Initialise Variables
         ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
 
-        Dim varLastcreated As String
+        Dim varProcessedCount As String
 
         Dim varCreatedCount As String
         Dim varTotalCount As String
@@ -45,9 +45,9 @@ Partial Public Class Word_Generator
         Dim varIconIndex As Byte
         Dim varFolderColor As String
 
-        Dim varSeparator As String
+        Dim varIconIndexLine As String
         Dim varFolderIcon As String
-        Dim varReadme As String
+        Dim varIniSection As String
         Dim varSearchResult As Object
 
         Dim xSource As Object
@@ -62,7 +62,7 @@ Partial Public Class Word_Generator
 
 
         varCreatedCount = 0
-        varLastcreated = 0
+        varProcessedCount = 0
         varTotalCount = 0
 
         ' R_VFC_Location is used without a trailing backslash, so one is added here and on every
@@ -99,15 +99,15 @@ Partial Public Class Word_Generator
         End If
         Dim iniFile As New System.IO.StreamWriter(varPath & "Desktop.ini", False)
 
-        varReadme = "[.ShellClassInfo]"
+        varIniSection = "[.ShellClassInfo]"
         varFolderIcon = "IconFile=Virtual Filing Cabinet.ico"
-        varSeparator = "IconIndex= 0"
+        varIconIndexLine = "IconIndex= 0"
 
 
         ' output data in a text file 
-        iniFile.WriteLine(varReadme)
+        iniFile.WriteLine(varIniSection)
         iniFile.WriteLine(varFolderIcon)
-        iniFile.WriteLine(varSeparator)
+        iniFile.WriteLine(varIconIndexLine)
         iniFile.Close()
 
         ' The file is hidden only after writing, since a hidden file cannot be reopened for
@@ -216,27 +216,27 @@ Partial Public Class Word_Generator
 
                     ' This is reached for every IconIndex except 77. For 77 the old Desktop.ini
                     ' deleted above is not rewritten, so the drawer keeps no custom icon settings.
-                    Dim key_pc As System.IO.StreamWriter
-                    Dim varReadme_pc As String
-                    Dim varSeparator_pc As String
-                    Dim varFolderIcon_pc As String
+                    Dim iniFile_pc As System.IO.StreamWriter
+                    Dim varIniSection_pc As String
+                    Dim varIconFile_pc As String
+                    Dim varIconResource_pc As String
                     Dim varIconIndex_pc As String
 
-                    key_pc = New System.IO.StreamWriter(varPath & varFullCategory & "\Desktop.ini", False)
+                    iniFile_pc = New System.IO.StreamWriter(varPath & varFullCategory & "\Desktop.ini", False)
 
-                    varReadme_pc = "[.ShellClassInfo]"
-                    varSeparator_pc = "IconFile=FolderIcon.ico"
+                    varIniSection_pc = "[.ShellClassInfo]"
+                    varIconFile_pc = "IconFile=FolderIcon.ico"
                     varIconIndex_pc = "IconIndex=0"
                     ' IconFile is relative to the drawer, while IconResource carries the full path
                     ' built from R_VFC_Location.
-                    varFolderIcon_pc = "IconResource=" & varPath & varFullCategory & "\FolderIcon.ico" & ",0"
+                    varIconResource_pc = "IconResource=" & varPath & varFullCategory & "\FolderIcon.ico" & ",0"
 
                     ' output data in a text file 
-                    key_pc.WriteLine(varReadme_pc)
-                    key_pc.WriteLine(varSeparator_pc)
-                    key_pc.WriteLine(varIconIndex_pc)
-                    key_pc.WriteLine(varFolderIcon_pc)
-                    key_pc.Close()
+                    iniFile_pc.WriteLine(varIniSection_pc)
+                    iniFile_pc.WriteLine(varIconFile_pc)
+                    iniFile_pc.WriteLine(varIconIndex_pc)
+                    iniFile_pc.WriteLine(varIconResource_pc)
+                    iniFile_pc.Close()
 
                     SetAttr(varPath & varFullCategory & "\Desktop.ini", vbHidden)
                 End If
@@ -388,8 +388,8 @@ Partial Public Class Word_Generator
                 End If
 
                 ' The counter is held as text, so it goes through Double to add one.
-                varLastcreated = CStr(CDbl(varLastcreated) + 1)
-                ProgressBar1.Value = CInt(varLastcreated)
+                varProcessedCount = CStr(CDbl(varProcessedCount) + 1)
+                ProgressBar1.Value = CInt(varProcessedCount)
                 Me.Refresh()
             End While
         Catch ex As OleDb.OleDbException

@@ -21,7 +21,7 @@ Partial Public Class Word_Generator
         ProgressBar1.Value = 0
         Refresh()
 
-        Dim iConnect As Object = 0
+        Dim iDrawer As Object = 0
 
         'Get cabinet data
         Try
@@ -39,12 +39,12 @@ Partial Public Class Word_Generator
             End With
 
             While MyDataReader.Read()
-                Categories(iConnect) = MyDataReader.Item("Category").ToString
-                MinIndex(iConnect) = MyDataReader.Item("MinIndex").ToString
-                MaxIndex(iConnect) = MyDataReader.Item("MaxIndex").ToString
-                Color(iConnect) = MyDataReader.Item("FolderColor").ToString
-                iConnect += 1
-                If iConnect > UBound(Categories) Then ReDim Preserve Categories(iConnect), MinIndex(iConnect), MaxIndex(iConnect), Color(iConnect)
+                Categories(iDrawer) = MyDataReader.Item("Category").ToString
+                MinIndex(iDrawer) = MyDataReader.Item("MinIndex").ToString
+                MaxIndex(iDrawer) = MyDataReader.Item("MaxIndex").ToString
+                Color(iDrawer) = MyDataReader.Item("FolderColor").ToString
+                iDrawer += 1
+                If iDrawer > UBound(Categories) Then ReDim Preserve Categories(iDrawer), MinIndex(iDrawer), MaxIndex(iDrawer), Color(iDrawer)
             End While
             MyDataReader.Close()
             MyCommand1.Connection.Close()
@@ -102,14 +102,14 @@ Partial Public Class Word_Generator
         Word.Selection.Font.Bold = True
         Word.Selection.Font.Color = 0
 
-        Word.Selection.TypeText(Text:="" & vbTab & R_Licensed_To)
+        Word.Selection.TypeText(Text:=vbTab & R_Licensed_To)
 
         Word.Selection.Font.Name = "Times New Roman"
         Word.Selection.Font.Size = 12
         Word.Selection.Font.Color = 8388608
         Word.Selection.Font.Bold = False
 
-        Word.Selection.TypeText(Text:="" & vbTab & " - Tudor 132112/Avery 5161/UniStat 38936")
+        Word.Selection.TypeText(Text:=vbTab & " - Tudor 132112/Avery 5161/UniStat 38936")
 
         Word.ActiveWindow.View.SeekView = 10
         Word.Selection.ParagraphFormat.TabStops.ClearAll()
@@ -124,7 +124,7 @@ Partial Public Class Word_Generator
         Word.Selection.Font.Color = 8388608
         Word.Selection.Font.Bold = True
 
-        Word.Selection.TypeText(Text:="" & vbTab & "Created by the Brightfield Software Virtual Filing Cabinet - www.brightfield.example")
+        Word.Selection.TypeText(Text:=vbTab & "Created by the Brightfield Software Virtual Filing Cabinet - www.brightfield.example")
 
         ' The view returns to the main document before the table is added. Otherwise the table
         ' would be inserted into the footer.
@@ -134,9 +134,9 @@ Partial Public Class Word_Generator
         Dim ColumnsString As String
         Dim RowsString As String
         Dim TableStart As Object
-        Dim ColumnsTotal As Object
+        Dim NewTable As Object
 
-        RowsString = iConnect
+        RowsString = iDrawer
         RowsString = CInt(RowsString)
         ProgressBar1.Maximum = RowsString
 
@@ -149,7 +149,7 @@ Partial Public Class Word_Generator
         TableStart = Word.Selection.Range
 
 
-        ColumnsTotal = TableStart.Tables.Add(TableStart, RowsString, ColumnsString, 1, 0)
+        NewTable = TableStart.Tables.Add(TableStart, RowsString, ColumnsString, 1, 0)
 
         Word.Selection.Tables.Item(1).Select()
 
@@ -179,7 +179,7 @@ Partial Public Class Word_Generator
         Word.Selection.Tables.Item(1).Rows.Alignment = 1
 
         Dim objTempTable As Object
-        objTempTable = ColumnsTotal
+        objTempTable = NewTable
 
         objTempTable.Borders.Item(-1).LineStyle = 0
         objTempTable.Borders.Item(-2).LineStyle = 0
@@ -193,7 +193,7 @@ Partial Public Class Word_Generator
 
         objTempTable = Nothing
 
-        iConnect = 0
+        iDrawer = 0
 
         lblKeywords.Text = "Creating Document..."
         Refresh()
@@ -218,7 +218,7 @@ Partial Public Class Word_Generator
 
 
             ' White, Black and any unknown name all keep the white default set just above.
-            Select Case Color(iConnect)
+            Select Case Color(iDrawer)
                 Case "White"
 
                 Case "Black"
@@ -247,48 +247,48 @@ Partial Public Class Word_Generator
                     RowColor = 16777215
             End Select
 
-            lblCategory.Text = Categories(iConnect)
+            lblCategory.Text = Categories(iDrawer)
             Refresh()
 
             ' TypeText writes at the selection. Each font block must therefore come before its
             ' TypeText, and the cell must be selected first.
-            ColumnsTotal.Cell(I, 1).Select()
+            NewTable.Cell(I, 1).Select()
 
             Word.Selection.Font.Name = "Times New Roman"
             Word.Selection.Font.Size = 24
             Word.Selection.Font.Color = 0
             Word.Selection.Font.Bold = True
 
-            Word.Selection.TypeText(Text:=MinIndex(iConnect) & _
-                "-" & MaxIndex(iConnect))
+            Word.Selection.TypeText(Text:=MinIndex(iDrawer) & _
+                "-" & MaxIndex(iDrawer))
 
             Word.Selection.Font.Name = "Times New Roman"
             Word.Selection.Font.Size = 18
             Word.Selection.Font.Color = 0
             Word.Selection.Font.Bold = False
 
-            Word.Selection.TypeText(Text:="  " & Categories(iConnect))
+            Word.Selection.TypeText(Text:="  " & Categories(iDrawer))
 
             ' Both label columns get identical text, so a sheet gives two copies of each drawer
             ' label.
-            ColumnsTotal.Cell(I, 3).Select()
+            NewTable.Cell(I, 3).Select()
 
             Word.Selection.Font.Name = "Times New Roman"
             Word.Selection.Font.Size = 24
             Word.Selection.Font.Color = 0
             Word.Selection.Font.Bold = True
 
-            Word.Selection.TypeText(Text:=MinIndex(iConnect) & _
-                "-" & MaxIndex(iConnect))
+            Word.Selection.TypeText(Text:=MinIndex(iDrawer) & _
+                "-" & MaxIndex(iDrawer))
 
             Word.Selection.Font.Name = "Times New Roman"
             Word.Selection.Font.Size = 18
             Word.Selection.Font.Color = 0
             Word.Selection.Font.Bold = False
 
-            Word.Selection.TypeText(Text:="  " & Categories(iConnect))
+            Word.Selection.TypeText(Text:="  " & Categories(iDrawer))
 
-            iConnect += 1
+            iDrawer += 1
 
             ' Each band is placed 72 points further down per row, starting from the page top. For
             ' example, row 1 gets top 110 and row 2 gets top 182. If the row height, padding or

@@ -153,12 +153,12 @@ Partial Public Class Word_Generator
         ' rounding), plus one. For example, 5 records give 2.5, which rounds to 2, so 3 rows; 7
         ' records give 3.5, which rounds to 4, so 5 rows. Cells beyond the last record get empty
         ' text.
-        Dim TableStr As String = Counter
-        TableStr = TableStr / 2
-        TableStr = CInt(TableStr)
-        TableStr += 1
+        Dim RowCount As String = Counter
+        RowCount = RowCount / 2
+        RowCount = CInt(RowCount)
+        RowCount += 1
 
-        ProgressBar1.Maximum = TableStr
+        ProgressBar1.Maximum = RowCount
 
         lblName.Text = "Preparing Word"
         lblKeywords.Text = "Creating Labels..."
@@ -166,7 +166,7 @@ Partial Public Class Word_Generator
 
         Dim NumOfColms As String = 3
         Dim CellRange = Word.Selection.Range
-        Dim NewTable = CellRange.Tables.Add(CellRange, TableStr, NumOfColms, 1, 0)
+        Dim NewTable = CellRange.Tables.Add(CellRange, RowCount, NumOfColms, 1, 0)
 
         Word.Selection.Tables.Item(1).Select()
 
@@ -217,7 +217,7 @@ Partial Public Class Word_Generator
         Refresh()
 
 
-        For i = 1 To TableStr
+        For i = 1 To RowCount
 
             ProgressBar1.Value = i
 

@@ -24,10 +24,10 @@ Partial Public Class Word_Generator
 
         Rem General.
         Dim Count As Object = 0
-        Dim DocsWord As Object
+        Dim NewDoc As Object
         Dim PageSetup As Object
-        Dim Listdoc As Object
-        Dim NumTables As String
+        Dim NewTable As Object
+        Dim NumRows As String
         Dim NumCols As String
         Dim loc As Object
         Dim i2 As Integer
@@ -76,10 +76,10 @@ Partial Public Class Word_Generator
         lblKeywords.Text = "Page Setup..." 'tell the user what is happening.
         ProgressBar1.Value = 0 '(reset the progress bar for the next phase).
         Refresh() 'refresh the form.
-        DocsWord = WordApp.Documents.Add 'add a blank document to Word.
+        NewDoc = WordApp.Documents.Add 'add a blank document to Word.
 
         Rem set up the page settings
-        PageSetup = DocsWord.PageSetup  'setup the page view
+        PageSetup = NewDoc.PageSetup  'setup the page view
         PageSetup.LineNumbering.Active = False  ' deactivate line numbering
         PageSetup.Orientation = 0   ' portrait (1 = landscape)
         PageSetup.TopMargin = 56.7
@@ -150,13 +150,13 @@ Partial Public Class Word_Generator
 
         WordApp.ActiveWindow.ActivePane.View.SeekView = 0
         'Index here
-        NumTables = Count
-        NumTables = CInt(NumTables)
+        NumRows = Count
+        NumRows = CInt(NumRows)
         ' The extra row reads an array slot that was never filled. Nothing equals "" in VB, so
         ' that row stays blank.
-        NumTables += 1  '(+1 is the standard category line)
+        NumRows += 1  '(+1 is the standard category line)
 
-        ProgressBar1.Maximum = NumTables
+        ProgressBar1.Maximum = NumRows
 
 
         Rem Create the table. (WordS max number of columns is 63 per table).
@@ -168,7 +168,7 @@ Partial Public Class Word_Generator
         NumCols = 3
         loc = WordApp.Selection.Range
         ' 1 gives a Word 2000-style table and 0 gives fixed column widths.
-        Listdoc = loc.Tables.Add(loc, NumTables, NumCols, 1, 0)
+        NewTable = loc.Tables.Add(loc, NumRows, NumCols, 1, 0)
 
         WordApp.Selection.Tables.Item(1).Select()
         WordApp.Selection.Tables.Item(1).Spacing = 0
@@ -194,7 +194,7 @@ Partial Public Class Word_Generator
         WordApp.Selection.Tables.Item(1).Rows.Alignment = 0
 
 
-        With Listdoc
+        With NewTable
             ' Indexes -1 to -8 are top, left, bottom, right, inner horizontal, inner vertical and
             ' both diagonals. LineStyle 0 removes each one.
             With .Borders.Item(-1)
@@ -228,7 +228,7 @@ Partial Public Class Word_Generator
         Count = 0
         lblKeywords.Text = "Creating Document..." 'tell the user what is happening
         Refresh() 'refresh the application
-        For i2 = 1 To NumTables
+        For i2 = 1 To NumRows
             ProgressBar1.Value = i2
             ' Toggling the icon on each row makes it blink while the table fills.
             If WordIcon.Visible = False Then
@@ -238,7 +238,7 @@ Partial Public Class Word_Generator
             End If
 
 
-            Listdoc.Cell(i2, 1).Select()    'index
+            NewTable.Cell(i2, 1).Select()    'index
             WordApp.Selection.Font.Name = "Times New Roman"
             WordApp.Selection.Font.Size = 12
             WordApp.Selection.Font.Color = 0
@@ -248,7 +248,7 @@ Partial Public Class Word_Generator
             End If
             lblIndex.Text = Index(Count)
             lblCategory.Text = Category(Count)
-            Listdoc.Cell(i2, 2).Select()    'name
+            NewTable.Cell(i2, 2).Select()    'name
             WordApp.Selection.Font.Name = "Times New Roman"
             WordApp.Selection.Font.Size = 12
             WordApp.Selection.Font.Color = 0
@@ -258,7 +258,7 @@ Partial Public Class Word_Generator
             End If
             lblName.Text = Name(Count)
             Refresh()
-            Listdoc.Cell(i2, 3).Select()    'category
+            NewTable.Cell(i2, 3).Select()    'category
             WordApp.Selection.Font.Name = "Times New Roman"
             WordApp.Selection.Font.Size = 12
             WordApp.Selection.Font.Color = 0
@@ -311,7 +311,7 @@ Partial Public Class Word_Generator
         Me.Close()
 
         'Clean RAM
-        DocsWord = Nothing
+        NewDoc = Nothing
         WordApp = Nothing
         Process.Start(Outfilename)
     End Sub

@@ -47,8 +47,8 @@ Partial Public Class Word_Generator
             Loop
             CategorisedMarkedRS.Close()
             CategorisedMarkedCMD.Connection.Close()
-        Catch OleDbException As OleDb.OleDbException
-            MsgBox(OleDbException.Message)
+        Catch ex As OleDb.OleDbException
+            MsgBox(ex.Message)
             WordApp.Quit()
             Exit Sub
         End Try
@@ -148,33 +148,33 @@ Partial Public Class Word_Generator
         WordApp.Selection.WholeStory()
         WordApp.Selection.Font.Size = 1
 
-        Dim Buggy0 As String
-        Dim Buggy1 As String
+        Dim RowCount As String
+        Dim ColumnCount As String
 
-        Buggy0 = 0 'we need to work out ArrayCount / 3 then round up.
-        Buggy0 = ArrayCount
+        RowCount = 0 'we need to work out ArrayCount / 3 then round up.
+        RowCount = ArrayCount
 
-        Buggy0 = Buggy0 / 3
+        RowCount = RowCount / 3
 
         ' Worked example for the row count: 7 records give 7 / 3 = 2.33, which rounds up to 3 rows
         ' (9 cells); 6 records give 2 rows and 5 records 1.67, so 2 rows. The grid therefore always
         ' has at least as many cells as records, and fewer than three more.
-        Buggy0 = Math.Ceiling(CDbl(Buggy0))
+        RowCount = Math.Ceiling(CDbl(RowCount))
 
         ' The bar advances one step per table row, not per record.
-        ProgressBar1.Maximum = Buggy0
+        ProgressBar1.Maximum = RowCount
 
         lblName.Text = "Preparing Word"
         lblKeywords.Text = "Creating Tabs..."
         Me.Refresh()
 
-        Buggy1 = 3
+        ColumnCount = 3
 
-        Dim WDStorage As Object
-        Dim BuggyRuleNo As Object
+        Dim TableRange As Object
+        Dim NewTable As Object
 
-        WDStorage = WordApp.Selection.Range
-        BuggyRuleNo = WDStorage.Tables.Add(WDStorage, Buggy0, Buggy1, 1, 0)
+        TableRange = WordApp.Selection.Range
+        NewTable = TableRange.Tables.Add(TableRange, RowCount, ColumnCount, 1, 0)
 
         ' The row, column and cell settings that follow go through the Selection, so the table is
         ' selected first. It is selected again before the column width is set.
@@ -200,7 +200,7 @@ Partial Public Class Word_Generator
 
         WordApp.Selection.Tables.Item(1).Rows.Alignment = 1
 
-        With BuggyRuleNo
+        With NewTable
 
             With .Borders.Item(-2)
                 .LineStyle = 7 'wdLineStyleDouble
@@ -263,7 +263,7 @@ Partial Public Class Word_Generator
         ArrayCount = 0
         lblKeywords.Text = "Creating Document..."
         Me.Refresh()
-        For I As Integer = 1 To Buggy0
+        For I As Integer = 1 To RowCount
             ProgressBar1.Value = I
 
             ' Toggling the icon once per row makes it blink while rows are written.
@@ -277,7 +277,7 @@ Partial Public Class Word_Generator
                 If ArrayCount = Marked Then Exit For
                 ' Shading, fonts and typed text below act on the Selection, so each cell must be
                 ' selected before it is written.
-                With BuggyRuleNo.Cell(I, J)
+                With NewTable.Cell(I, J)
                     .Select()
                     With WordApp.Selection.Cells.Shading
                         ' "White", "Black" and any unlisted colour name leave the cell's shading
@@ -344,25 +344,25 @@ Partial Public Class Word_Generator
 
         WordApp.Selection.HomeKey(Unit:=6, Extend:=0)
 
-        Dim VFC_Docs_Folder As String
-        VFC_Docs_Folder = ""
+        Dim DocPath As String
+        DocPath = ""
 
         lblKeywords.Text = "Saving..."
         Me.Refresh()
 
-        Dim Dir As Object
+        Dim FolderCheck As Object
         ' An empty result from Dir means the folder does not exist, so it is created.
-        Dir = FileSystem.Dir(R_VFC_Location & "\Required Files", vbDirectory)
-        If Dir = Nothing Then
+        FolderCheck = FileSystem.Dir(R_VFC_Location & "\Required Files", vbDirectory)
+        If FolderCheck = Nothing Then
             MkDir(R_VFC_Location & "\Required Files")
             SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System)
             SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
         Else
         End If
-        Dir = Nothing
+        FolderCheck = Nothing
 
-        Dir = FileSystem.Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
-        If Dir = Nothing Then
+        FolderCheck = FileSystem.Dir(R_VFC_Location & "\Required Files\Documents", vbDirectory)
+        If FolderCheck = Nothing Then
             MkDir(R_VFC_Location & "\Required Files\Documents")
             SetAttr(R_VFC_Location & "\Required Files\Documents", FileAttribute.System)
             SetAttr(R_VFC_Location & "\Required Files", FileAttribute.System Or FileAttribute.Hidden)
@@ -370,11 +370,11 @@ Partial Public Class Word_Generator
         End If
 
         ' Every run saves to this same path.
-        VFC_Docs_Folder = R_VFC_Location & "\Required Files\Documents\Tabs - Marked.doc"
+        DocPath = R_VFC_Location & "\Required Files\Documents\Tabs - Marked.doc"
 
         ' Protection is applied before SaveAs so that it is stored in the saved file.
         WordApp.ActiveDocument.Protect(2, True, "Copyright")
-        WordApp.ActiveDocument.SaveAs(FileName:=VFC_Docs_Folder, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
+        WordApp.ActiveDocument.SaveAs(FileName:=DocPath, FileFormat:=0, LockComments:=False, Password:="", AddToRecentFiles:=False, WritePassword:="", ReadOnlyRecommended:=False, EmbedTrueTypeFonts:=False, SaveNativePictureFormat:=False, SaveFormsData:=False, SaveAsAOCELetter:=False)
         WordApp.ActiveDocument.Close()
         WordApp.Quit()
         ' The progress form closes before the saved document is opened with its associated
@@ -383,7 +383,7 @@ Partial Public Class Word_Generator
 
         NewDoc = Nothing
         WordApp = Nothing
-        Process.Start(VFC_Docs_Folder)
+        Process.Start(DocPath)
 
     End Sub
 
