@@ -1,5 +1,4 @@
 Option Explicit On
-Imports VB = Microsoft.VisualBasic
 Imports System
 Imports System.IO
 Imports System.Data
@@ -92,7 +91,7 @@ Partial Public Class FilingCabinet
         Dim FolderPath As Object
         Dim CurrentIndex As Object
 
-        Dim msg As String
+        Dim Saved_Search As String
         Dim item As Object
         Dim i As Object
 
@@ -173,12 +172,12 @@ Partial Public Class FilingCabinet
 
         ' The search text is saved and restored around the refresh, with "Refreshing..." shown in
         ' the meantime. This runs even when the user answered No.
-        msg = tbx_Search.Text
+        Saved_Search = tbx_Search.Text
         tbx_Search.Text = "Refreshing..."
 
         Refresh_VFC()
 
-        tbx_Search.Text = msg
+        tbx_Search.Text = Saved_Search
 
     End Sub
 
@@ -426,15 +425,15 @@ Partial Public Class FilingCabinet
 
     ' Event handler for the ShComboBox1 selection changed event.
     Private Sub ShComboBox1_SelectionChanged(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles ShComboBox1.SelectionChanged
-        Dim item As String
-        Dim item2 As String
+        Dim Current_Folder_Name As String
+        Dim Selected_Folder_Name As String
 
-        item = FileView1.CurrentFolderDisplayName
-        item2 = ShComboBox1.SelectedItem.Text
+        Current_Folder_Name = FileView1.CurrentFolderDisplayName
+        Selected_Folder_Name = ShComboBox1.SelectedItem.Text
 
         ' Navigation is skipped when the combo already names the folder shown, so the same folder
         ' is not opened again.
-        If item = item2 Then
+        If Current_Folder_Name = Selected_Folder_Name Then
             Exit Sub
         End If
 
@@ -575,8 +574,8 @@ Partial Public Class FilingCabinet
     End Sub
 
     Private Sub mnu_LicenseCategory_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnu_LicenseCategory.Click
-        Dim SettingsTips As New Category_Wizard
-        SettingsTips.ShowDialog()
+        Dim CategoryWizard As New Category_Wizard
+        CategoryWizard.ShowDialog()
     End Sub
 
     Private Sub ShellNotifyIcon1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ShellNotifyIcon1.Click
@@ -762,7 +761,7 @@ Partial Public Class FilingCabinet
             SplitContainer1.Height = tlp_All.Height - 10
             ' This gives a 55 px margin, while SplitterMoved uses 60, so the list height shifts
             ' slightly depending on which path ran last.
-            List_Results.Height = CInt(SplitContainer2.Panel1.Height - 55)
+            List_Results.Height = SplitContainer2.Panel1.Height - 55
             Me.Refresh()
         End If
     End Sub

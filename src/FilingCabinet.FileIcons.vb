@@ -2,7 +2,6 @@ Option Strict Off
 Option Explicit On
 
 Imports System.Data.OleDb
-Imports System.Data.SqlClient
 
 Partial Public Class FilingCabinet
     Inherits System.Windows.Forms.Form
@@ -179,7 +178,7 @@ Partial Public Class FilingCabinet
                                 ' This is a substring test on the whole path, not an exact name
                                 ' match. A category name found anywhere in the path counts,
                                 ' including inside a longer folder name or a parent folder.
-                                If e.Item.Path.Contains(CategoriesFull(0).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(0)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(0)
                                     ' Leaving at the first match means a lower slot wins over any
                                     ' later one. For a path containing "\Clients\", a category
@@ -189,121 +188,121 @@ Partial Public Class FilingCabinet
                                 End If
                             End If
                             If CategoriesFull(1) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(1).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(1)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(1)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(2) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(2).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(2)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(2)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(3) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(3).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(3)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(3)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(4) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(4).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(4)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(4)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(5) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(5).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(5)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(5)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(6) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(6).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(6)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(6)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(7) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(7).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(7)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(7)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(8) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(8).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(8)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(8)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(9) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(9).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(9)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(9)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(10) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(10).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(10)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(10)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(11) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(11).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(11)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(11)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(12) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(12).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(12)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(12)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(13) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(13).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(13)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(13)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(14) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(14).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(14)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(14)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(15) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(15).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(15)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(15)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(16) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(16).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(16)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(16)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(17) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(17).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(17)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(17)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(18) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(18).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(18)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(18)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(19) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(19).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(19)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(19)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(20) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(20).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(20)) = True Then
                                     e.Item.IconIndex = FileViewLargeIcon(20)
                                     Exit Sub
                                 End If
@@ -317,127 +316,127 @@ Partial Public Class FilingCabinet
                             ' skipped, paths are matched by substring, slots are tested in index
                             ' order, and the first match ends the handler.
                             If CategoriesFull(0) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(0).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(0)) = True Then
                                     e.Item.IconIndex = FileViewIcon(0)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(1) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(1).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(1)) = True Then
                                     e.Item.IconIndex = FileViewIcon(1)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(2) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(2).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(2)) = True Then
                                     e.Item.IconIndex = FileViewIcon(2)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(3) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(3).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(3)) = True Then
                                     e.Item.IconIndex = FileViewIcon(3)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(4) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(4).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(4)) = True Then
                                     e.Item.IconIndex = FileViewIcon(4)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(5) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(5).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(5)) = True Then
                                     e.Item.IconIndex = FileViewIcon(5)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(6) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(6).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(6)) = True Then
                                     e.Item.IconIndex = FileViewIcon(6)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(7) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(7).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(7)) = True Then
                                     e.Item.IconIndex = FileViewIcon(7)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(8) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(8).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(8)) = True Then
                                     e.Item.IconIndex = FileViewIcon(8)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(9) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(9).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(9)) = True Then
                                     e.Item.IconIndex = FileViewIcon(9)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(10) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(10).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(10)) = True Then
                                     e.Item.IconIndex = FileViewIcon(10)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(11) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(11).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(11)) = True Then
                                     e.Item.IconIndex = FileViewIcon(11)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(12) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(12).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(12)) = True Then
                                     e.Item.IconIndex = FileViewIcon(12)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(13) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(13).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(13)) = True Then
                                     e.Item.IconIndex = FileViewIcon(13)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(14) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(14).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(14)) = True Then
                                     e.Item.IconIndex = FileViewIcon(14)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(15) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(15).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(15)) = True Then
                                     e.Item.IconIndex = FileViewIcon(15)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(16) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(16).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(16)) = True Then
                                     e.Item.IconIndex = FileViewIcon(16)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(17) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(17).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(17)) = True Then
                                     e.Item.IconIndex = FileViewIcon(17)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(18) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(18).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(18)) = True Then
                                     e.Item.IconIndex = FileViewIcon(18)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(19) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(19).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(19)) = True Then
                                     e.Item.IconIndex = FileViewIcon(19)
                                     Exit Sub
                                 End If
                             End If
                             If CategoriesFull(20) <> "" Then
-                                If e.Item.Path.Contains(CategoriesFull(20).ToString) = True Then
+                                If e.Item.Path.Contains(CategoriesFull(20)) = True Then
                                     e.Item.IconIndex = FileViewIcon(20)
                                     Exit Sub
                                 End If

@@ -90,107 +90,107 @@ Partial Public Class FilingCabinet
                 ' contains "".
                 If bolIndexSwitch = True Then
                     If Not CategoriesFull(0).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(0).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(0)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(0))
                         End If
                     End If
                     If Not CategoriesFull(1).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(1).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(1)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(1))
                         End If
                     End If
                     If Not CategoriesFull(2).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(2).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(2)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(2))
                         End If
                     End If
                     If Not CategoriesFull(3).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(3).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(3)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(3))
                         End If
                     End If
                     If Not CategoriesFull(4).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(4).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(4)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(4))
                         End If
                     End If
                     If Not CategoriesFull(5).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(5).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(5)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(5))
                         End If
                     End If
                     If Not CategoriesFull(6).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(6).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(6)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(6))
                         End If
                     End If
                     If Not CategoriesFull(7).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(7).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(7)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(7))
                         End If
                     End If
                     If Not CategoriesFull(8).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(8).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(8)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(8))
                         End If
                     End If
                     If Not CategoriesFull(9).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(9).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(9)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(9))
                         End If
                     End If
                     If Not CategoriesFull(10).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(10).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(10)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(10))
                         End If
                     End If
                     If Not CategoriesFull(11).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(11).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(11)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(11))
                         End If
                     End If
                     If Not CategoriesFull(12).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(12).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(12)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(12))
                         End If
                     End If
                     If Not CategoriesFull(13).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(13).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(13)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(13))
                         End If
                     End If
                     If Not CategoriesFull(14).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(14).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(14)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(14))
                         End If
                     End If
                     If Not CategoriesFull(15).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(15).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(15)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(15))
                         End If
                     End If
                     If Not CategoriesFull(16).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(16).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(16)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(16))
                         End If
                     End If
                     If Not CategoriesFull(17).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(17).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(17)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(17))
                         End If
                     End If
                     If Not CategoriesFull(18).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(18).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(18)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(18))
                         End If
                     End If
                     If Not CategoriesFull(19).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(19).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(19)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(19))
                         End If
                     End If
                     If Not CategoriesFull(20).ToString = "" Then
-                        If e.Node.Path.Contains(CategoriesFull(20).ToString) Then
+                        If e.Node.Path.Contains(CategoriesFull(20)) Then
                             e.Node.IconIndex = CInt(FolderViewIcon(20))
                         End If
                     End If
